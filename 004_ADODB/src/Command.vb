@@ -1,0 +1,91 @@
+Option Explicit On
+Option Infer Off
+Option Strict On
+Imports System
+''' <summary>
+''' Wraps an OdbcCommand. Failures are logged and shown to the user, not thrown.
+''' </summary>
+Public Class Command
+
+#Region "Private variables"
+    Private _comm As Odbc.OdbcCommand
+    Private _conn As Connection
+    Private _commandString As String
+#End Region
+
+#Region "Constructors"
+    Public Sub New()
+        Me._comm = New Odbc.OdbcCommand()
+    End Sub
+    Public Sub New(ByRef conn As Connection)
+        Me._comm = New Odbc.OdbcCommand()
+        Me._conn = conn
+        Me._comm.Connection = Me._conn.ODBCConn
+        ' The transaction is copied once here. A later BeginTrans or CommitTrans on the connection
+        ' does not update this command.
+        If Me._conn.InTransaction Then
+            Me._comm.Transaction = Me._conn.Transaction
+        End If
+    End Sub
+    Public Sub New(ByRef conn As Connection, ByVal commandString As String)
+        ' Chains to the connection constructor so the connection and transaction are set before
+        ' the text.
+        Me.New(conn)
+        Me._commandString = commandString
+        Me._comm.CommandText = Me._commandString
+    End Sub
+#End Region
+
+#Region "Public properties"
+
+    Public Property CommandText() As String
+        Get
+            Return Me._commandString
+        End Get
+        Set(ByVal value As String)
+            Me._commandString = value
+            Me._comm.CommandText = Me._commandString
+        End Set
+    End Property
+
+    Public Property ActiveConnection() As Connection
+        Get
+            Return Me._conn
+        End Get
+        Set(ByVal value As Connection)
+            Me._conn = value
+            Me._comm.Connection = Me._conn.ODBCConn
+            If Me._conn.InTransaction Then
+                Me._comm.Transaction = Me._conn.Transaction
+            End If
+        End Set
+    End Property
+    ''' <summary>
+    ''' This is the method form of the ActiveConnection setter and has the same effect.
+    ''' </summary>
+    Public Sub let_ActiveConnection(ByRef conn As Connection)
+        Me._conn = conn
+        Me._comm.Connection = Me._conn.ODBCConn
+        If Me._conn.InTransaction Then
+            Me._comm.Transaction = Me._conn.Transaction
+        End If
+    End Sub
+#End Region
+
+#Region "Public routines"
+    Public Function Execute() As Integer
+        ' Stays -1 on failure. ExecuteNonQuery also returns -1 for statements that change no rows,
+        ' so check Errors to detect failure.
+        Dim retVal As Integer = -1
+        Try
+            retVal = Me._comm.ExecuteNonQuery()
+        Catch ex As Exception
+            Me._conn.Errors.Add(ex.Message)
+            Me._conn.LogError(String.Format("{0} ::: {1}", ex.Message, Me.CommandText))
+            MsgBox("Application error has occured! Description of the problem is written in log file!")
+        End Try
+        Return retVal
+    End Function
+#End Region
+
+End Class
