@@ -90,7 +90,7 @@ Partial Class Kopiranje_vrsta_ok
         Me.lst_vrste_okova.ForeColor = System.Drawing.SystemColors.WindowText
         Me.lst_vrste_okova.ItemHeight = 14
         Me.lst_vrste_okova.Location = New System.Drawing.Point(16, 24)
-        Me.lst_vrste_okova.MandatoryState = OPP3CustomControls.ListBoxMandatoryState.On
+        Me.lst_vrste_okova.MandatoryState = OPP3CustomControls.ListBoxMandatoryState.lbms_items_required
         Me.lst_vrste_okova.Name = "lst_vrste_okova"
         Me.lst_vrste_okova.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.lst_vrste_okova.Size = New System.Drawing.Size(200, 228)

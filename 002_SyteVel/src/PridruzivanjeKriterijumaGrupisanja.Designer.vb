@@ -96,7 +96,7 @@ Partial Class PridruzivanjeKriterijumaGrupisanja
         Me.ListBox_krit_grp.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(194, Byte), Integer), CType(CType(194, Byte), Integer))
         Me.ListBox_krit_grp.FormattingEnabled = True
         Me.ListBox_krit_grp.Location = New System.Drawing.Point(10, 26)
-        Me.ListBox_krit_grp.MandatoryState = OPP3CustomControls.ListBoxMandatoryState.Mandatory
+        Me.ListBox_krit_grp.MandatoryState = OPP3CustomControls.ListBoxMandatoryState.lbms_items_required
         Me.ListBox_krit_grp.Name = "ListBox_krit_grp"
         Me.ListBox_krit_grp.SelectionMode = System.Windows.Forms.SelectionMode.MultiExtended
         Me.ListBox_krit_grp.Size = New System.Drawing.Size(194, 108)

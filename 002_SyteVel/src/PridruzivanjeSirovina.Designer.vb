@@ -94,7 +94,7 @@ Partial Class PridruzivanjeSirovina
         Me.ListBox_sirovine.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(194, Byte), Integer), CType(CType(194, Byte), Integer))
         Me.ListBox_sirovine.FormattingEnabled = True
         Me.ListBox_sirovine.Location = New System.Drawing.Point(19, 34)
-        Me.ListBox_sirovine.MandatoryState = OPP3CustomControls.ListBoxMandatoryState.Enforce
+        Me.ListBox_sirovine.MandatoryState = OPP3CustomControls.ListBoxMandatoryState.lbms_items_required
         Me.ListBox_sirovine.Name = "ListBox_sirovine"
         Me.ListBox_sirovine.Size = New System.Drawing.Size(221, 108)
         Me.ListBox_sirovine.TabIndex = 6

@@ -95,7 +95,7 @@ Partial Class ProfiliVrsteMaterijala
         Me.ListBox_vrste_mat.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(194, Byte), Integer), CType(CType(194, Byte), Integer))
         Me.ListBox_vrste_mat.FormattingEnabled = True
         Me.ListBox_vrste_mat.Location = New System.Drawing.Point(12, 30)
-        Me.ListBox_vrste_mat.MandatoryState = OPP3CustomControls.ListBoxMandatoryState.Enan
+        Me.ListBox_vrste_mat.MandatoryState = OPP3CustomControls.ListBoxMandatoryState.lbms_items_required
         Me.ListBox_vrste_mat.Name = "ListBox_vrste_mat"
         Me.ListBox_vrste_mat.Size = New System.Drawing.Size(100, 160)
         Me.ListBox_vrste_mat.TabIndex = 6

@@ -112,7 +112,7 @@ Partial Class RasterOkova
         Me.ListBox_sir.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(194, Byte), Integer), CType(CType(194, Byte), Integer))
         Me.ListBox_sir.FormattingEnabled = True
         Me.ListBox_sir.Location = New System.Drawing.Point(208, 15)
-        Me.ListBox_sir.MandatoryState = OPP3CustomControls.ListBoxMandatoryState.Drop_Down
+        Me.ListBox_sir.MandatoryState = OPP3CustomControls.ListBoxMandatoryState.lbms_items_required
         Me.ListBox_sir.Name = "ListBox_sir"
         Me.ListBox_sir.SelectionMode = System.Windows.Forms.SelectionMode.MultiExtended
         Me.ListBox_sir.Size = New System.Drawing.Size(83, 225)
@@ -363,7 +363,7 @@ Partial Class RasterOkova
         Me.ListBox_vis.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(194, Byte), Integer), CType(CType(194, Byte), Integer))
         Me.ListBox_vis.FormattingEnabled = True
         Me.ListBox_vis.Location = New System.Drawing.Point(209, 15)
-        Me.ListBox_vis.MandatoryState = OPP3CustomControls.ListBoxMandatoryState.Drop_Down
+        Me.ListBox_vis.MandatoryState = OPP3CustomControls.ListBoxMandatoryState.lbms_items_required
         Me.ListBox_vis.Name = "ListBox_vis"
         Me.ListBox_vis.SelectionMode = System.Windows.Forms.SelectionMode.MultiExtended
         Me.ListBox_vis.Size = New System.Drawing.Size(83, 225)

@@ -60,7 +60,7 @@ Partial Class SlikeElemenata
         '
         Me.lst_bitmap.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(194, Byte), Integer), CType(CType(194, Byte), Integer))
         Me.lst_bitmap.Location = New System.Drawing.Point(16, 88)
-        Me.lst_bitmap.MandatoryState = OPP3CustomControls.ListBoxMandatoryState.Mandatory
+        Me.lst_bitmap.MandatoryState = OPP3CustomControls.ListBoxMandatoryState.lbms_items_required
         Me.lst_bitmap.Name = "lst_bitmap"
         Me.lst_bitmap.Size = New System.Drawing.Size(216, 160)
         Me.lst_bitmap.TabIndex = 4

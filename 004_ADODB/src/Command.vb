@@ -70,6 +70,25 @@ Public Class Command
             Me._comm.Transaction = Me._conn.Transaction
         End If
     End Sub
+    Public ReadOnly Property Parameters() As Parameters
+        Get
+            Return New Parameters(Me._comm.Parameters)
+        End Get
+    End Property
+    ''' <summary>
+    ''' ODBC fills the "?" placeholders by position, so the name only labels the parameter.
+    ''' </summary>
+    Public Function CreateParameter(ByVal name As String, ByVal type As DataTypeEnum, ByVal direction As ParameterDirectionEnum, ByVal size As Integer, ByVal value As Object) As Odbc.OdbcParameter
+        Dim param As New Odbc.OdbcParameter(name, CType(type, Odbc.OdbcType), size)
+        param.Direction = CType(direction, ParameterDirection)
+        param.Value = value
+        Return param
+    End Function
+    Friend ReadOnly Property ODBCCommand() As Odbc.OdbcCommand
+        Get
+            Return Me._comm
+        End Get
+    End Property
 #End Region
 
 #Region "Public routines"
@@ -89,3 +108,29 @@ Public Class Command
 #End Region
 
 End Class
+
+Public Class Parameters
+    Private _params As Odbc.OdbcParameterCollection
+    Friend Sub New(ByVal params As Odbc.OdbcParameterCollection)
+        Me._params = params
+    End Sub
+    Public Sub Append(ByVal param As Odbc.OdbcParameter)
+        Me._params.Add(param)
+    End Sub
+    Public Sub Delete(ByVal index As Integer)
+        Me._params.RemoveAt(index)
+    End Sub
+    Public ReadOnly Property Count() As Integer
+        Get
+            Return Me._params.Count
+        End Get
+    End Property
+End Class
+
+Public Enum DataTypeEnum
+    adVarWChar = Odbc.OdbcType.NVarChar
+End Enum
+
+Public Enum ParameterDirectionEnum
+    adParamInput = ParameterDirection.Input
+End Enum

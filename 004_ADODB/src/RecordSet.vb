@@ -9,11 +9,22 @@ Public Class DbItem
 
 #Region "Private variables"
     Private _item As Object
+    Private _id As Integer
+    Private _data() As String
 #End Region
 
 #Region "Constructors"
     Friend Sub New(ByVal item As Object)
         Me._item = item
+    End Sub
+
+    ''' <summary>
+    ''' One element of a list, as SyteVel's main dialog lists them: its id and the texts of its
+    ''' columns.
+    ''' </summary>
+    Public Sub New(ByVal id As Integer, ByVal ParamArray data() As String)
+        Me._id = id
+        Me._data = data
     End Sub
 #End Region
 
@@ -23,6 +34,25 @@ Public Class DbItem
             Return Me._item
         End Get
     End Property
+
+    ReadOnly Property ID() As Integer
+        Get
+            Return Me._id
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The element's first text, by which its list is sorted ("Data_1 ASC").
+    ''' </summary>
+    ReadOnly Property Data_1() As String
+        Get
+            Return Me._data(0)
+        End Get
+    End Property
+
+    Function GetData(ByVal index As Integer) As String
+        Return Me._data(index)
+    End Function
 #End Region
 
 End Class
@@ -50,10 +80,19 @@ Public Class RecordSet
     ''' Open make Add throw.
     ''' </summary>
     Public Sub Open(ByVal queryString As String, ByVal conn As Connection)
+        Me.Open(New Odbc.OdbcCommand(queryString, conn.ODBCConn), queryString, conn)
+    End Sub
+    ''' <summary>
+    ''' Reads the result of a command that carries its own parameters.
+    ''' </summary>
+    Public Sub Open(ByVal command As Command)
+        Me.Open(command.ODBCCommand, command.CommandText, command.ActiveConnection)
+    End Sub
+    Private Sub Open(ByVal comm As Odbc.OdbcCommand, ByVal queryString As String, ByVal conn As Connection)
         Try
             Me._conn = conn
             Me._queryString = queryString
-            Me._comm = New Odbc.OdbcCommand(Me._queryString, Me._conn.ODBCConn)
+            Me._comm = comm
             If Me._conn.InTransaction Then
                 Me._comm.Transaction = Me._conn.Transaction
             End If
@@ -102,6 +141,18 @@ Public Class RecordSet
         Get
             ' For 3 rows the valid positions are 0 to 2, and EOF becomes true at 3.
             Return Me._internalCounter >= Me._recordCount
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The ADO form .Fields.Item(name), served by the default Item below.
+    ''' </summary>
+    Public Function Fields() As RecordSet
+        Return Me
+    End Function
+    Default Public ReadOnly Property Item(ByVal columnName As String) As DbItem
+        Get
+            Return Me.Fields(columnName)
         End Get
     End Property
 
