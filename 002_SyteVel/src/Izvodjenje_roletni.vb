@@ -71,7 +71,7 @@ Friend Class Izvodjenje_roletni
             Else
                 ' In edit mode the name comes from the text selected in the main list, and the
                 ' series is locked.
-                txt_naziv.Text = MainFrame.DefInstance.LorroDor.SelektovaniTekstUListi()
+                txt_naziv.Text = MainFrame.DefInstance.OpenPro.SelektovaniTekstUListi()
                 cmb_grp_prof.Enabled = False
             End If
         End If
@@ -283,7 +283,7 @@ Friend Class Izvodjenje_roletni
                 ' The commit comes before the list reload so that the reload can see the new row.
                 MainFrame.DefInstance.conn.CommitTrans()
                 'ovo je za ucitavanje l_tabele
-                MainFrame.DefInstance.LorroDor.SelektujKombo()
+                MainFrame.DefInstance.OpenPro.SelektujKombo()
                 Call NapraviLockFajl(0, Prevedi(215) & " " & txt_naziv.Text)
                 MainFrame.VB7Forms.Forms.Remove(Me)
                 Me.Close()
@@ -306,7 +306,7 @@ Friend Class Izvodjenje_roletni
                 komandaCom.CommandText = strSQL
                 komandaCom.Execute()
                 'ovo je za ucitavanje l_tabele
-                MainFrame.DefInstance.LorroDor.SelektujKombo()
+                MainFrame.DefInstance.OpenPro.SelektujKombo()
                 Call NapraviLockFajl(1, Prevedi(215) & " " & txt_naziv.Text)
                 MainFrame.VB7Forms.Forms.Remove(Me)
                 Me.Close()

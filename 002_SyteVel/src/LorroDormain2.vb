@@ -15,7 +15,7 @@ Imports SourceLibrary
 Imports OPPTREE.TREEDATABASE
 
 
-Partial Public Class LorroDormain2
+Partial Public Class OpenPROmain2
     Inherits LocalizedForm
 
     Private strSQL As String

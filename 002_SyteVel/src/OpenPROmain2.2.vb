@@ -13,14 +13,6 @@ Partial Public Class OpenPROmain2
     Inherits LocalizedForm
 
 #Region "Deklaracije"
-
-    ''' <summary>
-    ''' Saved widths for each grid layout, indexed by column position.
-    ''' </summary>
-    Private sirine_kolona_mod4 As Integer()
-    Private sirine_kolona_mod3 As Integer()
-    Private sirine_kolona_mod2 As Integer()
-    Private sirine_kolona_mod1 As Integer
 #End Region
 
 #Region "Funkcije"

@@ -5,12 +5,6 @@ Imports LorroDor.Common
 Partial Public Class OpenPROmain2
 	Inherits LocalizedForm
 
-       Private _elementi As Common.BindingListViewCollection.BindingListViewCollection(Of DbItem)
-
-       Public izabrano As OpenPROmain2.RADNI_ELEMENT
-       Public id_radne_grp_prof As Integer
-       Public id_radne_grp_ok As Integer
-
        'funkcija za proveru da li je profil tipa naveden u parametrima
        'stabilnije od onog tako sto se funkcije pozivaju
        'za druge profile i predajeu id_tip_prof.. nemoze to.. hehe

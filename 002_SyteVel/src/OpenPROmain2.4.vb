@@ -7,7 +7,7 @@ Imports System.Data.SqlClient
 Imports System.ComponentModel
 
 Partial Public Class OpenPROmain2
-    Inherits LorroDor.Common.LocalizedForm
+    Inherits LocalizedForm
 
 #Region "Combobox"
     ''' <summary>

@@ -2,7 +2,7 @@ Imports LorroDor.Common
 Imports ADODB
 
 Partial Public Class OpenPROmain2
-    Inherits LorroDor.Common.LocalizedForm
+    Inherits LocalizedForm
 
 #Region "Popunjavanje tree-view i data-grid-view"
 

@@ -6,9 +6,6 @@ Imports LorroDor.Common.BindingListViewCollection
 Partial Public Class OpenPROmain2
     Inherits LocalizedForm
 
-    Dim lst_sirina As Double
-    Dim loadForm As Boolean
-
 #Region "Variables"
 #End Region
 

@@ -313,7 +313,7 @@ ExitSub:
     ''' The button handler reads neither sender nor e, so passing Me and Nothing behaves the same as
     ''' a click.
     ''' </summary>
-    Private Sub lst_detalji_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lst_detalji_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridView_elementi.DoubleClick
         btn_promeni_Click(Me, Nothing)
     End Sub
 #End Region

@@ -4,31 +4,6 @@ Imports VB = Microsoft.VisualBasic
 Partial Public Class OpenPROmain2
     Inherits LocalizedForm
 
-    'Required by the Windows Form Designer
-    Private components As System.ComponentModel.IContainer
-    Private strSQL As String
-    Private komandaCom As ADODB.Command
-    Private opmSet As ADODB.RecordSet
-    Friend WithEvents TreeView1 As System.Windows.Forms.TreeView
-    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
-    Public WithEvents Picture1 As System.Windows.Forms.PictureBox
-    Friend WithEvents Splitter1 As System.Windows.Forms.Splitter
-    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
-    Public WithEvents Label2 As System.Windows.Forms.Label
-    Public WithEvents btn_kopiranje As OPP3CustomControls.xButton
-    Public WithEvents btn_obrisi As OPP3CustomControls.xButton
-    Public WithEvents btn_promeni As OPP3CustomControls.xButton
-    Public WithEvents btn_boja As OPP3CustomControls.xButton
-    Public WithEvents btn_novi As OPP3CustomControls.xButton
-    Public WithEvents cmb_grp_prof As OPP3CustomControls.xComboBox
-    Public WithEvents lbl_grp_prof As System.Windows.Forms.Label
-    Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents btn_sadrzaj As OPP3CustomControls.xButton
-    Friend WithEvents ImageList_tree As System.Windows.Forms.ImageList
-    Friend WithEvents DataGridView_elementi As System.Windows.Forms.DataGridView
-    Friend WithEvents XFindBox1 As OPP3CustomControls.xFindBox
-    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
-
 #Region "Windows Form Designer generated code "
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()

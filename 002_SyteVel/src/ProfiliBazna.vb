@@ -16,6 +16,29 @@ Friend Class ProfiliBazna
 	Protected id_gl_prof As Integer
 	Protected tip As deklaracije.TipProfila
 	Protected loadForm As Boolean
+
+	''' <summary>
+	''' Builds the part that all profile screens share; the derived screen then builds its own.
+	''' </summary>
+	Public Sub New(ByVal loadForm As Boolean)
+		MyBase.New()
+		MyClass.InitializeComponent()
+		Me.loadForm = loadForm
+		rSet = New ADODB.Recordset
+		lSet = New ADODB.Recordset
+		comm = New ADODB.Command
+		dodatni_profili = New Collection
+	End Sub
+
+	''' <summary>
+	''' id_gl_prof = -1 opens the screen for a new profile of the series; any other value edits it.
+	''' </summary>
+	Public Sub New(ByVal id_grp_prof As Integer, ByVal id_gl_prof As Integer)
+		Me.New(True)
+		Me.id_grp_prof = id_grp_prof
+		Me.id_gl_prof = id_gl_prof
+		stanje = IIf(id_gl_prof = -1, deklaracije.StanjeKontrole.sk_novo, deklaracije.StanjeKontrole.sk_promena)
+	End Sub
     Protected Overridable Sub popunikontrole()
 		' Only the checkbox for this form's tip is set here. The others keep their current state.
 		Select Case tip

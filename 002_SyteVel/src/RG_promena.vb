@@ -134,7 +134,7 @@ Public Class RG_promena
 
         End If
 
-        MainFrame.DefInstance.LorroDor.OsveziListuBezKomba()
+        MainFrame.DefInstance.OpenPro.OsveziListuBezKomba()
 
         ' This removes the registration that Load adds.
         MainFrame.VB7Forms.Forms.Remove(Me)

@@ -175,7 +175,7 @@ Friend Class Sprosne
                         komandaCom.let_ActiveConnection(MainFrame.DefInstance.conn)
                         komandaCom.CommandText = strSQL
                         komandaCom.Execute()
-                        MainFrame.DefInstance.LorroDor.SelektujKombo()
+                        MainFrame.DefInstance.OpenPro.SelektujKombo()
                         ' 0 is passed after an insert and 1 after an update.
                         brojStr = 0
                         porukaStr = deklaracije.Prevedi(237)
@@ -206,7 +206,7 @@ Friend Class Sprosne
                     komandaCom.let_ActiveConnection(MainFrame.DefInstance.conn)
                     komandaCom.CommandText = strSQL
                     komandaCom.Execute()
-                    MainFrame.DefInstance.LorroDor.SelektujKombo()
+                    MainFrame.DefInstance.OpenPro.SelektujKombo()
                     brojStr = 1
                     porukaStr = deklaracije.Prevedi(237)
                     deklaracije.NapraviLockFajl(brojStr, porukaStr)
@@ -246,7 +246,7 @@ Friend Class Sprosne
                 Do
                     ' A profile is listed only when ProveriTipProfila accepts its type with
                     ' argument 5.
-                    If LorroDormain2.ProveriTipProfila(Integer.Parse(CStr(.Fields("id_tip_prof").Value)), 5) Then
+                    If OpenPROmain2.ProveriTipProfila(Integer.Parse(CStr(.Fields("id_tip_prof").Value)), 5) Then
                         unos = .Fields("SIFRA_GL_PROF").Value.ToString & " - " & .Fields("IME_GL_PROF").Value.ToString
                         cmb_profil.Items.Add(New UredjeniPar(unos, Integer.Parse(CStr(.Fields("id_gl_prof").Value))))
                     End If

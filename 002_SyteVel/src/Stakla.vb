@@ -204,7 +204,7 @@ Friend Class Stakla
                        End If
                        ' The main list is refreshed before the form closes so the new or changed
                        ' glass appears at once.
-                       MainFrame.DefInstance.LorroDor.OsveziListuBezKomba()
+                       MainFrame.DefInstance.OpenPro.OsveziListuBezKomba()
                        Dim tip As Short = 0
                        Dim opis As String = Prevedi(229) & " " & txt_naziv_stakla.Text
                        ' tip 0 records an addition and tip 1 a change.
@@ -283,7 +283,7 @@ Friend Class Stakla
                            komandaCom.CommandText = strSQL
                            komandaCom.Execute()
                        End If
-                       MainFrame.DefInstance.LorroDor.OsveziListuBezKomba()
+                       MainFrame.DefInstance.OpenPro.OsveziListuBezKomba()
                        Dim tip As Short = 1
                        Dim opis As String = Prevedi(229) & " " & txt_naziv_stakla.Text
                        NapraviLockFajl(tip, opis)

@@ -1,6 +1,6 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class brisanje_boje
-    Inherits OPP3Libraries.LocalizedForm
+    Inherits LocalizedForm
 
 	Protected Overloads Overrides Sub Dispose(ByVal Disposing As Boolean)
 		If Disposing Then

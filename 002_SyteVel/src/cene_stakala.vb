@@ -122,7 +122,7 @@ Dim GridSet As New ADODB.RecordSet
     Private Sub cene_celika_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         ' With loadForm False, no initialisation runs at all.
         If Not loadForm Then Exit Sub
-        ApplyLocalization(LanguageID.RS_SR)
+        ApplyLocalization(0)
         ' This registration is undone in btnZavrsi_Click.
         MainFrame.VB7Forms.Forms.Add(Me)
         XFindBox1.BoundGridControl = lst_profili

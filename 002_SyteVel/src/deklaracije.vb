@@ -340,6 +340,20 @@ Module deklaracije
         er_druga_lamelica
     End Enum
 
+    Public Enum enumJediniceMere As Integer
+        Komad = 0
+        Metar = 1
+    End Enum
+
+    ''' <summary>
+    ''' Localization modes (VRSTA of PREVOD_DB) of the dialogs that have more than new and change.
+    ''' </summary>
+    Public Enum LocForm As Integer
+        prid_dod_prof_sis_u_Nova_Oprema = 1
+        prid_dod_prof_sis_u_Promena_Oprema = 2
+        prid_dod_prof_sis_u_Drugo = 3
+    End Enum
+
     Public Enum TipArtikla As Integer
         ta_profil
         ta_okov

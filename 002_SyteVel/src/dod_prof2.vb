@@ -92,6 +92,17 @@ Friend Class dod_prof2
     Private _nema_boje As dbBoja
 
     ''' <summary>
+    ''' Colour 0 of BOJE stands for "no colour". With dodajKljuc it also becomes a key of
+    ''' _pridruzivanje_boja, so the series colours can be listed under it.
+    ''' </summary>
+    Private Sub InicijalizacijaNemaBoje(ByVal dodajKljuc As Boolean)
+        KomboSet.Open("SELECT IME_BOJE FROM BOJE WHERE ID_BOJE = 0", MainFrame.DefInstance.conn)
+        If Not KomboSet.EOF Then _nema_boje = New dbBoja(0, KomboSet.Fields("IME_BOJE").Value.ToString())
+        KomboSet.Close()
+        If dodajKljuc Then _pridruzivanje_boja.Add(_nema_boje, New List(Of dbBoja))
+    End Sub
+
+    ''' <summary>
     ''' The key is the colour written to ID_SPEC_BOJE, and its list holds the colours written to
     ''' ID_BOJE in BOJE_DOD_PROF. A key with an empty list shows in cmb_boje and one with members
     ''' shows in lst_def_boje. Every key shows in lst_pri_boje.

@@ -432,7 +432,7 @@ Partial Friend Class izvodjenja_okova
         PopuniListuIzvodjenja()
         cmb_grp_ok.Enabled = True
         btn_novi.Enabled = True
-        MainFrame.DefInstance.LorroDor.SelektujKombo()
+        MainFrame.DefInstance.OpenPro.SelektujKombo()
         temp = Nothing
         Exit Sub
 Err_Handler:

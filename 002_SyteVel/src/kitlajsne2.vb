@@ -253,7 +253,7 @@ Friend Class kitlajsne2
     Private Sub btn_fileDialog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_fileDialog.Click
         ' The picker starts at the current path, and the text changes only when the user confirms
         ' with OK.
-        Dim dlgImages As New SlikeElemenata(Me.txt_putanjaSlike.Text, ResizePages.ZaKitlajsne)
+        Dim dlgImages As New SlikeElemenata(Me.txt_putanjaSlike.Text, deklaracije.TipArtikla.ta_kitlajsna)
         ' Zasto OpenFileDialog kad odmah liste sve Slike u direktorijumu?!
 
         If (dlgImages.ShowDialog(MainFrame.DefInstance) = Windows.Forms.DialogResult.OK) Then

@@ -290,17 +290,17 @@ Public Class konverzija_sistema
 					_potpisProfila = CStr(.Fields("SIFRA_GL_PROF").Value.ToString) & " - " & CStr(.Fields("IME_GL_PROF").Value.ToString)
 
 					' za spojnicu
-					If ProveriTipProfila(Integer.Parse(CStr(.Fields("ID_TIP_PROF").Value)), 4) Then
+					If OpenPROmain2.ProveriTipProfila(Integer.Parse(CStr(.Fields("ID_TIP_PROF").Value)), 4) Then
 						ComboBox_spojnica.Items.Add(New UredjeniPar(_potpisProfila, Integer.Parse(CStr(.Fields("ID_GL_PROF").Value))))
 					End If
 
 					' za produzetak
-					If ProveriTipProfila(Integer.Parse(CStr(.Fields("ID_TIP_PROF").Value)), 7) Then
+					If OpenPROmain2.ProveriTipProfila(Integer.Parse(CStr(.Fields("ID_TIP_PROF").Value)), 7) Then
 						ComboBox_produzetak.Items.Add(New UredjeniPar(_potpisProfila, Integer.Parse(CStr(.Fields("ID_GL_PROF").Value))))
 					End If
 
 					' adapter rama za adapter rama i adapater krila
-					If ProveriTipProfila(Integer.Parse(CStr(.Fields("ID_TIP_PROF").Value)), 6) Then
+					If OpenPROmain2.ProveriTipProfila(Integer.Parse(CStr(.Fields("ID_TIP_PROF").Value)), 6) Then
 						ComboBox_adapter_ram.Items.Add(New UredjeniPar(_potpisProfila, Integer.Parse(CStr(.Fields("ID_GL_PROF").Value))))
 						' Both adapter combos offer the same profiles, as separate item instances.
 						ComboBox_adapter_krilo.Items.Add(New UredjeniPar(_potpisProfila, Integer.Parse(CStr(.Fields("ID_GL_PROF").Value))))

@@ -39,7 +39,7 @@ Public Class obrade
         ' MainFrame.VB7Forms.Forms.
         If Me.loadForm = False Then Exit Sub
 
-        ApplyLocalization(prevodioci.plsqlservice.Languages.EN)
+        ApplyLocalization(0)
 
         MainFrame.VB7Forms.Forms.Add(Me)
     End Sub

@@ -371,7 +371,7 @@ Public Class tez_grupe
 
         ' Removes the form from VB7Forms to match the Add in Load, before the form closes.
         MainFrame.VB7Forms.Forms.Remove(Me)
-        MainFrame.DefInstance.LorroDor.SelektujKombo()
+        MainFrame.DefInstance.OpenPro.SelektujKombo()
         Me.Close()
 
     End Sub
