@@ -1,7 +1,11 @@
 # Sourced by test.sh and the README's start commands: the environment that the programs run in here.
 # Builds the native stand-ins and sets the variables that point the programs at them.
 STUBS="$(cd "$(dirname "${BASH_SOURCE[0]}")" && pwd)"
+# The database (stubs/odbc): DSN OPP is the SQLite file $OPP_DB, made from $OPP_SCHEMA at the first connect when missing.
+export OPP_DB="${OPP_DB:-$(dirname "$STUBS")/.db/OPP.sqlite}" OPP_SCHEMA="$(dirname "$STUBS")/002_SyteVel/db/schema.sql"
+export ODBCSYSINI="$(dirname "$STUBS")/.db" ODBCINI="$(dirname "$STUBS")/.db/odbc.ini"
 for b in "$STUBS"/*/build.sh; do [ -f "$b" ] && bash "$b"; done
+export LD_LIBRARY_PATH="$STUBS/sec_DB${LD_LIBRARY_PATH:+:$LD_LIBRARY_PATH}"
 export MONO_IOMAP=all
 if [ -z "${DISPLAY:-}" ]; then
   export DISPLAY=:99
