@@ -505,7 +505,7 @@ Public Class ArtikliSifreBoje
             Me._grupe_boje_sifre.Add(gbs)
 
             Select Case CType(tip_artikla, deklaracije.TipArtikla)
-                Case deklaracije.TipArtikla.PVCProfil
+                Case deklaracije.TipArtikla.ta_profil
                     Me._strSQL = "SELECT GL_PROF.ID_GL_PROF, "
                     ' Left(x, InStr(x & '@','@') - 1) keeps the text before the first '@'.
                     ' 'ABC@12' gives 'ABC'. For 'ABC' the appended '@' is found at position 4, so
@@ -519,10 +519,10 @@ Public Class ArtikliSifreBoje
                     Me._strSQL &= " GL_PROF.ID_GRP_PROF = " & gbs.IDGrpProf
                     ' These profile types, looked up by name, and the default type are left out of
                     ' the list.
-                    Me._strSQL &= " AND GL_PROF.ID_TIP_PROF <> " & dbQuery.VratiTipProfilaLong("V_KUTIJA", MainFrame.DefInstance.conn)
-                    Me._strSQL &= " AND GL_PROF.ID_TIP_PROF <> " & deklaracije.TipProfila.DEFOLT_Value
-                    Me._strSQL &= " AND GL_PROF.ID_TIP_PROF <> " & dbQuery.VratiTipProfilaLong("V_OKLAGIJA", MainFrame.DefInstance.conn)
-                    Me._strSQL &= " AND GL_PROF.ID_TIP_PROF <> " & dbQuery.VratiTipProfilaLong("V_PODELA", MainFrame.DefInstance.conn)
+                    Me._strSQL &= " AND GL_PROF.ID_TIP_PROF <> " & VratiTipProfilaLong("V_KUTIJA")
+                    Me._strSQL &= " AND GL_PROF.ID_TIP_PROF <> " & deklaracije.TipProfila.nedefinisan
+                    Me._strSQL &= " AND GL_PROF.ID_TIP_PROF <> " & VratiTipProfilaLong("V_OKLAGIJA")
+                    Me._strSQL &= " AND GL_PROF.ID_TIP_PROF <> " & VratiTipProfilaLong("V_PODELA")
                     Me._strSQL &= " AND GRP_PROF_BOJE.ID_BOJE = " & gbs.IDBoje
                     Me._strSQL &= " ORDER BY GL_PROF.SIFRA_GL_PROF"
 
@@ -543,7 +543,7 @@ Public Class ArtikliSifreBoje
 
                     Me._recordset.Close()
 
-                Case deklaracije.TipArtikla.Dodatni_profil
+                Case deklaracije.TipArtikla.ta_dod_profil
                     Me._strSQL = "SELECT DOD_PROF.ID_DOD_PROF, Left(DOD_PROF.NAZIV_DOD_PROF,InStr(DOD_PROF.NAZIV_DOD_PROF & '@','@')-1) as NAZIV, "
                     Me._strSQL &= "Left(DOD_PROF.SIFRA_DOD_PROF,InStr(DOD_PROF.SIFRA_DOD_PROF& '@','@')-1) AS SIFRA, "
                     Me._strSQL &= " SIFRA + '.' + GRP_PROF_BOJE.SIFRA_BOJE AS SIFRASABOJOM "
@@ -569,7 +569,7 @@ Public Class ArtikliSifreBoje
 
                     Me._recordset.Close()
 
-                Case deklaracije.TipArtikla.Guma
+                Case deklaracije.TipArtikla.ta_guma
                     Me._strSQL = "SELECT SIS_GUMA.ID_GUME, Left(SIS_GUMA.NAZIV_GUME,InStr(SIS_GUMA.NAZIV_GUME & '@','@')-1) AS NAZIV, "
                     Me._strSQL &= "NAZIV + '.' + GRP_PROF_BOJE.SIFRA_BOJE AS SIFRASABOJOM "
                     Me._strSQL &= " FROM SIS_GUMA INNER JOIN GRP_PROF_BOJE ON (SIS_GUMA.ID_GRP_PROF = GRP_PROF_BOJE.ID_GRP_PROF) "
@@ -596,7 +596,7 @@ Public Class ArtikliSifreBoje
 
                     Me._recordset.Close()
 
-                Case deklaracije.TipArtikla.Kitlajsna
+                Case deklaracije.TipArtikla.ta_kitlajsna
                     Me._strSQL = "SELECT KITLAJSNA.ID_KITLAJSNE, Left(KITLAJSNA.NAZIV_KITLAJSNE,InStr(KITLAJSNA.NAZIV_KITLAJSNE & '@','@')-1) AS NAZIV, "
                     Me._strSQL &= " NAZIV + '.' + GRP_PROF_BOJE.SIFRA_BOJE AS SIFRASABOJOM "
                     Me._strSQL &= "FROM KITLAJSNA INNER JOIN GRP_PROF_BOJE ON (KITLAJSNA.ID_GRP_PROF = GRP_PROF_BOJE.ID_GRP_PROF) "

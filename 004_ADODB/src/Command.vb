@@ -128,6 +128,7 @@ Public Class Parameters
 End Class
 
 Public Enum DataTypeEnum
+    adDouble = Odbc.OdbcType.Double
     adVarWChar = Odbc.OdbcType.NVarChar
 End Enum
 
