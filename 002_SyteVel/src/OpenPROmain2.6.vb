@@ -46,8 +46,14 @@ Partial Public Class OpenPROmain2
         If e.KeyCode = Keys.Enter Then btn_promeni_Click(Me, Nothing)
     End Sub
 
-    Private Sub lst_detalji_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
-        Exit Sub
+    Private Sub lst_detalji_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridView_elementi.SelectionChanged
+        ' The buttons that act on a row, disabled on every reload, are enabled while a row is selected.
+        Dim izabran As Boolean = DataGridView_elementi.SelectedRows.Count > 0
+        btn_promeni.Enabled = izabran
+        btn_obrisi.Enabled = izabran
+        btn_boja.Enabled = izabran
+        btn_kopiranje.Enabled = izabran
+        btn_sadrzaj.Enabled = izabran
     End Sub
 
     Private Sub btn_novi_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_novi.Click

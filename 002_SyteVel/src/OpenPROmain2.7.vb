@@ -318,4 +318,97 @@ ExitSub:
     End Sub
 #End Region
 
+#Region "Prikaz, boja, kopiranje i sadrzaj radnog elementa"
+
+    ''' <summary>
+    ''' The grid runs in virtual mode: row i shows _elementi(i), its columns the item's texts in order.
+    ''' </summary>
+    Private Sub DataGridView_elementi_CellValueNeeded(ByVal sender As Object, ByVal e As DataGridViewCellValueEventArgs) Handles DataGridView_elementi.CellValueNeeded
+        If e.RowIndex < _elementi.Count Then e.Value = _elementi(e.RowIndex).GetData(e.ColumnIndex)
+    End Sub
+
+    ''' <summary>
+    ''' Profiles (caption 72): the profile in a colour of its series, with its reinforcements.
+    ''' Fittings kinds (caption 1355): the client kinds made from the selected kind.
+    ''' </summary>
+    Private Sub btn_boja_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_boja.Click
+        If DataGridView_elementi.SelectedRows.Count = 0 Then Exit Sub
+        Dim indeks As Integer = Me.DataGridView_elementi.SelectedRows(0).Index
+        Select Case izabrano
+            Case RADNI_ELEMENT.RE_PROFILI_PROFILA, RADNI_ELEMENT.RE_PROFIL_RAM, RADNI_ELEMENT.RE_PROFIL_KRILO, RADNI_ELEMENT.RE_PROFIL_STUB, _
+                RADNI_ELEMENT.RE_PROFIL_LSTUB, RADNI_ELEMENT.RE_PROFIL_SPOJNICA, RADNI_ELEMENT.RE_PROFIL_PRODUZETAK, RADNI_ELEMENT.RE_PROFIL_ADAPTER, _
+                RADNI_ELEMENT.RE_PROFILI_ROLETNI, RADNI_ELEMENT.RE_ROLETNA_KUTIJA, RADNI_ELEMENT.RE_ROLETNA_VODJICA, RADNI_ELEMENT.RE_ROLETNA_LAMELICA, _
+                RADNI_ELEMENT.RE_ROLETNA_SPOJNICA
+                Dim x As New cene_ojacanja(Me.id_radne_grp_prof, Me._elementi(indeks).ID)
+                x.ShowDialog()
+            Case RADNI_ELEMENT.RE_OKOVI_VRSTE
+                Dim x As New KlijentskeVrsteOkova(Me.id_radne_grp_ok, Me._elementi(indeks).ID)
+                x.ShowDialog()
+        End Select
+    End Sub
+
+    Private Sub btn_kopiranje_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_kopiranje.Click
+        If DataGridView_elementi.SelectedRows.Count = 0 Then Exit Sub
+        Dim indeks As Integer = Me.DataGridView_elementi.SelectedRows(0).Index
+        Select Case izabrano
+            Case RADNI_ELEMENT.RE_SERIJA_PROFILA
+                Dim x As New kopiranje_grp_prof(Me._elementi(indeks).ID, Me._elementi(indeks).GetData(0))
+                x.ShowDialog()
+            Case RADNI_ELEMENT.RE_OKOVI_GRUPA
+                Dim x As New kopiranje_grp_ok(Me._elementi(indeks).ID, Me._elementi(indeks).GetData(0))
+                x.ShowDialog()
+            Case RADNI_ELEMENT.RE_DOD_PROF_PROFILA
+                Dim x As New dod_prof2(Me.id_radne_grp_prof, Me._elementi(indeks).ID, 0, True)
+                x.ShowDialog()
+            Case RADNI_ELEMENT.RE_DOD_PROF_ROLETNI
+                Dim x As New dod_prof2(Me.id_radne_grp_prof, Me._elementi(indeks).ID, 1, True)
+                x.ShowDialog()
+            Case RADNI_ELEMENT.RE_KONSTRUKCIJA_ROLETNI
+                Dim x As New kopiranje_roletni(Me.id_radne_grp_prof, SelektovaniTekstUKombu(), Me._elementi(indeks).ID, Me._elementi(indeks).GetData(0))
+                x.ShowDialog()
+            Case RADNI_ELEMENT.RE_OKOVI_VRSTE
+                Dim x As New Kopiranje_vrsta_ok(Me.id_radne_grp_ok, Me._elementi(indeks).ID)
+                x.ShowDialog()
+                SelektujKombo()
+            Case RADNI_ELEMENT.RE_OKOVI_SETOVI, RADNI_ELEMENT.RE_OTV_KIP, RADNI_ELEMENT.RE_OTV_KKIP, RADNI_ELEMENT.RE_OTV_OD, _
+                RADNI_ELEMENT.RE_OTV_OL, RADNI_ELEMENT.RE_OTV_ONL, RADNI_ELEMENT.RE_OTV_OND, RADNI_ELEMENT.RE_OTV_PKOL, _
+                RADNI_ELEMENT.RE_OTV_PKOD, RADNI_ELEMENT.RE_OTV_KOL, RADNI_ELEMENT.RE_OTV_KOD, RADNI_ELEMENT.RE_OTV_KNL, _
+                RADNI_ELEMENT.RE_OTV_KND, RADNI_ELEMENT.RE_OTV_HL, RADNI_ELEMENT.RE_OTV_HD, RADNI_ELEMENT.RE_OTV_NO, _
+                RADNI_ELEMENT.RE_OTV_PV, RADNI_ELEMENT.RE_OTV_PH, RADNI_ELEMENT.RE_OTV_KLV
+                Dim x As New kopiranje_set_ok(Me.id_radne_grp_ok, Me._elementi(indeks).GetData(0), Me._elementi(indeks).ID)
+                x.ShowDialog()
+                SelektujKombo()
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' The content of a kind: the element assignments of the work places (caption 1060, as the
+    ''' menu item), of the grouping criteria (1282) and of the raw materials (1347), the finishes of
+    ''' a shutter price raster (1117, as the menu item) and the parts of a fittings kind (1007).
+    ''' </summary>
+    Private Sub btn_sadrzaj_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_sadrzaj.Click
+        Select Case izabrano
+            Case RADNI_ELEMENT.RE_RADNA_MESTA
+                Dim x As New RadnaMestaPridruzivanje()
+                x.ShowDialog(Me)
+            Case RADNI_ELEMENT.RE_KRITERIJUMI_GRUPISANJA
+                Dim x As New PridruzivanjeKriterijumaGrupisanja()
+                x.ShowDialog(Me)
+            Case RADNI_ELEMENT.RE_SIROVINA
+                Dim x As New PridruzivanjeSirovina()
+                x.ShowDialog(Me)
+        End Select
+        If DataGridView_elementi.SelectedRows.Count = 0 Then Exit Sub
+        Dim indeks As Integer = Me.DataGridView_elementi.SelectedRows(0).Index
+        Select Case izabrano
+            Case RADNI_ELEMENT.RE_RASTER_CENA_ROL
+                Dim x As New DoradeRaster(Me.id_radne_grp_prof, Me._elementi(indeks).ID)
+                x.ShowDialog(Me)
+            Case RADNI_ELEMENT.RE_OKOVI_VRSTE
+                Dim x As New Nezavisni_delovi(Me.id_radne_grp_ok, Me._elementi(indeks).ID, -1)
+                x.ShowDialog()
+        End Select
+    End Sub
+#End Region
+
 End Class

@@ -87,7 +87,7 @@ Partial Friend Class Sistemi_kr
         Me.lst_izvodjenja.HorizontalScrollbar = True
         Me.lst_izvodjenja.ItemHeight = 14
         Me.lst_izvodjenja.Location = New System.Drawing.Point(738, 262)
-        Me.lst_izvodjenja.MandatoryState = OPP3CustomControls.ListBoxMandatoryState.Mandatory
+        Me.lst_izvodjenja.MandatoryState = OPP3CustomControls.ListBoxMandatoryState.lbms_items_required
         Me.lst_izvodjenja.Name = "lst_izvodjenja"
         Me.lst_izvodjenja.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.lst_izvodjenja.SelectionMode = System.Windows.Forms.SelectionMode.MultiExtended
@@ -119,7 +119,7 @@ Partial Friend Class Sistemi_kr
         Me.lst_stakla.HorizontalScrollbar = True
         Me.lst_stakla.ItemHeight = 14
         Me.lst_stakla.Location = New System.Drawing.Point(738, 127)
-        Me.lst_stakla.MandatoryState = OPP3CustomControls.ListBoxMandatoryState.Mandatory
+        Me.lst_stakla.MandatoryState = OPP3CustomControls.ListBoxMandatoryState.lbms_items_required
         Me.lst_stakla.Name = "lst_stakla"
         Me.lst_stakla.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.lst_stakla.SelectionMode = System.Windows.Forms.SelectionMode.MultiExtended

@@ -8,42 +8,6 @@ Imports SourceLibrary.BaseControls.BaseClasses
 Partial Friend Class Sistemi_kr
 	Inherits LocalizedForm
 
-    Private strSQL As String
-    Private unos As String
-    ''' <summary>
-    ''' One recordset serves every query in the form. ADO refuses to Open a recordset that is
-    ''' already open, so each Open must be matched by a Close before the next query.
-    ''' </summary>
-    Private SistemiSet As ADODB.Recordset
-    Private stanje As deklaracije.StanjeKontrole
-    Private id_grp_prof As Integer
-    Private id_sis_krila As Integer
-
-	Public WithEvents lst_izvodjenja As OPP3CustomControls.xListBox
-	Public WithEvents btn_dod_prof As OPP3CustomControls.xButton
-	Public WithEvents lst_stakla As OPP3CustomControls.xListBox
-	Public WithEvents lst_do As OPP3CustomControls.xComboBox
-	Public WithEvents lst_go As OPP3CustomControls.xComboBox
-	Public WithEvents do_de As OPP3CustomControls.xComboBox
-	Public WithEvents de_do As OPP3CustomControls.xComboBox
-	Public WithEvents do_le As OPP3CustomControls.xComboBox
-	Public WithEvents le_do As OPP3CustomControls.xComboBox
-	Public WithEvents de_go As OPP3CustomControls.xComboBox
-	Public WithEvents go_de As OPP3CustomControls.xComboBox
-	Public WithEvents go_le As OPP3CustomControls.xComboBox
-	Public WithEvents cmb_grp_prof As OPP3CustomControls.xComboBox
-	Public WithEvents txt_naziv As OPP3CustomControls.xTextBox
-	Public WithEvents le_go As OPP3CustomControls.xComboBox
-	Public WithEvents cmb_lstub As OPP3CustomControls.xComboBox
-	Public WithEvents cmb_ob2 As OPP3CustomControls.xComboBox
-	Public WithEvents cmb_desno As OPP3CustomControls.xComboBox
-	Public WithEvents cmb_ob1 As OPP3CustomControls.xComboBox
-	Public WithEvents cmb_dole As OPP3CustomControls.xComboBox
-	Public WithEvents cmb_levo As OPP3CustomControls.xComboBox
-	Public WithEvents cmb_gore As OPP3CustomControls.xComboBox
-	Public WithEvents XTextBox_podizanje2OTV As OPP3CustomControls.xTextBox
-	Friend WithEvents XCheckBox_profili As OPP3CustomControls.xCheckBox
-
     '*=================================================================================================================================
     Public Sub PromeniStanje(ByRef novoStanje As deklaracije.StanjeKontrole)
 
@@ -144,7 +108,7 @@ Partial Friend Class Sistemi_kr
                         ' Profiles that pass check 1 fill the four side combos and both ob combos.
                         ' Profiles that pass check 3 fill the post combo. One profile may pass
                         ' both checks and appear in both sets.
-                        If ProveriTipProfila(Integer.Parse(CStr(.Fields("id_tip_prof").Value)), 1) Then
+                        If OpenPROmain2.ProveriTipProfila(Integer.Parse(CStr(.Fields("id_tip_prof").Value)), 1) Then
                             unos = .Fields("SIFRA_GL_PROF").Value.ToString & " - " & .Fields("IME_GL_PROF").Value.ToString
                             ' Each combo gets its own UredjeniPar instance with the same text and
                             ' id.
@@ -155,7 +119,7 @@ Partial Friend Class Sistemi_kr
                             cmb_ob1.Items.Add(New UredjeniPar(unos, Integer.Parse(CStr(.Fields("id_gl_prof").Value))))
                             cmb_ob2.Items.Add(New UredjeniPar(unos, Integer.Parse(CStr(.Fields("id_gl_prof").Value))))
                         End If
-                        If ProveriTipProfila(Integer.Parse(CStr(.Fields("id_tip_prof").Value)), 3) Then
+                        If OpenPROmain2.ProveriTipProfila(Integer.Parse(CStr(.Fields("id_tip_prof").Value)), 3) Then
                             unos = .Fields("SIFRA_GL_PROF").Value.ToString & " - " & .Fields("IME_GL_PROF").Value.ToString
                             cmb_lstub.Items.Add(New UredjeniPar(unos, Integer.Parse(CStr(.Fields("id_gl_prof").Value))))
                         End If
@@ -474,7 +438,7 @@ Partial Friend Class Sistemi_kr
                     Do While Not .EOF
                         ' Same split by type check as in popuniProfile. The two fill paths must
                         ' stay alike, so a new system and an edited one offer the same profiles.
-                        If ProveriTipProfila(Integer.Parse(CStr(.Fields("id_tip_prof").Value)), 1) Then
+                        If OpenPROmain2.ProveriTipProfila(Integer.Parse(CStr(.Fields("id_tip_prof").Value)), 1) Then
                             unos = .Fields("SIFRA_GL_PROF").Value.ToString & " - " & .Fields("IME_GL_PROF").Value.ToString
                             cmb_gore.Items.Add(New UredjeniPar(unos, Integer.Parse(CStr(.Fields("id_gl_prof").Value))))
                             cmb_dole.Items.Add(New UredjeniPar(unos, Integer.Parse(CStr(.Fields("id_gl_prof").Value))))
@@ -483,7 +447,7 @@ Partial Friend Class Sistemi_kr
                             cmb_ob1.Items.Add(New UredjeniPar(unos, Integer.Parse(CStr(.Fields("id_gl_prof").Value))))
                             cmb_ob2.Items.Add(New UredjeniPar(unos, Integer.Parse(CStr(.Fields("id_gl_prof").Value))))
                         End If
-                        If ProveriTipProfila(Integer.Parse(CStr(.Fields("id_tip_prof").Value)), 3) Then
+                        If OpenPROmain2.ProveriTipProfila(Integer.Parse(CStr(.Fields("id_tip_prof").Value)), 3) Then
                             unos = .Fields("SIFRA_GL_PROF").Value.ToString & " - " & .Fields("IME_GL_PROF").Value.ToString
                             cmb_lstub.Items.Add(New UredjeniPar(unos, Integer.Parse(CStr(.Fields("id_gl_prof").Value))))
                         End If

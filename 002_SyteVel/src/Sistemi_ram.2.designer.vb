@@ -79,7 +79,7 @@ Partial Class Sistemi_ram
 		Me.lst_izvodjenja.HorizontalScrollbar = True
 		Me.lst_izvodjenja.ItemHeight = 14
 		Me.lst_izvodjenja.Location = New System.Drawing.Point(702, 256)
-		Me.lst_izvodjenja.MandatoryState = OPP3CustomControls.ListBoxMandatoryState.None
+		Me.lst_izvodjenja.MandatoryState = OPP3CustomControls.ListBoxMandatoryState.lbms_not_mandatory
 		Me.lst_izvodjenja.Name = "lst_izvodjenja"
 		Me.lst_izvodjenja.RightToLeft = System.Windows.Forms.RightToLeft.No
 		Me.lst_izvodjenja.SelectionMode = System.Windows.Forms.SelectionMode.MultiExtended
@@ -111,7 +111,7 @@ Partial Class Sistemi_ram
 		Me.lst_stakla.HorizontalScrollbar = True
 		Me.lst_stakla.ItemHeight = 14
 		Me.lst_stakla.Location = New System.Drawing.Point(702, 129)
-		Me.lst_stakla.MandatoryState = OPP3CustomControls.ListBoxMandatoryState.None
+		Me.lst_stakla.MandatoryState = OPP3CustomControls.ListBoxMandatoryState.lbms_not_mandatory
 		Me.lst_stakla.Name = "lst_stakla"
 		Me.lst_stakla.RightToLeft = System.Windows.Forms.RightToLeft.No
 		Me.lst_stakla.SelectionMode = System.Windows.Forms.SelectionMode.MultiExtended

@@ -57,7 +57,7 @@ Partial Friend Class Sistemi_ram
                         ' Rows passing ProveriTipProfila with 0 go to the four side combos, and
                         ' rows passing with 2 go to post and crossbar. One row can pass both and
                         ' appear in all six.
-                        If ProveriTipProfila(Integer.Parse(CStr(.Fields("id_tip_prof").Value)), 0) Then
+                        If OpenPROmain2.ProveriTipProfila(Integer.Parse(CStr(.Fields("id_tip_prof").Value)), 0) Then
                             unos = .Fields("SIFRA_GL_PROF").Value.ToString & " - " & .Fields("IME_GL_PROF").Value.ToString
 
                             cmb_gore.Items.Add(New UredjeniPar(unos, Integer.Parse(CStr(.Fields("id_gl_prof").Value))))
@@ -66,7 +66,7 @@ Partial Friend Class Sistemi_ram
                             cmb_desno.Items.Add(New UredjeniPar(unos, Integer.Parse(CStr(.Fields("id_gl_prof").Value))))
                         End If
 
-                        If ProveriTipProfila(Integer.Parse(CStr(.Fields("id_tip_prof").Value)), 2) Then
+                        If OpenPROmain2.ProveriTipProfila(Integer.Parse(CStr(.Fields("id_tip_prof").Value)), 2) Then
                             unos = .Fields("SIFRA_GL_PROF").Value.ToString & " - " & .Fields("IME_GL_PROF").Value.ToString
 
                             cmb_stub.Items.Add(New UredjeniPar(unos, Integer.Parse(CStr(.Fields("id_gl_prof").Value))))
@@ -369,7 +369,7 @@ Partial Friend Class Sistemi_ram
                 If Not .BOF And Not .EOF Then
                     .MoveFirst()
                     Do While Not .EOF
-                        If ProveriTipProfila(Integer.Parse(CStr(.Fields("id_tip_prof").Value)), 0) Then
+                        If OpenPROmain2.ProveriTipProfila(Integer.Parse(CStr(.Fields("id_tip_prof").Value)), 0) Then
                             unos = .Fields("SIFRA_GL_PROF").Value.ToString & " - " & .Fields("IME_GL_PROF").Value.ToString
 
                             cmb_gore.Items.Add(New UredjeniPar(unos, Integer.Parse(CStr(.Fields("id_gl_prof").Value))))
@@ -378,7 +378,7 @@ Partial Friend Class Sistemi_ram
                             cmb_desno.Items.Add(New UredjeniPar(unos, Integer.Parse(CStr(.Fields("id_gl_prof").Value))))
                         End If
 
-                        If ProveriTipProfila(Integer.Parse(CStr(.Fields("id_tip_prof").Value)), 2) Then
+                        If OpenPROmain2.ProveriTipProfila(Integer.Parse(CStr(.Fields("id_tip_prof").Value)), 2) Then
                             unos = .Fields("SIFRA_GL_PROF").Value.ToString & " - " & .Fields("IME_GL_PROF").Value.ToString
 
                             cmb_stub.Items.Add(New UredjeniPar(unos, Integer.Parse(CStr(.Fields("id_gl_prof").Value))))

@@ -96,7 +96,7 @@ Partial Class sis_roletne
         Me.lst_izvodjenja.ForeColor = System.Drawing.SystemColors.WindowText
         Me.lst_izvodjenja.ItemHeight = 14
         Me.lst_izvodjenja.Location = New System.Drawing.Point(755, 416)
-        Me.lst_izvodjenja.MandatoryState = OPP3CustomControls.ListBoxMandatoryState.Yes
+        Me.lst_izvodjenja.MandatoryState = OPP3CustomControls.ListBoxMandatoryState.lbms_items_required
         Me.lst_izvodjenja.Name = "lst_izvodjenja"
         Me.lst_izvodjenja.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.lst_izvodjenja.SelectionMode = System.Windows.Forms.SelectionMode.MultiExtended
