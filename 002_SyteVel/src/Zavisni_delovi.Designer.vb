@@ -267,7 +267,7 @@ Partial Class Zavisni_delovi
         Me.lst_boje.ForeColor = System.Drawing.SystemColors.WindowText
         Me.lst_boje.ItemHeight = 14
         Me.lst_boje.Location = New System.Drawing.Point(16, 240)
-        Me.lst_boje.MandatoryState = OPP3CustomControls.ListBoxMandatoryState.lbms_items_required
+        Me.lst_boje.MandatoryState = OPP3CustomControls.ListBoxMandatoryState.lbms_not_mandatory
         Me.lst_boje.Name = "lst_boje"
         Me.lst_boje.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.lst_boje.SelectionMode = System.Windows.Forms.SelectionMode.MultiExtended

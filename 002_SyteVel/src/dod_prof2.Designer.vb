@@ -144,7 +144,7 @@ Partial Class dod_prof2
 		Me.lst_def_boje.ForeColor = System.Drawing.SystemColors.WindowText
 		Me.lst_def_boje.ItemHeight = 14
 		Me.lst_def_boje.Location = New System.Drawing.Point(16, 88)
-		Me.lst_def_boje.MandatoryState = OPP3CustomControls.ListBoxMandatoryState.lbms_items_required
+		Me.lst_def_boje.MandatoryState = OPP3CustomControls.ListBoxMandatoryState.lbms_not_mandatory
 		Me.lst_def_boje.Name = "lst_def_boje"
 		Me.lst_def_boje.RightToLeft = System.Windows.Forms.RightToLeft.No
 		Me.lst_def_boje.Size = New System.Drawing.Size(184, 228)

@@ -759,8 +759,8 @@ namespace OPP2XLS
 			try
 			{
 				// A missing or unreadable picture file is ignored, and the sheet is left without a
-				// drawing.
-				reg = Image.FromFile(fileName);
+				// drawing. The file is read through File, whose paths take backslashes under Mono too.
+				reg = Image.FromStream(new MemoryStream(File.ReadAllBytes(fileName)));
 			}
 			catch{}
 			if(reg != null)
