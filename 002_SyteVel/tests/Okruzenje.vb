@@ -1,0 +1,79 @@
+Imports System.Reflection
+
+''' <summary>
+''' Where every test of 002 starts: a fresh database file made from the schema, opened as the
+''' program's connection on DSN OPP, and what MainFrame_Load sets up after the licence check (which
+''' refuses here and is never passed). Windows that a job opens modally are worked by the actions
+''' given to KadSeOtvori, and message boxes are answered with Odgovor, their texts kept in Poruke.
+''' </summary>
+Public Module Okruzenje
+    Public Poruke As New List(Of String)
+    Public Odgovor As DialogResult = DialogResult.OK
+    Private ReadOnly _radnje As New Dictionary(Of Type, Action(Of Form))
+    Private WithEvents _tajmer As New Timer With {.Interval = 30}
+
+    Public Sub NovaBaza(ParamArray naredbe() As String)
+        Environment.SetEnvironmentVariable("OPP_DB", IO.Path.Combine(IO.Path.GetTempPath(), "opp-" & Guid.NewGuid().ToString("N") & ".sqlite"))
+        Dim mf As MainFrame = MainFrame.DefInstance
+        mf.conn = New ADODB.Connection
+        mf.conn.Open("DSN=OPP;uid=;")
+        For Each naredba As String In naredbe
+            Izvrsi(naredba)
+        Next
+        If FileHandle = 0 Then
+            FileHandle = FreeFile()
+            FileOpen(FileHandle, IO.Path.Combine(IO.Path.GetTempPath(), "history.dat"), OpenMode.Append, OpenAccess.ReadWrite, OpenShare.Shared)
+        End If
+        jezik = Vrednost("SELECT ROW_NAME FROM LANGUAGUES WHERE ACTIVE = 1").ToString()
+        nema_poruke = Vrednost("SELECT " & jezik & " FROM MESSAGES_DB WHERE ID_MESSAGE = 0").ToString()
+        mf.poruke.Clear()
+        Pozovi(mf, "PopuniPoruke")
+        sifre_profila.Clear()
+        imena_profila.Clear()
+        PopuniKolekcijeProfila()
+        mf.OpenPro = New OpenPROmain2()
+        mf.OpenPro.Show()
+        Poruke.Clear()
+        _radnje.Clear()
+        Odgovor = DialogResult.OK
+        _tajmer.Start()
+    End Sub
+
+    Public Sub Izvrsi(ByVal naredba As String)
+        Dim komanda As New ADODB.Command(MainFrame.DefInstance.conn, naredba)
+        Assert.NotEqual(-1, komanda.Execute())
+    End Sub
+
+    Public Function Vrednost(ByVal upit As String) As Object
+        Return New Data.Odbc.OdbcCommand(upit, MainFrame.DefInstance.conn.ODBCConn).ExecuteScalar()
+    End Function
+
+    Public Function Pozovi(ByVal objekat As Object, ByVal metod As String, ParamArray argumenti() As Object) As Object
+        Return objekat.GetType().GetMethod(metod, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(objekat, argumenti)
+    End Function
+
+    Public Function Kontrola(Of T As Control)(ByVal forma As Form, ByVal ime As String) As T
+        Return CType(forma.Controls.Find(ime, True)(0), T)
+    End Function
+
+    ''' <summary>
+    ''' The next time a window of type T shows, radnja works it (and should close it).
+    ''' </summary>
+    Public Sub KadSeOtvori(Of T As Form)(ByVal radnja As Action(Of T))
+        _radnje(GetType(T)) = Sub(f) radnja(CType(f, T))
+    End Sub
+
+    Private Sub _tajmer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles _tajmer.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Not f.Visible Then Continue For
+            If f.GetType().Name = "MessageBoxForm" Then
+                Poruke.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)))
+                f.DialogResult = Odgovor
+            ElseIf _radnje.ContainsKey(f.GetType()) Then
+                Dim radnja As Action(Of Form) = _radnje(f.GetType())
+                _radnje.Remove(f.GetType())
+                radnja(f)
+            End If
+        Next
+    End Sub
+End Module
