@@ -31,7 +31,7 @@ Public Module Okruzenje
         sifre_profila.Clear()
         imena_profila.Clear()
         PopuniKolekcijeProfila()
-        mf.OpenPro = New OpenPROmain2()
+        mf.OpenPro = New OpenPROmain2(True)
         mf.OpenPro.Show()
         Poruke.Clear()
         _radnje.Clear()
