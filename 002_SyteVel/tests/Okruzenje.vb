@@ -72,7 +72,8 @@ Public Module Okruzenje
             ElseIf _radnje.ContainsKey(f.GetType()) Then
                 Dim radnja As Action(Of Form) = _radnje(f.GetType())
                 _radnje.Remove(f.GetType())
-                radnja(f)
+                ' Run after this tick: Mono's timer does not tick again while its handler runs.
+                f.BeginInvoke(Sub() radnja(f))
             End If
         Next
     End Sub
