@@ -141,7 +141,7 @@ Public Class CheckVersion
         End If
     End Sub
 
-    Private Sub CheckVersion_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+    Private Sub CheckVersion_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Activated, MyBase.Shown
         If _prva_aktivacija Then
             Exit Sub
         End If
