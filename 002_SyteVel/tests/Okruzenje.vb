@@ -11,6 +11,8 @@ Public Module Okruzenje
     Public Odgovor As DialogResult = DialogResult.OK
     Private ReadOnly _radnje As New Dictionary(Of Type, Action(Of Form))
     Private WithEvents _tajmer As New Timer With {.Interval = 30}
+    Private ReadOnly _prozori As New List(Of Form)
+    Private _greska As Exception
 
     Public Sub NovaBaza(ParamArray naredbe() As String)
         Environment.SetEnvironmentVariable("OPP_DB", IO.Path.Combine(IO.Path.GetTempPath(), "opp-" & Guid.NewGuid().ToString("N") & ".sqlite"))
@@ -20,10 +22,9 @@ Public Module Okruzenje
         For Each naredba As String In naredbe
             Izvrsi(naredba)
         Next
-        If FileHandle = 0 Then
-            FileHandle = FreeFile()
-            FileOpen(FileHandle, IO.Path.Combine(IO.Path.GetTempPath(), "history.dat"), OpenMode.Append, OpenAccess.ReadWrite, OpenShare.Shared)
-        End If
+        ' The history file is opened by the program's own code: VB's file numbers belong to the
+        ' assembly that opens the file.
+        If FileHandle = 0 Then Pozovi(New Istorija(), "btn_zatvori_Click", Nothing, Nothing)
         jezik = Vrednost("SELECT ROW_NAME FROM LANGUAGUES WHERE ACTIVE = 1").ToString()
         nema_poruke = Vrednost("SELECT " & jezik & " FROM MESSAGES_DB WHERE ID_MESSAGE = 0").ToString()
         mf.poruke.Clear()
@@ -57,6 +58,18 @@ Public Module Okruzenje
     End Function
 
     ''' <summary>
+    ''' Clicks a button or menu item, then disposes the windows worked meanwhile (Mono's finalizer
+    ''' lays out a window's owner and fails) and throws again what failed inside them.
+    ''' </summary>
+    Public Sub Klik(ByVal dugme As Object)
+        _greska = Nothing
+        dugme.PerformClick()
+        _prozori.ForEach(Sub(f) f.Dispose())
+        _prozori.Clear()
+        If _greska IsNot Nothing Then Throw New Exception("in the window", _greska)
+    End Sub
+
+    ''' <summary>
     ''' The next time a window of type T shows, radnja works it (and should close it).
     ''' </summary>
     Public Sub KadSeOtvori(Of T As Form)(ByVal radnja As Action(Of T))
@@ -72,8 +85,16 @@ Public Module Okruzenje
             ElseIf _radnje.ContainsKey(f.GetType()) Then
                 Dim radnja As Action(Of Form) = _radnje(f.GetType())
                 _radnje.Remove(f.GetType())
+                _prozori.Add(f)
                 ' Run after this tick: Mono's timer does not tick again while its handler runs.
-                f.BeginInvoke(Sub() radnja(f))
+                f.BeginInvoke(Sub()
+                                  Try
+                                      radnja(f)
+                                  Catch ex As Exception
+                                      _greska = ex
+                                      f.Close()
+                                  End Try
+                              End Sub)
             End If
         Next
     End Sub

@@ -2,12 +2,15 @@
  * Debian's SQLite ODBC driver (libsqlite3odbc.so, linked in; the calls not defined here resolve to it)
  * and changes only this:
  * - SQLExecDirect/SQLPrepare rewrite the Access SQL that SQLite refuses or reads otherwise (outside
- *   '...', "..." and [...]): DELETE * FROM / DELETE T.* FROM -> DELETE FROM; & (and + next to a
+ *   '...', "..." and [...]): DELETE * FROM / DELETE T.* FROM -> DELETE FROM (DELETE T.* FROM joins WHERE w ->
+ *   DELETE FROM T WHERE rowid IN (SELECT T.rowid FROM joins WHERE w)); & (and + next to a
  *   '...' literal) -> ||; a select item naming an earlier item's alias -> that item's (expression);
  *   a number run into a keyword (5AND) -> 5 AND;
  *   Left(x,n) -> substr(x,1,n); Mid(...) -> substr(...); #m/d/yyyy [h:mm:ss [AM|PM]]# and
  *   #yyyy-mm-dd [...]# -> 'yyyy-mm-dd[ hh:mm:ss]'; the column name DEFAULT -> "DEFAULT";
  *   UPDATE A INNER JOIN B ON c SET A.x = v WHERE w -> UPDATE A SET x = v FROM B WHERE c AND (w).
+ * - SQLDescribeCol/SQLColAttribute give a column that SQLite names NAME:1 (taken through a parenthesised
+ *   join) as NAME, as Access does.
  * - SQLGetConnectAttr(SQL_ATTR_CURRENT_CATALOG) gives the database file path with backslashes, as Access does.
  * - SQLDriverConnect/SQLConnect use the database file named by the environment variable OPP_DB (when set) and,
  *   when that file is missing, first makes it from the SQL file named by OPP_SCHEMA.
@@ -84,6 +87,15 @@ static char *aliases(char *o)
 
 static char *rewrite(const char *s)
 {
+    const char *a = skipsp(s), *b, *f;
+    if (word(a, "DELETE")) { /* DELETE T.* FROM joins WHERE w: SQLite deletes from one table, so T's rows are picked by rowid */
+        for (b = a = skipsp(a + 6); isalnum((unsigned char)*b) || *b == '_'; b++) ;
+        if (b > a && b[0] == '.' && b[1] == '*' && word(f = skipsp(b + 2), "FROM") && strcasestr(f, " JOIN ")) {
+            char *t = malloc(strlen(s) + 2 * (b - a) + 64), *r;
+            sprintf(t, "DELETE FROM %.*s WHERE rowid IN (SELECT %.*s.rowid %s)", (int)(b - a), a, (int)(b - a), a, f);
+            r = rewrite(t); free(t); return r;
+        }
+    }
     size_t n = strlen(s);
     char *o = malloc(3 * n + 64), *q = o;
     int depth = 0, left[64], nl = 0; /* depths of the open Left( calls still waiting for their comma */
@@ -217,5 +229,27 @@ SQLRETURN SQLGetConnectAttr(SQLHDBC dbc, SQLINTEGER attr, SQLPOINTER val, SQLINT
     SQLRETURN r = info(dbc, (SQLUSMALLINT)SQL_DATABASE_NAME, val, (SQLSMALLINT)max, &n);
     for (char *p = val; p && *p; p++) if (*p == '/') *p = '\\';
     if (len) *len = n;
+    return r;
+}
+/* SQLite names a column taken through a parenthesised join NAME:1; Access names it NAME. */
+static void plainname(SQLRETURN r, SQLPOINTER name, SQLSMALLINT *len)
+{
+    char *c = SQL_SUCCEEDED(r) && name ? strrchr((char *)name, ':') : 0;
+    if (!c || !c[1] || c[1 + strspn(c + 1, "0123456789")]) return;
+    *c = 0;
+    if (len) *len = (SQLSMALLINT)(c - (char *)name);
+}
+SQLRETURN SQLDescribeCol(SQLHSTMT st, SQLUSMALLINT col, SQLCHAR *name, SQLSMALLINT max, SQLSMALLINT *len, SQLSMALLINT *type, SQLULEN *size, SQLSMALLINT *dec, SQLSMALLINT *nul)
+{
+    NEXT("SQLDescribeCol");
+    SQLRETURN r = next(st, col, name, max, len, type, size, dec, nul);
+    plainname(r, name, len);
+    return r;
+}
+SQLRETURN SQLColAttribute(SQLHSTMT st, SQLUSMALLINT col, SQLUSMALLINT field, SQLPOINTER val, SQLSMALLINT max, SQLSMALLINT *len, SQLLEN *num)
+{
+    NEXT("SQLColAttribute");
+    SQLRETURN r = next(st, col, field, val, max, len, num);
+    if (field == SQL_DESC_NAME || field == SQL_DESC_LABEL || field == SQL_COLUMN_NAME) plainname(r, val, len);
     return r;
 }
