@@ -139,8 +139,8 @@ Public Class RecordSet
 
     Public ReadOnly Property EOF() As Boolean
         Get
-            ' For 3 rows the valid positions are 0 to 2, and EOF becomes true at 3.
-            Return Me._internalCounter >= Me._recordCount
+            ' For 3 rows the valid positions are 0 to 2, and EOF becomes true at 3; an empty set is at BOF and EOF at once, as in ADO.
+            Return Me._internalCounter >= Me._recordCount OrElse Me._recordCount = 0
         End Get
     End Property
 
