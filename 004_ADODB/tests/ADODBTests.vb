@@ -70,7 +70,8 @@ Public Class ADODBTests
         Assert.Equal("-", rs.Fields("Y").Value)
         Assert.Equal(1, Run("DELETE * FROM T WHERE ID = 1"))
         Assert.Equal(1, Run("DELETE T.* FROM T WHERE D = #12/31/2021#"))
-        Assert.True(Query("SELECT ID FROM T").BOF)
+        Dim prazan = Query("SELECT ID FROM T")
+        Assert.True(prazan.BOF And prazan.EOF)
     End Sub
 
     <Fact>
