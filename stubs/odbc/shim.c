@@ -9,6 +9,7 @@
  *   Left(x,n) -> substr(x,1,n); Mid(...) -> substr(...); #m/d/yyyy [h:mm:ss [AM|PM]]# and
  *   #yyyy-mm-dd [...]# -> 'yyyy-mm-dd[ hh:mm:ss]'; the column name DEFAULT -> "DEFAULT";
  *   UPDATE A INNER JOIN B ON c SET A.x = v WHERE w -> UPDATE A SET x = v FROM B WHERE c AND (w).
+ *   an ORDER BY ahead of UNION is dropped (the last one orders the whole union, as in Access).
  * - SQLDescribeCol/SQLColAttribute give a column that SQLite names NAME:1 (taken through a parenthesised
  *   join) as NAME, as Access does.
  * - SQLGetConnectAttr(SQL_ATTR_CURRENT_CATALOG) gives the database file path with backslashes, as Access does.
@@ -131,6 +132,11 @@ static char *rewrite(const char *s)
                 continue;
             }
             if (word(p, "DEFAULT")) { q += sprintf(q, "\"DEFAULT\""); p = t; continue; }
+            if (word(p, "ORDER") && word(skipsp(t), "BY")) { /* an ORDER BY before UNION: only the last one orders */
+                const char *u = t;
+                while (*u && *u != ')' && !word(u, "UNION")) u = strchr("'\"[", *u) ? skiplit(u) : u + 1;
+                if (word(u, "UNION")) { p = u; continue; }
+            }
             memcpy(q, p, t - p); q += t - p; p = t;
         } else if (isdigit((unsigned char)c)) { /* Jet reads "5AND" as "5 AND" */
             const char *t = p;
