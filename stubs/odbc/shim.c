@@ -10,6 +10,7 @@
  *   #yyyy-mm-dd [...]# -> 'yyyy-mm-dd[ hh:mm:ss]'; the column name DEFAULT -> "DEFAULT";
  *   UPDATE A INNER JOIN B ON c SET A.x = v WHERE w -> UPDATE A SET x = v FROM B WHERE c AND (w).
  *   an ORDER BY ahead of UNION is dropped (the last one orders the whole union, as in Access).
+ *   (SELECT ...) UNION (SELECT ...) -> SELECT ... UNION SELECT ....
  * - SQLDescribeCol/SQLColAttribute give a column that SQLite names NAME:1 (taken through a parenthesised
  *   join) as NAME, as Access does.
  * - SQLGetConnectAttr(SQL_ATTR_CURRENT_CATALOG) gives the database file path with backslashes, as Access does.
@@ -172,6 +173,13 @@ static char *rewrite(const char *s)
         sprintf(r + k, " FROM %s WHERE %s%s%s%s", j + 12, on + 4, wh ? " AND (" : "", wh ? wh + 7 : "", wh ? ")" : "");
         free(o); o = r;
     }
+    /* (SELECT ...) UNION (SELECT ...): SQLite takes the members of a union without parentheses */
+    if (*(wh = (char *)skipsp(o)) == '(' && word(skipsp(wh + 1), "SELECT"))
+        for (int d = 0; *wh; wh++) {
+            if (*wh == '\'' || *wh == '"' || *wh == '[') { wh = (char *)skiplit(wh) - 1; continue; }
+            if (*wh == '(' && !d++) *wh = ' ';
+            else if (*wh == ')' && !--d) *wh = ' ';
+        }
     return aliases(o);
 }
 
