@@ -6,8 +6,10 @@ source stubs/env.sh
 dotnet build OPP.slnx -v q -nologo || exit 1
 runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
 passed=0; failed=0
+# A fresh home for the test runs: Mono's file dialogs remember their last folder in ~/.mono.
+home=$(mktemp -d)
 for dll in $(ls 00*/tests/bin/Debug/net48/*.Tests.dll); do
-  out=$(cd "$(dirname "$dll")" && timeout 900 mono "$runner" "$(basename "$dll")" -parallel none -noappdomain 2>&1)
+  out=$(cd "$(dirname "$dll")" && HOME="$home" timeout 900 mono "$runner" "$(basename "$dll")" -parallel none -noappdomain 2>&1)
   echo "$out"
   line=$(echo "$out" | grep -E "Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+" | tail -1)
   if [ -z "$line" ]; then failed=$((failed+1)); echo "$dll: no result (timed out or crashed)"; continue; fi

@@ -57,20 +57,29 @@ Public Module Okruzenje
         Return CType(forma.Controls.Find(ime, True)(0), T)
     End Function
 
-    ''' <summary>
-    ''' Clicks a button or menu item, then disposes the windows worked meanwhile (Mono's finalizer
-    ''' lays out a window's owner and fails) and throws again what failed inside them.
-    ''' </summary>
     Public Sub Klik(ByVal dugme As Object)
-        _greska = Nothing
-        dugme.PerformClick()
-        _prozori.ForEach(Sub(f) f.Dispose())
-        _prozori.Clear()
-        If _greska IsNot Nothing Then Throw New Exception("in the window", _greska)
+        Klik(Sub() dugme.PerformClick())
     End Sub
 
     ''' <summary>
-    ''' The next time a window of type T shows, radnja works it (and should close it).
+    ''' Clicks a button or menu item (or does otvori), then disposes the windows worked meanwhile
+    ''' (Mono's finalizer lays out a window's owner and fails) and throws again what failed inside;
+    ''' it may be called again from inside such a window.
+    ''' </summary>
+    Public Sub Klik(ByVal otvori As Action)
+        Dim prethodni As Integer = _prozori.Count
+        Dim spoljna As Exception = _greska
+        _greska = Nothing
+        otvori()
+        Dim greska As Exception = _greska
+        _greska = spoljna
+        _prozori.Skip(prethodni).ToList().ForEach(Sub(f) f.Dispose())
+        _prozori.RemoveRange(prethodni, _prozori.Count - prethodni)
+        If greska IsNot Nothing Then Throw New Exception("in the window", greska)
+    End Sub
+
+    ''' <summary>
+    ''' The next time a window of type T shows, radnja works it; it is closed after.
     ''' </summary>
     Public Sub KadSeOtvori(Of T As Form)(ByVal radnja As Action(Of T))
         _radnje(GetType(T)) = Sub(f) radnja(CType(f, T))
@@ -92,8 +101,8 @@ Public Module Okruzenje
                                       radnja(f)
                                   Catch ex As Exception
                                       _greska = ex
-                                      f.Close()
                                   End Try
+                                  If f.Visible Then f.Close()
                               End Sub)
             End If
         Next

@@ -27,10 +27,7 @@ Public Class ProfiliOstaloTests
     ''' button dugme is clicked; the window T it opens (if any) is worked by radnja and closed.
     ''' </summary>
     Private Shared Sub Radi(Of T As Form)(ByVal re As RE, ByVal red As String, ByVal dugme As String, Optional ByVal radnja As Action(Of T) = Nothing)
-        If radnja IsNot Nothing Then KadSeOtvori(Of T)(Sub(f)
-                                                           radnja(f)
-                                                           f.Close()
-                                                       End Sub)
+        If radnja IsNot Nothing Then KadSeOtvori(Of T)(radnja)
         Dim op As OpenPROmain2 = MainFrame.DefInstance.OpenPro
         op.SelektujTreeNode(re)
         op.DataGridView_elementi.ClearSelection()

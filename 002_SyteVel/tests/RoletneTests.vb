@@ -20,35 +20,6 @@ Public Class RoletneTests
         Izvrsi("INSERT INTO GL_PROF VALUES (" & id & ", 1, '" & ime & "', 'S" & id & "', 40, 0, 2, 1, 0, 0, 'VM-10', '', '', '', 0, 0, 0, 0, 0, 0, " & tip & ", 0, 0, '', 'F', 0, 0, 0, 0, 0, 0)")
     End Sub
 
-    ' Works window T when it shows, from its own message loop (Mono's timer does not tick inside its
-    ' own Tick, so message boxes that the work opens are answered only from there).
-    ' A failure inside is kept and thrown again by Klik.
-    Private Shared Sub Kad(Of T As Form)(ByVal radnja As Action(Of T))
-        KadSeOtvori(Of T)(Sub(f)
-                              _prozori.Add(f)
-                              f.BeginInvoke(Sub()
-                                                   Try
-                                                       radnja(f)
-                                                       If f.Visible Then Throw New Exception("left open")
-                                                   Catch ex As Exception
-                                                       _greska = ex
-                                                       f.Close()
-                                                   End Try
-                                               End Sub)
-                          End Sub)
-    End Sub
-    Private Shared _greska As Exception
-    Private Shared ReadOnly _prozori As New List(Of Form)
-
-    Private Shared Sub Klik(ByVal dugme As Button)
-        _greska = Nothing
-        dugme.PerformClick()
-        ' A window left to the finalizer takes Mono down (Form.Dispose(False) lays out its owner).
-        _prozori.ForEach(Sub(f) f.Dispose())
-        _prozori.Clear()
-        If _greska IsNot Nothing Then Throw New Exception("in the window", _greska)
-    End Sub
-
     Private Shared Function Main() As OpenPROmain2
         Return MainFrame.DefInstance.OpenPro
     End Function
@@ -57,7 +28,7 @@ Public Class RoletneTests
     Public Sub KutijaNewChangeAndEmptyName()
         Baza()
         Main().SelektujTreeNode(OpenPROmain2.RADNI_ELEMENT.RE_ROLETNA_KUTIJA)
-        Kad(Of kutije)(Sub(f)
+        KadSeOtvori(Of kutije)(Sub(f)
                            f.btn_promeni.PerformClick()
                            f.txt_naziv.Text = "Box"
                            f.txt_sifra.Text = "K1"
@@ -70,7 +41,7 @@ Public Class RoletneTests
         Assert.Equal(7L, Vrednost("SELECT ID_BOJE FROM BOJE_PROF_OJ WHERE ID_GL_PROF = 1"))
         Assert.Equal(1, Main().DataGridView_elementi.Rows.Count)
         Dim ime As String = Nothing
-        Kad(Of kutije)(Sub(f)
+        KadSeOtvori(Of kutije)(Sub(f)
                            ime = f.txt_naziv.Text
                            f.txt_naziv.Text = "Box2"
                            f.btn_promeni.PerformClick()
@@ -84,7 +55,7 @@ Public Class RoletneTests
     Public Sub VodjicaNewWithCheckedNumbersAndChange()
         Baza()
         Main().SelektujTreeNode(OpenPROmain2.RADNI_ELEMENT.RE_ROLETNA_VODJICA)
-        Kad(Of vodjice)(Sub(f)
+        KadSeOtvori(Of vodjice)(Sub(f)
                             f.txt_naziv.Text = "Guide"
                             f.txt_sifra.Text = "V1"
                             f.txt_formula.Text = "VM-20"
@@ -103,7 +74,7 @@ Public Class RoletneTests
         Assert.Equal(3, Poruke.Count)
         Assert.Equal("Guide|V1|40|5|2|VM-20|8192", Vrednost("SELECT IME_GL_PROF || '|' || SIFRA_GL_PROF || '|' || CAST(SIR_GL_PROF AS INT) || '|' || CAST(FALC AS INT) || '|' || CAST(DEB_GL_PROF AS INT) || '|' || NA || '|' || ID_TIP_PROF FROM GL_PROF").ToString())
         Assert.Equal(1L, Vrednost("SELECT COUNT(*) FROM BOJE_PROF_OJ WHERE ID_GL_PROF = 1"))
-        Kad(Of vodjice)(Sub(f)
+        KadSeOtvori(Of vodjice)(Sub(f)
                             f.opt_1.Checked = True
                             f.txt_sirina.Text = "45"
                             f.btn_promeni.PerformClick()
@@ -116,7 +87,7 @@ Public Class RoletneTests
     Public Sub LamelicaNewAndChange()
         Baza()
         Main().SelektujTreeNode(OpenPROmain2.RADNI_ELEMENT.RE_ROLETNA_LAMELICA)
-        Kad(Of lamelice)(Sub(f)
+        KadSeOtvori(Of lamelice)(Sub(f)
                              f.txt_naziv.Text = "Slat"
                              f.txt_sifra.Text = "L1"
                              f.txt_formula.Text = "SM/2"
@@ -129,7 +100,7 @@ Public Class RoletneTests
         Klik(Main().btn_novi)
         Assert.Equal(2, Poruke.Count)
         Assert.Equal("Slat|37|SM/2|32768", Vrednost("SELECT IME_GL_PROF || '|' || CAST(SIR_GL_PROF AS INT) || '|' || NA || '|' || ID_TIP_PROF FROM GL_PROF").ToString())
-        Kad(Of lamelice)(Sub(f)
+        KadSeOtvori(Of lamelice)(Sub(f)
                              f.opt_2.Checked = True
                              f.txt_naziv.Text = "Slat2"
                              f.btn_promeni.PerformClick()
@@ -142,7 +113,7 @@ Public Class RoletneTests
     Public Sub SpojnicaNewAndChange()
         Baza()
         Main().SelektujTreeNode(OpenPROmain2.RADNI_ELEMENT.RE_ROLETNA_SPOJNICA)
-        Kad(Of spojnice_roletni)(Sub(f)
+        KadSeOtvori(Of spojnice_roletni)(Sub(f)
                                      f.txt_naziv.Text = "Joint"
                                      f.txt_sifra.Text = "J1"
                                      f.txt_formula.Text = "VM+"
@@ -153,7 +124,7 @@ Public Class RoletneTests
         Klik(Main().btn_novi)
         Assert.Equal(2, Poruke.Count)
         Assert.Equal("Joint|J1|VM+2|65536", Vrednost("SELECT IME_GL_PROF || '|' || SIFRA_GL_PROF || '|' || NA || '|' || ID_TIP_PROF FROM GL_PROF").ToString())
-        Kad(Of spojnice_roletni)(Sub(f)
+        KadSeOtvori(Of spojnice_roletni)(Sub(f)
                                      f.txt_sifra.Text = "J2"
                                      f.btn_promeni.PerformClick()
                                  End Sub)
@@ -167,7 +138,7 @@ Public Class RoletneTests
              "INSERT INTO GRP_PROF_BOJE (ID_GRP_PROF, ID_BOJE) VALUES (1, 8)", "INSERT INTO SIS_GUMA (ID_GUME, NAZIV_GUME, ID_GRP_PROF) VALUES (5, 'G', 1)",
              "INSERT INTO BOJE_GUMA (ID_GUME, ID_BOJE) VALUES (5, 8)", "INSERT INTO SIS_ROLETNE (ID_SIS_ROLETNE, ID_GRP_PROF, IME_SIS_ROLETNE) VALUES (3, 1, 'R')")
         Main().SelektujTreeNode(OpenPROmain2.RADNI_ELEMENT.RE_IZVODJENJE_ROLETNI)
-        Kad(Of Izvodjenje_roletni)(Sub(f)
+        KadSeOtvori(Of Izvodjenje_roletni)(Sub(f)
                                        f.btn_unesi.PerformClick()
                                        f.txt_naziv.Text = "Brown"
                                        f.chk_sve_iste.Checked = True
@@ -179,7 +150,7 @@ Public Class RoletneTests
         Assert.Equal(2, Poruke.Count)
         Assert.Equal("Brown|1|8|8|8|8|8|8|8|8|8|8|8", Vrednost("SELECT NAZIV || '|' || ID_GRP_PROF || '|' || ID_BOJE_LAMELICE || '|' || ID_BOJE_PRVE_LAMELICE || '|' || ID_BOJE_GUME || '|' || ID_BOJE_KUTIJE_SPOLJA || '|' || ID_BOJE_KUTIJE_IZNUTRA || '|' || ID_BOJE_KUTIJE_GORE || '|' || ID_BOJE_KUTIJE_DOLE || '|' || ID_BOJE_SPOJNICE || '|' || ID_BOJE_VODJICE_KRAJEVA || '|' || ID_BOJE_VODJICE_PODELA || '|' || ID_BOJE_DRUGE_LAMELICE FROM IZVODJENJA_ROLETNE").ToString())
         Assert.Equal("1|3|3", Vrednost("SELECT ID_IZVODJENJA || '|' || ID_SISTEMA || '|' || TIP_SISTEMA FROM IZVODJENJA_SISTEMA").ToString())
-        Kad(Of Izvodjenje_roletni)(Sub(f)
+        KadSeOtvori(Of Izvodjenje_roletni)(Sub(f)
                                        f._cmb_boje_4.SelectedIndex = f._cmb_boje_4.FindStringExact("White")
                                        f.btn_unesi.PerformClick()
                                    End Sub)
@@ -192,7 +163,7 @@ Public Class RoletneTests
         Baza("INSERT INTO KLIJENTI (ID_KLIJENTA, FIRMA, IME, PREZIME) VALUES (4, 'F', 'I', 'P')", "INSERT INTO KLIJENTI (ID_KLIJENTA, FIRMA, IME, PREZIME) VALUES (5, 'G', 'J', 'Q')",
              "INSERT INTO OPREME (ID_OPREME, NAZIV_OPREME, ID_GRP_PROF) VALUES (9, 'Motor', 1)")
         Main().SelektujTreeNode(OpenPROmain2.RADNI_ELEMENT.RE_DORADA_ROLETNE)
-        Kad(Of DoradaRoletne)(Sub(f)
+        KadSeOtvori(Of DoradaRoletne)(Sub(f)
                                   f.ButtonOK.PerformClick()
                                   f.TextBox_naziv.Text = "Paint"
                                   f.TextBox_sifra.Text = "D1"
@@ -208,7 +179,7 @@ Public Class RoletneTests
         Assert.Equal(2, Poruke.Count)
         Assert.Equal("1|Paint|D1|1|SM*2|2.5|9|0", Vrednost("SELECT ID_DORADE || '|' || NAZIV || '|' || SIFRA || '|' || ID_GRP_PROF || '|' || FORMULA || '|' || CENA || '|' || ID_OPREME || '|' || PODELA FROM DORADE_ROLETNE").ToString())
         Assert.Equal(1, Main().DataGridView_elementi.Rows.Count)
-        Kad(Of CeneDoradaRoletni)(Sub(f)
+        KadSeOtvori(Of CeneDoradaRoletni)(Sub(f)
                                       f.lst_cene.Items(1).Selected = True
                                       f.TextBox_cena.Text = "x"
                                       f.button_cena.PerformClick()
@@ -216,7 +187,7 @@ Public Class RoletneTests
                                       f.button_cena.PerformClick()
                                       f.ButtonOK.PerformClick()
                                   End Sub)
-        Kad(Of DoradaRoletne)(Sub(f)
+        KadSeOtvori(Of DoradaRoletne)(Sub(f)
                                   f.Button_cene.PerformClick()
                                   f.XCheckBox_pridruzivanje_opreme.Checked = False
                                   f.CheckBox_podela.Checked = True
@@ -233,7 +204,7 @@ Public Class RoletneTests
         Baza("INSERT INTO IZVODJENJA_ROLETNE (ID_IZVODJENJA, NAZIV, ID_GRP_PROF) VALUES (2, 'I', 1)", "INSERT INTO SIS_ROLETNE (ID_SIS_ROLETNE, ID_GRP_PROF, IME_SIS_ROLETNE) VALUES (3, 1, 'R')",
              "INSERT INTO IZVODJENJA_SISTEMA VALUES (2, 3, 3)", "INSERT INTO OPREME (ID_OPREME, NAZIV_OPREME, ID_GRP_PROF, ID_VRSTE) VALUES (9, 'Motor', 1, 2)")
         Main().SelektujTreeNode(OpenPROmain2.RADNI_ELEMENT.RE_KONVERZIJA_ROLETNE)
-        Kad(Of konverzija_roletne)(Sub(f)
+        KadSeOtvori(Of konverzija_roletne)(Sub(f)
                                        f.XBtn_OK.PerformClick()
                                        f.XBt_Cancel.PerformClick()
                                    End Sub)
@@ -243,7 +214,7 @@ Public Class RoletneTests
         Odgovor = DialogResult.Yes
         ' Saved twice: the second replaces the first.
         For i As Integer = 1 To 2
-            Kad(Of konverzija_roletne)(Sub(f) f.XBtn_OK.PerformClick())
+            KadSeOtvori(Of konverzija_roletne)(Sub(f) f.XBtn_OK.PerformClick())
             Klik(Main().btn_promeni)
         Next
         Assert.Equal("1|3|2|9|9|9|10", Vrednost("SELECT GROUP_CONCAT(ID_GRP_PROF || '|' || ID_SIS_ROLETNE || '|' || ID_IZVODJENJA || '|' || ID_KURBLA || '|' || ID_MOTOR || '|' || ID_GURTNA || '|' || ID_KOMARNIK) FROM ROLETNE_ZA_KONVERZIJU").ToString())
@@ -261,7 +232,7 @@ Public Class RoletneTests
     Private Shared Sub NoviSistem()
         Main().SelektujTreeNode(OpenPROmain2.RADNI_ELEMENT.RE_KONSTRUKCIJA_ROLETNI)
         Odgovor = DialogResult.Yes
-        Kad(Of sis_roletne)(Sub(f)
+        KadSeOtvori(Of sis_roletne)(Sub(f)
                                 f.btn_promeni.PerformClick()
                                 f.txt_naziv.Text = "Roll"
                                 f.txt_kut_visina.Text = "200"
@@ -283,7 +254,7 @@ Public Class RoletneTests
         Assert.Equal(2, Poruke.Count)
         Assert.Equal("1|1|Roll|17|18|11|11|11|11|19|12|14|13|15|16", Vrednost("SELECT ID_SIS_ROLETNE || '|' || ID_GRP_PROF || '|' || IME_SIS_ROLETNE || '|' || ID_VIRT_KUTIJE || '|' || ID_VIRT_PODELE || '|' || ID_KUT_GO || '|' || ID_KUT_DO || '|' || ID_KUT_LE || '|' || ID_KUT_DE || '|' || ID_VIRT_OKLAGIJE || '|' || ID_SPOJNICE || '|' || ID_LAMELICE || '|' || ID_PRVE_LAMELICE || '|' || ID_VODJICE_KRAJEVA || '|' || ID_VODJICE_STUBA FROM SIS_ROLETNE").ToString())
         Assert.Equal("V_KUTIJA,V_PODELA,V_OKLAGIJA", Vrednost("SELECT GROUP_CONCAT(SIFRA_GL_PROF) FROM (SELECT SIFRA_GL_PROF FROM GL_PROF WHERE ID_GL_PROF > 16 ORDER BY ID_GL_PROF)").ToString())
-        Kad(Of prid_dod_prof_rol)(Sub(f)
+        KadSeOtvori(Of prid_dod_prof_rol)(Sub(f)
                                       f.cmb_namena.SelectedIndex = 3
                                       f.lstDostupni.SelectedIndex = 0
                                       f.txtFormula.Text = "VM/"
@@ -298,7 +269,7 @@ Public Class RoletneTests
                                       f.btnDesno.PerformClick()
                                       f.btnZavrsi.PerformClick()
                                   End Sub)
-        Kad(Of sis_roletne)(Sub(f)
+        KadSeOtvori(Of sis_roletne)(Sub(f)
                                 Pozovi(f, "sis_roletne_KeyPress", f, New KeyPressEventArgs(ChrW(11)))
                                 f.txt_naziv.Text = "Roll2"
                                 f.btn_promeni.PerformClick()
@@ -306,7 +277,7 @@ Public Class RoletneTests
         Klik(Main().btn_promeni)
         Assert.Equal("Roll2", Vrednost("SELECT IME_SIS_ROLETNE FROM SIS_ROLETNE"))
         ' A new system may start as a copy of an existing one.
-        Kad(Of sis_roletne)(Sub(f)
+        KadSeOtvori(Of sis_roletne)(Sub(f)
                                 f.lst_konstrukcije.SelectedIndex = 0
                                 f.btn_kopiraj.PerformClick()
                                 f.txt_naziv.Text = "Roll3"
@@ -329,7 +300,7 @@ Public Class RoletneTests
         Izvrsi("INSERT INTO OPREMA_DOD_EL VALUES (40, 15, 0, 2, 'SM')")
         Izvrsi("INSERT INTO SIS_DOD VALUES (1, 4, 40, 1)")
         Poruke.Clear()
-        Kad(Of kopiranje_roletni)(Sub(f)
+        KadSeOtvori(Of kopiranje_roletni)(Sub(f)
                                       f.txt_naziv_nove.Text = ""
                                       f.btn_kopiranje.PerformClick()
                                       f.txt_naziv_nove.Text = "Roll"
@@ -352,7 +323,7 @@ Public Class RoletneTests
         Baza("INSERT INTO SIS_ROLETNE (ID_SIS_ROLETNE, ID_GRP_PROF, IME_SIS_ROLETNE) VALUES (3, 1, 'R')", "INSERT INTO RASTER_ROLETNE VALUES (6, 1, 3, 'Raster', '')",
              "INSERT INTO RASTER_ROLETNE_DETALJ VALUES (1, 6, 1000, 1500, 10, 'A')", "INSERT INTO RASTER_ROLETNE_DETALJ VALUES (2, 6, 2000, 1500, 20, 'B')")
         Main().SelektujTreeNode(OpenPROmain2.RADNI_ELEMENT.RE_RASTER_CENA_ROL)
-        Kad(Of RasteriRoletniDetalj)(Sub(f)
+        KadSeOtvori(Of RasteriRoletniDetalj)(Sub(f)
                                          Upisi(f._grid_cene, 1, 2, "25.5")
                                          f.RadioButton_sifre.Checked = True
                                          Upisi(f._grid_sifre, 1, 1, "A'1")

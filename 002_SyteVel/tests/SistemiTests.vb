@@ -3,7 +3,6 @@
 ''' profiles, converting systems, machining and its grouping.
 ''' </summary>
 Public Class SistemiTests
-    Private Shared _greska As Exception
     Private Const Serija As String = "INSERT INTO GRP_PROF VALUES (1, 'S1')"
 
     Private Shared Sub Klikni(ByVal f As Form, ByVal dugme As String)
@@ -11,30 +10,13 @@ Public Class SistemiTests
         b.GetType().GetMethod("PerformClick").Invoke(b, Nothing)
     End Sub
 
-    ''' <summary>
-    ''' The next window T is worked after its ShowDialog has settled (a message box opened from
-    ''' inside the timer's tick would never be answered), then closed.
-    ''' </summary>
-    Private Shared Sub Radi(Of T As Form)(ByVal radnja As Action(Of T))
-        KadSeOtvori(Of T)(Sub(f) f.BeginInvoke(New MethodInvoker(Sub()
-                                                                      Try
-                                                                          radnja(f)
-                                                                      Catch ex As Exception
-                                                                          _greska = If(TypeOf ex Is Reflection.TargetInvocationException, ex.InnerException, ex)
-                                                                      End Try
-                                                                      f.Close()
-                                                                  End Sub)))
-    End Sub
-
     Private Shared Sub Baza(ParamArray naredbe() As String)
         NovaBaza({"INSERT INTO MESSAGES_DB (ID_MESSAGE, ENGLISH) VALUES (256, 'M256'), (590, 'M590'), (598, 'M598'), (745, 'M745'), (843, 'M843'), (886, 'M886'), (1212, 'M1212')"}.Concat(naredbe).ToArray())
     End Sub
 
     Private Shared Sub Otvori(ByVal re As OpenPROmain2.RADNI_ELEMENT, ByVal dugme As String)
-        _greska = Nothing
         MainFrame.DefInstance.OpenPro.SelektujTreeNode(re)
-        Klikni(MainFrame.DefInstance.OpenPro, dugme)
-        If _greska IsNot Nothing Then Throw New Exception("in the screen", _greska)
+        Klik(Kontrola(Of Control)(MainFrame.DefInstance.OpenPro, dugme))
     End Sub
 
     Private Shared Sub Tekst(ByVal f As Form, ByVal ime As String, ByVal vrednost As String)
@@ -49,7 +31,7 @@ Public Class SistemiTests
     <Fact>
     Public Sub MachiningNewChangeAndDelete()
         Baza("INSERT INTO OBRADE VALUES (3, 'Glodanje', 'G1', 0)", "INSERT INTO OBRADE VALUES (5, 'Secenje', 'S', 0)")
-        Radi(Of obrade)(Sub(f)
+        KadSeOtvori(Of obrade)(Sub(f)
                             Odgovor = DialogResult.Yes
                             Assert.Equal("Glodanje - G1", Kontrola(Of ListBox)(f, "lst_obrade").SelectedItem.ToString())
                             Tekst(f, "txt_naziv_obrade", "Glodanje 2")
@@ -68,7 +50,7 @@ Public Class SistemiTests
     <Fact>
     Public Sub MachiningNeedsANameAndAnAnswerYes()
         Baza()
-        Radi(Of obrade)(Sub(f)
+        KadSeOtvori(Of obrade)(Sub(f)
                             Klikni(f, "btn_nova_obrada")
                             Odgovor = DialogResult.No
                             Tekst(f, "txt_naziv_obrade", "Busenje")
@@ -82,7 +64,7 @@ Public Class SistemiTests
     <Fact>
     Public Sub MachiningFormulasAreSavedOnlyWhenTheCheckAcceptsThem()
         Baza("INSERT INTO OBRADE VALUES (3, 'Glodanje', 'G1', 0)", "INSERT INTO FORMULE_OBRADA VALUES (3, 1, 'VM/2')", "INSERT INTO FORMULE_OBRADA VALUES (3, 2, 'SM/2')")
-        Radi(Of obrade)(Sub(f)
+        KadSeOtvori(Of obrade)(Sub(f)
                             Odgovor = DialogResult.Yes
                             Tekst(f, "rch_formula", "(VM - 25")
                             Klikni(f, "btn_nova_formula")
@@ -104,7 +86,7 @@ Public Class SistemiTests
     Public Sub MachiningGroupsNewChangeDefaultAssignAndDelete()
         Baza("INSERT INTO OBRADE VALUES (3, 'Glodanje', 'G1', 0)", "INSERT INTO FORMULE_OBRADA VALUES (3, 1, 'VM/2')", "INSERT INTO FORMULE_OBRADA VALUES (3, 2, 'SM/2')",
              "INSERT INTO NEZ_OBRADE VALUES (7, 'Stara', 0)")
-        Radi(Of grupisanje_obrada)(Sub(f)
+        KadSeOtvori(Of grupisanje_obrada)(Sub(f)
                                        Odgovor = DialogResult.Yes
                                        Tekst(f, "txt_naziv", "")
                                        Klikni(f, "btn_nova_grp_obrada")
@@ -124,7 +106,7 @@ Public Class SistemiTests
                                        Izaberi(f, "lst_grp_obrade", 0)
                                        Klikni(f, "btn_brisanje_grp_obrade")
                                    End Sub)
-        Radi(Of obrade)(Sub(f) Klikni(f, "btn_grupisanje_obrada"))
+        KadSeOtvori(Of obrade)(Sub(f) Klikni(f, "btn_grupisanje_obrada"))
         Otvori(OpenPROmain2.RADNI_ELEMENT.RE_OBRADA, "btn_novi")
         Assert.Equal("8 Okovi 2 1", Vrednost("SELECT GROUP_CONCAT(ID_NEZ_OBR || ' ' || NAZIV || ' ' || ""DEFAULT"") FROM NEZ_OBRADE"))
         Assert.Equal("8 3 1", Vrednost("SELECT GROUP_CONCAT(ID_NEZ_OBR || ' ' || ID_OBRADE || ' ' || ID_FORMULE) FROM ZAV_NEZ_OBRADE"))
@@ -136,7 +118,7 @@ Public Class SistemiTests
         Baza(Serija, "INSERT INTO USER_DEFINED_GRUPE VALUES (1, 'A')", "INSERT INTO USER_DEFINED_GRUPE VALUES (2, 'B')",
              "INSERT INTO GL_PROF (ID_GL_PROF, ID_GRP_PROF, IME_GL_PROF, SIFRA_GL_PROF, ID_TIP_PROF) VALUES (10, 1, 'Ram', 'R1', 1)", "INSERT INTO UD_GL_PROF VALUES (1, 10)",
              "INSERT INTO DOD_PROF (ID_DOD_PROF, ID_GRP_PROF, NAZIV_DOD_PROF, SIFRA_DOD_PROF, NAMENA) VALUES (20, 1, 'Lajsna', 'L', 0)", "INSERT INTO UD_DOD_PROF VALUES (1, 20)", "INSERT INTO UD_DOD_PROF VALUES (2, 20)")
-        Radi(Of PridruzivanjeKriterijumaGrupisanja)(Sub(f)
+        KadSeOtvori(Of PridruzivanjeKriterijumaGrupisanja)(Sub(f)
                                                         Odgovor = DialogResult.Yes
                                                         Dim profili As ListView = Kontrola(Of ListView)(f, "ListView_profili")
                                                         Dim kriterijumi As ListBox = Kontrola(Of ListBox)(f, "ListBox_krit_grp")
@@ -160,7 +142,7 @@ Public Class SistemiTests
     Public Sub NewGlazingBeadSystemNeedsEveryCorner()
         Baza(Serija,
              "INSERT INTO KITLAJSNA (ID_KITLAJSNE, NAZIV_KITLAJSNE, ID_GRP_PROF) VALUES (5, 'K5', 1)", "INSERT INTO KITLAJSNA (ID_KITLAJSNE, NAZIV_KITLAJSNE, ID_GRP_PROF) VALUES (6, 'K6', 1)")
-        Radi(Of Sistemi_kitlajsni)(Sub(f)
+        KadSeOtvori(Of Sistemi_kitlajsni)(Sub(f)
                                        Tekst(f, "txt_naziv", "Sis")
                                        For Each k As String In {"cmb_gore", "cmb_dole", "cmb_levo"}
                                            Izaberi(f, k, 0)
@@ -186,7 +168,7 @@ Public Class SistemiTests
     Public Sub GlazingBeadSystemIsChanged()
         Baza(Serija, "INSERT INTO KITLAJSNA (ID_KITLAJSNE, NAZIV_KITLAJSNE, ID_GRP_PROF) VALUES (5, 'K5', 1)", "INSERT INTO KITLAJSNA (ID_KITLAJSNE, NAZIV_KITLAJSNE, ID_GRP_PROF) VALUES (6, 'K6', 1)",
              "INSERT INTO SIS_KITLAJSNA VALUES (4, 1, 'Sis', 5, 5, 5, 6, 1, 0, 3, 2, 0, 1, 2, 3)")
-        Radi(Of Sistemi_kitlajsni)(Sub(f)
+        KadSeOtvori(Of Sistemi_kitlajsni)(Sub(f)
                                        Assert.Equal("K6", Kontrola(Of ComboBox)(f, "cmb_desno").Text)
                                        Assert.Equal(4, Kontrola(Of ComboBox)(f, "de_do").SelectedIndex)
                                        Tekst(f, "txt_naziv", "Sis 2")
@@ -201,7 +183,7 @@ Public Class SistemiTests
     Public Sub SystemEquipmentIsAssignedMadeDefaultAndRemoved()
         Baza(Profili.Concat({Ram, "INSERT INTO OPREME (ID_OPREME, NAZIV_OPREME, ID_GRP_PROF) VALUES (30, 'Okapnica', 1)", "INSERT INTO OPREME (ID_OPREME, NAZIV_OPREME, ID_GRP_PROF) VALUES (31, 'Podprozorska', 1)",
              "INSERT INTO OPREME (ID_OPREME, NAZIV_OPREME, ID_GRP_PROF) VALUES (32, 'Tuđa', 2)"}).ToArray())
-        Radi(Of sis_opreme)(Sub(f)
+        KadSeOtvori(Of sis_opreme)(Sub(f)
                                 Dim dostupne As ListBox = Kontrola(Of ListBox)(f, "lstDostupne")
                                 Assert.Equal(2, dostupne.Items.Count)
                                 dostupne.SelectedIndex = 0
@@ -214,7 +196,7 @@ Public Class SistemiTests
                                 Izaberi(f, "lstPridruzene", 0)
                                 Klikni(f, "btn_izbaci")
                             End Sub)
-        Radi(Of Sistemi_ram)(Sub(f) Klikni(f, "btn_dod_prof"))
+        KadSeOtvori(Of Sistemi_ram)(Sub(f) Klikni(f, "btn_dod_prof"))
         Otvori(OpenPROmain2.RADNI_ELEMENT.RE_KONSTRUKCIJA_RAM, "btn_promeni")
         Assert.Equal("4 0 31 1", Vrednost("SELECT GROUP_CONCAT(ID_SISTEMA || ' ' || TIP_SISTEMA || ' ' || ID_OPREME || ' ' || ""DEFAULT"") FROM SIS_DOD"))
     End Sub
@@ -231,7 +213,7 @@ Public Class SistemiTests
     <Fact>
     Public Sub NewFrameSystemFillsCornersAndProfilesAndNeedsAName()
         Baza(Profili)
-        Radi(Of Sistemi_ram)(Sub(f)
+        KadSeOtvori(Of Sistemi_ram)(Sub(f)
                                  Izaberi(f, "cmb_gore", 1)
                                  Assert.Equal("RB - Ram B", Kontrola(Of ComboBox)(f, "cmb_desno").Text)
                                  Izaberi(f, "cmb_stub", 0)
@@ -256,7 +238,7 @@ Public Class SistemiTests
     Public Sub FrameSystemIsChangedFromACopyOfAnother()
         Baza(Profili.Concat({Ram, "INSERT INTO SIS_RAM VALUES (5, 1, 'Zadnji', 11, 11, 11, 11, 12, 12, 1, 1, 1, 1, 2, 2, 2, 2, 3, 3, 3, 3)",
                              "INSERT INTO RAMOVI_STAKLA VALUES (4, 7)", "INSERT INTO IZVODJENJA_SISTEMA VALUES (3, 5, 0)"}).ToArray())
-        Radi(Of Sistemi_ram)(Sub(f)
+        KadSeOtvori(Of Sistemi_ram)(Sub(f)
                                  Assert.Equal("RA - Ram A", Kontrola(Of ComboBox)(f, "cmb_gore").Text)
                                  Assert.True(Kontrola(Of ListBox)(f, "lst_stakla").GetSelected(0))
                                  Dim sistemi As ListView = Kontrola(Of ListView)(f, "lst_sis")
@@ -276,7 +258,7 @@ Public Class SistemiTests
     <Fact>
     Public Sub NewSashSystemNeedsAGlassAndEveryField()
         Baza(Profili)
-        Radi(Of Sistemi_kr)(Sub(f)
+        KadSeOtvori(Of Sistemi_kr)(Sub(f)
                                 Tekst(f, "txt_naziv", "Krilo")
                                 Izaberi(f, "cmb_gore", 0)
                                 Assert.Equal("KR - Krilo", Kontrola(Of ComboBox)(f, "cmb_ob2").Text)
@@ -304,7 +286,7 @@ Public Class SistemiTests
         Baza(Profili.Concat({"INSERT INTO SIS_KRILO VALUES (4, 1, 'Krilo', 13, 13, 13, 13, 13, 13, 14, 0, 0, 0, 0, 0, 0, 0, 0, 2, 2, 0)",
                              "INSERT INTO SIS_KRILO VALUES (5, 1, 'Zadnje', 13, 13, 13, 13, 13, 13, 14, 1, 1, 1, 1, 2, 2, 2, 2, 3, 3, 7)",
                              "INSERT INTO KRILA_STAKLA VALUES (5, 7)"}).ToArray())
-        Radi(Of Sistemi_kr)(Sub(f)
+        KadSeOtvori(Of Sistemi_kr)(Sub(f)
                                 Assert.False(Kontrola(Of ListBox)(f, "lst_stakla").GetSelected(0))
                                 Kontrola(Of ListView)(f, "lst_sis").Items.Cast(Of ListViewItem).First(Function(i) i.Text = "Zadnje").Selected = True
                                 Klikni(f, "btnKopiraj")
@@ -327,7 +309,7 @@ Public Class SistemiTests
                              "INSERT INTO GL_PROF (ID_GL_PROF, ID_GRP_PROF, IME_GL_PROF, SIFRA_GL_PROF, ID_TIP_PROF) VALUES (15, 1, 'Spojnica', 'SP', 16), (16, 1, 'Adapter', 'AD', 32), (17, 1, 'Produzetak', 'PR', 64)",
                              "INSERT INTO SIS_SPR (ID_GL_PROF, DELI_STAKLO, ID_GRP_PROF) VALUES (12, 1, 1), (14, 0, 1)",
                              "INSERT INTO SISTEMI_ZA_KONVERZIJU VALUES (1, 3, 4, 4, 7, 4, 4, 16, 16, 17, 15, 12, 14, 0)"}).ToArray())
-        Radi(Of konverzija_sistema)(Sub(f)
+        KadSeOtvori(Of konverzija_sistema)(Sub(f)
                                         Odgovor = DialogResult.Yes
                                         Assert.Equal("ST - Stub", Kontrola(Of ComboBox)(f, "ComboBox_precka_krila").Text)
                                         Klikni(f, "XBtn_OK")
@@ -344,7 +326,7 @@ Public Class SistemiTests
     <Fact>
     Public Sub NewEquipmentNeedsANameAndTakesElementsWhoseFormulaPasses()
         Baza(Profili.Concat({"INSERT INTO VRSTA_OPREME VALUES (0, 'V')"}).ToArray())
-        Radi(Of prid_dod_prof_sis)(Sub(f)
+        KadSeOtvori(Of prid_dod_prof_sis)(Sub(f)
                                        Klikni(f, "btn_nova")
                                        Tekst(f, "txt_naziv", "Okapnica")
                                        Klikni(f, "btn_nova")
@@ -364,7 +346,7 @@ Public Class SistemiTests
     Public Sub EquipmentIsCopiedItsFormulasChangedAndRemovedAndRenamed()
         Baza(Profili.Concat({"INSERT INTO VRSTA_OPREME VALUES (0, 'V'), (1, 'W')", "INSERT INTO OPREME VALUES (30, 'Okapnica', 1, 0, 0, 1), (31, 'Zadnja', 1, 0, 0, 1)",
                              "INSERT INTO OPREMA_DOD_EL VALUES (30, 10, 0, 1, 'VM'), (31, 12, 0, 1, 'VM/2')"}).ToArray())
-        Radi(Of prid_dod_prof_sis)(Sub(f)
+        KadSeOtvori(Of prid_dod_prof_sis)(Sub(f)
                                        Izaberi(f, "lstProfili", 0)
                                        Klikni(f, "btnKopiraj")
                                        Izaberi(f, "lstDostupni", 1)
@@ -396,7 +378,7 @@ Public Class SistemiTests
     <Fact>
     Public Sub NewGlassSystemNeedsNumbersForTheOverlaps()
         Baza(Staklo)
-        Radi(Of sis_staklo)(Sub(f)
+        KadSeOtvori(Of sis_staklo)(Sub(f)
                                 Tekst(f, "txt_naziv", "Staklo 'A'")
                                 Izaberi(f, "cmb_staklo", 0)
                                 Izaberi(f, "cmb_kitlajsna", 1)
@@ -416,7 +398,7 @@ Public Class SistemiTests
     <Fact>
     Public Sub GlassSystemIsChanged()
         Baza(Staklo.Concat({"INSERT INTO SIS_STAKLO VALUES (6, 'Staklo', 2, 1, 4, 8, 2, 8, 1.5, 0, 0, 0, 0, 0, 0)"}).ToArray())
-        Radi(Of sis_staklo)(Sub(f)
+        KadSeOtvori(Of sis_staklo)(Sub(f)
                                 Assert.Equal("Sis", Kontrola(Of ComboBox)(f, "cmb_kitlajsna").Text)
                                 Tekst(f, "txt_naziv", "Staklo 2")
                                 Izaberi(f, "cmb_kitlajsna", 0)
