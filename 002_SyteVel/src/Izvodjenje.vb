@@ -38,33 +38,6 @@ Friend Class Izvodjenje
         stanje = IIf(id_izvodjenja = -1, StanjeKontrole.sk_novo, StanjeKontrole.sk_promena)
     End Sub
 
-    ''' <summary>
-    ''' Fills a combo with the rows of a query that names its columns ID and NAZIV.
-    ''' </summary>
-    Private Sub PopuniKombo(ByVal cmb As ComboBox, ByVal upit As String)
-        cmb.Items.Clear()
-        izvodjenjaSet.Open(upit, MainFrame.DefInstance.conn)
-        With izvodjenjaSet
-            If Not .BOF And Not .EOF Then
-                .MoveFirst()
-                Do Until .EOF
-                    cmb.Items.Add(New UredjeniPar(.Fields("NAZIV").Value.ToString, Integer.Parse(.Fields("ID").Value.ToString)))
-                    .MoveNext()
-                Loop
-            End If
-        End With
-        izvodjenjaSet.Close()
-    End Sub
-
-    Private Sub IzaberiUKombu(ByVal cmb As ComboBox, ByVal id As Integer)
-        For Each par As UredjeniPar In cmb.Items
-            If par.Drugi = id Then
-                cmb.SelectedItem = par
-                Exit For
-            End If
-        Next
-    End Sub
-
     Private Sub Izvodjenje_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If Not loadForm Then Return
         ApplyLocalization(stanje)

@@ -115,6 +115,31 @@ Module deklaracije
     End Enum
 #End Region
 
+#Region "Popunjavanje kombo lista"
+    ''' <summary>
+    ''' Fills a combo with the rows of a query that names its columns ID and NAZIV.
+    ''' </summary>
+    Public Sub PopuniKombo(ByVal cmb As ComboBox, ByVal upit As String)
+        Dim rs As New RecordSet
+        cmb.Items.Clear()
+        rs.Open(upit, MainFrame.DefInstance.conn)
+        Do Until rs.EOF
+            cmb.Items.Add(New UredjeniPar(rs.Fields("NAZIV").Value.ToString, Integer.Parse(rs.Fields("ID").Value.ToString)))
+            rs.MoveNext()
+        Loop
+        rs.Close()
+    End Sub
+
+    Public Sub IzaberiUKombu(ByVal cmb As ComboBox, ByVal id As Integer)
+        For Each par As UredjeniPar In cmb.Items
+            If par.Drugi = id Then
+                cmb.SelectedItem = par
+                Exit For
+            End If
+        Next
+    End Sub
+#End Region
+
 #Region "Deklaracije funkcija popunjavanja lokalizacija"
     Public Sub NapraviLockFajl(ByRef akcija As Short, ByRef tekst As String)
         Dim ukupanNaziv As String
