@@ -1,4 +1,4 @@
-''' <summary>
+﻿''' <summary>
 ''' The roller shutter screens, opened from the main dialog's tree and buttons.
 ''' </summary>
 Public Class RoletneTests
@@ -331,6 +331,21 @@ Public Class RoletneTests
                                      End Sub)
         Klik(Main().btn_promeni)
         Assert.Equal("1000:10.0:A'1,2000:25.5:B", Vrednost("SELECT GROUP_CONCAT(CAST(SIRINA AS INT) || ':' || CENA || ':' || SIFRA) FROM (SELECT * FROM RASTER_ROLETNE_DETALJ ORDER BY SIRINA)").ToString())
+    End Sub
+
+    ' RasteriRoletni has no opener in 002 (its menu item selects the tree node above); shown as an
+    ' opener would, it lists the series' rasters by name and deletes the selected one.
+    <Fact>
+    Public Sub RasterScreenListsTheSeriesRastersAndDeletesOne()
+        Baza("INSERT INTO RASTER_ROLETNE VALUES (6, 1, 3, 'Raster', '')", "INSERT INTO RASTER_ROLETNE VALUES (7, 1, 3, 'Drugi', '')",
+             "INSERT INTO RASTER_ROLETNE VALUES (8, 2, 3, 'Tudji', '')")
+        Odgovor = DialogResult.Yes
+        KadSeOtvori(Of RasteriRoletni)(Sub(f)
+                                           Assert.Equal(2, f.ListBox_rasteri.Items.Count)
+                                           f.Button_obrisi.PerformClick()
+                                       End Sub)
+        Klik(Sub() Call New RasteriRoletni(1).ShowDialog())
+        Assert.Equal("6,8", Vrednost("SELECT GROUP_CONCAT(ID_RASTERA) FROM (SELECT ID_RASTERA FROM RASTER_ROLETNE ORDER BY ID_RASTERA)").ToString())
     End Sub
 
     ' Types into a cell of a grid as a user does: the cell's editor opens, takes the text, and
