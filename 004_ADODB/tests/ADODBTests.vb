@@ -83,6 +83,27 @@ Public Class ADODBTests
         Assert.False(Query("SELECT ID FROM T").BOF)
     End Sub
 
+    ' OdbcConnection reads the path into a 100-byte buffer first: 49 characters overran it in the
+    ' shim, and Mono aborted at a later allocation; a longer path must come whole on the second read.
+    <Fact>
+    Public Sub DatabasePathIsWholeForLongPaths()
+        For Each length As Integer In {49, 230}
+            Dim dbPath = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N")).PadRight(length - 7, "x"c) & ".sqlite"
+            Environment.SetEnvironmentVariable("OPP_DB", dbPath)
+            Dim c As New ADODB.Connection
+            c.Open("DSN=OPP;")
+            Try
+                For i As Integer = 1 To 5
+                    Assert.Equal(dbPath.Replace("/", "\"), c.DatabasePath)
+                    GC.Collect()
+                Next
+            Finally
+                c.Close()
+                File.Delete(dbPath)
+            End Try
+        Next
+    End Sub
+
     <Fact>
     Public Sub FailingStatementIsLoggedToErrLog()
         File.Delete("ErrLog.dat")

@@ -239,11 +239,13 @@ SQLRETURN SQLGetConnectAttr(SQLHDBC dbc, SQLINTEGER attr, SQLPOINTER val, SQLINT
     static SQLRETURN (*info)();
     if (attr != SQL_ATTR_CURRENT_CATALOG) return next(dbc, attr, val, max, len);
     if (!info) info = (SQLRETURN (*)())dlsym(RTLD_NEXT, "SQLGetInfo");
+    char path[4096] = ""; /* the driver leaves a name that fills its buffer unterminated: read into ours, copy what fits */
     SQLSMALLINT n = 0;
-    SQLRETURN r = info(dbc, (SQLUSMALLINT)SQL_DATABASE_NAME, val, (SQLSMALLINT)max, &n);
-    for (char *p = val; p && *p; p++) if (*p == '/') *p = '\\';
+    SQLRETURN r = info(dbc, (SQLUSMALLINT)SQL_DATABASE_NAME, path, (SQLSMALLINT)sizeof path - 1, &n);
+    for (char *p = path; *p; p++) if (*p == '/') *p = '\\';
+    if (val) snprintf(val, max, "%s", path);
     if (len) *len = n;
-    return r;
+    return SQL_SUCCEEDED(r) && n >= max ? SQL_SUCCESS_WITH_INFO : r;
 }
 /* SQLite names a column taken through a parenthesised join NAME:1; Access names it NAME. */
 static void plainname(SQLRETURN r, SQLPOINTER name, SQLSMALLINT *len)
