@@ -3,8 +3,9 @@ Imports System.Reflection
 ''' <summary>
 ''' Where every test of 002 starts: a fresh database file made from the schema, opened as the
 ''' program's connection on DSN OPP, and what MainFrame_Load sets up after the licence check (which
-''' refuses here and is never passed). Windows that a job opens modally are worked by the actions
-''' given to KadSeOtvori, and message boxes are answered with Odgovor, their texts kept in Poruke.
+''' refuses here and is never passed); a message box in that start fails the test. Windows that a
+''' job opens modally are worked by the actions given to KadSeOtvori, and message boxes are answered
+''' with Odgovor, their texts kept in Poruke.
 ''' </summary>
 Public Module Okruzenje
     Public Poruke As New List(Of String)
@@ -22,22 +23,36 @@ Public Module Okruzenje
         For Each naredba As String In naredbe
             Izvrsi(naredba)
         Next
-        ' The history file is opened by the program's own code: VB's file numbers belong to the
-        ' assembly that opens the file.
-        If FileHandle = 0 Then Pozovi(New Istorija(), "btn_zatvori_Click", Nothing, Nothing)
-        jezik = Vrednost("SELECT ROW_NAME FROM LANGUAGUES WHERE ACTIVE = 1").ToString()
-        nema_poruke = Vrednost("SELECT " & jezik & " FROM MESSAGES_DB WHERE ID_MESSAGE = 0").ToString()
-        mf.poruke.Clear()
-        Pozovi(mf, "PopuniPoruke")
-        sifre_profila.Clear()
-        imena_profila.Clear()
-        PopuniKolekcijeProfila()
-        mf.OpenPro = New OpenPROmain2(True)
-        mf.OpenPro.Show()
         Poruke.Clear()
         _radnje.Clear()
         Odgovor = DialogResult.OK
         _tajmer.Start()
+        ' What Load runs after the check, in its order, except the menu captions it sets (Prevedi of
+        ' each item's id) and the import of a file given as the only argument (the runner has more).
+        ' The history file is opened by the program's own code: VB's file numbers belong to the
+        ' assembly that opens the file.
+        If FileHandle = 0 Then Pozovi(New Istorija(), "btn_zatvori_Click", Nothing, Nothing)
+        nestoJePromenjeno = False
+        jezik = Vrednost("SELECT ROW_NAME FROM LANGUAGUES WHERE ACTIVE = 1").ToString()
+        MainFrame.isChinese = CInt(Vrednost("SELECT ID_LANGUAGUE FROM LANGUAGUES WHERE ACTIVE = 1")) = 10
+        nema_poruke = Vrednost("SELECT " & jezik & " FROM MESSAGES_DB WHERE ID_MESSAGE = 0").ToString()
+        mf.poruke.Clear()
+        Pozovi(mf, "PopuniPoruke")
+        mf.currentSystemCulture = Threading.Thread.CurrentThread.CurrentCulture
+        sifre_profila.Clear()
+        imena_profila.Clear()
+        PopuniKolekcijeProfila()
+        ' Under Mono this gives False (no shell32.dll, no registry access control), on which Load
+        ' shows "Unable to associate file extensions!"; that box is left out too.
+        Pozovi(mf, "CreateFileAssociation", ".op3", "OPPDBDoc", "OpenPRO import file", Application.ExecutablePath)
+        Pozovi(mf, "InicijalizacijaKorisnika")
+        If mf.OpenPro IsNot Nothing Then mf.OpenPro.Dispose()
+        mf.OpenPro = New OpenPROmain2(True)
+        Pozovi(mf, "ProveriPridruzivanjeSirovina")
+        mf.OpenPro.Show()
+        Pozovi(mf, "DefinisiVerzije")
+        ' A start shows no message box.
+        Assert.Empty(Poruke)
     End Sub
 
     Public Sub Izvrsi(ByVal naredba As String)

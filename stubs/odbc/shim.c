@@ -2,7 +2,7 @@
  * Debian's SQLite ODBC driver (libsqlite3odbc.so, linked in; the calls not defined here resolve to it)
  * and changes only this:
  * - SQLExecDirect/SQLPrepare rewrite the Access SQL that SQLite refuses or reads otherwise (outside
- *   '...', "..." and [...]): DELETE * FROM / DELETE T.* FROM -> DELETE FROM (DELETE T.* FROM joins WHERE w ->
+ *   '...', "..." and [...]): DELETE * FROM / DELETE T.* FROM -> DELETE FROM (DELETE T.*[, items] FROM joins WHERE w ->
  *   DELETE FROM T WHERE rowid IN (SELECT T.rowid FROM joins WHERE w)); & (and + next to a
  *   '...' literal) -> ||; a select item naming an earlier item's alias -> that item's (expression);
  *   a number run into a keyword (5AND) -> 5 AND;
@@ -90,9 +90,9 @@ static char *aliases(char *o)
 static char *rewrite(const char *s)
 {
     const char *a = skipsp(s), *b, *f;
-    if (word(a, "DELETE")) { /* DELETE T.* FROM joins WHERE w: SQLite deletes from one table, so T's rows are picked by rowid */
+    if (word(a, "DELETE")) { /* DELETE T.*[, items] FROM joins WHERE w: SQLite deletes from one table, so T's rows are picked by rowid */
         for (b = a = skipsp(a + 6); isalnum((unsigned char)*b) || *b == '_'; b++) ;
-        if (b > a && b[0] == '.' && b[1] == '*' && word(f = skipsp(b + 2), "FROM") && strcasestr(f, " JOIN ")) {
+        if (b > a && b[0] == '.' && b[1] == '*' && (*(f = skipsp(b + 2)) != ',' || (f = strcasestr(f, " FROM "))) && word(f = skipsp(f), "FROM") && strcasestr(f, " JOIN ")) {
             char *t = malloc(strlen(s) + 2 * (b - a) + 64), *r;
             sprintf(t, "DELETE FROM %.*s WHERE rowid IN (SELECT %.*s.rowid %s)", (int)(b - a), a, (int)(b - a), a, f);
             r = rewrite(t); free(t); return r;
