@@ -3,7 +3,8 @@
 -- INTEGER because the code reads them with Integer.Parse/CInt and compares them with 0 and 1.
 -- Column order matters: the code inserts into many tables by position (INSERT INTO T VALUES ...).
 -- The only rows are those the start needs: the active language, whose ROW_NAME names a column of
--- MESSAGES_DB, and message 0, the text for a message that has none.
+-- MESSAGES_DB, message 0, the text for a message that has none, and the profile types that the
+-- code looks up by name (VratiTipProfilaLong).
 CREATE TABLE ARTIKLI_BOJE_SIFRE (ID_GRP_PROF INTEGER, ID_ARTIKLA INTEGER, ID_BOJE INTEGER, ID_TIP_ARTIKLA INTEGER, SIFRA VARCHAR(255));
 CREATE TABLE BOJE (ID_BOJE INTEGER, IME_BOJE VARCHAR(255), PARAM_BOJE INTEGER);
 CREATE TABLE BOJE_DOD_PROF (ID_DOD_PROF INTEGER, ID_BOJE INTEGER, CENA DOUBLE, ID_SPEC_BOJE INTEGER);
@@ -94,3 +95,7 @@ CREATE TABLE ZAV_NEZ_DEL (ID_GRP_OK INTEGER, ID_NEZ_DELA INTEGER, ID_ZAV_DELA IN
 CREATE TABLE ZAV_NEZ_OBRADE (ID_NEZ_OBR INTEGER, ID_OBRADE INTEGER, ID_FORMULE INTEGER);
 INSERT INTO LANGUAGUES (ID_LANGUAGUE, ROW_NAME, ACTIVE) VALUES (1, 'ENGLISH', 1);
 INSERT INTO MESSAGES_DB (ID_MESSAGE, ENGLISH) VALUES (0, '????????');
+-- Each type is a bit: the k of its case in OpenPROmain2.ProveriTipProfila gives 2^k (1-128 the bits of ProfiliBazna.VratiNamenuProfila; 256, 512, 32768 the virtual types that MainFrame and spec_tezine name); V_PROFIL is the 1073741824 that the shutter lists leave out.
+INSERT INTO TIP_PROF (ID_TIP_PROF, NAZIV_PROG) VALUES (1, 'RAM'), (2, 'KRILO'), (4, 'STUB'), (8, 'LSTUB'), (16, 'SPOJNICA'), (32, 'PRECKICA'), (64, 'ADAPTER'), (128, 'PRODUZETAK'),
+  (256, 'V_KUTIJA'), (512, 'V_PODELA'), (1024, 'KUTIJA'), (2048, '1_VODJICA'), (4096, '2_VODJICA'), (8192, 'LAMELICA'), (16384, 'P_LAMELICA'), (32768, 'V_OKLAGIJA'),
+  (65536, 'SPOJNICA_KUTIJE'), (1073741824, 'V_PROFIL');

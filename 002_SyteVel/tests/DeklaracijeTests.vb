@@ -51,10 +51,8 @@ Public Class DeklaracijeTests
 
     <Fact>
     Public Sub ProfileTypesAreFoundByName()
-        NovaBaza("INSERT INTO TIP_PROF (ID_TIP_PROF, NAZIV_PROG) VALUES (-1, 'DEFOLT')",
-                 "INSERT INTO TIP_PROF (ID_TIP_PROF, NAZIV_PROG) VALUES (4, 'STUB')",
-                 "INSERT INTO TIP_PROF (ID_TIP_PROF, NAZIV_PROG) VALUES (8, 'V_KUTIJA')")
-        Assert.Equal(8, VratiTipProfilaLong("V_KUTIJA"))
+        NovaBaza()
+        Assert.Equal(256, VratiTipProfilaLong("V_KUTIJA"))
         Assert.Equal(-1, VratiTipProfilaLong("NEMA"))
     End Sub
 

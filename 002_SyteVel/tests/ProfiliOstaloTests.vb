@@ -7,12 +7,11 @@ Imports RE = SyteVel.OpenPROmain2.RADNI_ELEMENT
 Public Class ProfiliOstaloTests
 
     ''' <summary>
-    ''' A series 1 with colours Bela (1) and Crna (2), "no colour" 0, the profile kinds and every
-    ''' message (its text "m" and its id).
+    ''' A series 1 with colours Bela (1) and Crna (2), "no colour" 0 and every message (its text
+    ''' "m" and its id).
     ''' </summary>
     Private Shared Sub Baza(ParamArray naredbe() As String)
         NovaBaza({"INSERT INTO GRP_PROF VALUES (1, 'Serija')",
-                  "INSERT INTO TIP_PROF VALUES (1, 'RAM'), (2, 'KRILO'), (4, 'STUB'), (8, 'LSTUB'), (16, 'SPOJNICA'), (32, 'PRECKICA'), (64, 'ADAPTER'), (128, 'PRODUZETAK'), (256, 'V_KUTIJA')",
                   "INSERT INTO BOJE VALUES (0, 'Nema', 0), (1, 'Bela', 0), (2, 'Crna', 0)",
                   "INSERT INTO GRP_PROF_BOJE (ID_GRP_PROF, ID_BOJE) VALUES (1, 1), (1, 2)",
                   "INSERT INTO MESSAGES_DB WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 1600) SELECT i, 'm' || i FROM n"}.Concat(naredbe).ToArray())

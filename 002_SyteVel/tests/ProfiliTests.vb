@@ -5,12 +5,11 @@
 Public Class ProfiliTests
 
     ''' <summary>
-    ''' A series 1 with gasket 5, the profile kinds and the messages M256 (fields not filled), M619/M620 (save?).
+    ''' A series 1 with gasket 5 and the messages M256 (fields not filled), M619/M620 (save?).
     ''' </summary>
     Private Shared Sub Serija(ParamArray naredbe() As String)
         NovaBaza({"INSERT INTO GRP_PROF VALUES (1, 'Serija')",
                   "INSERT INTO SIS_GUMA (ID_GUME, NAZIV_GUME, ID_GRP_PROF) VALUES (5, 'Guma', 1)",
-                  "INSERT INTO TIP_PROF VALUES (1, 'RAM'), (2, 'KRILO'), (4, 'STUB'), (8, 'LSTUB'), (16, 'SPOJNICA'), (32, 'PRECKICA'), (64, 'ADAPTER'), (128, 'PRODUZETAK'), (256, 'V_KUTIJA')",
                   "INSERT INTO MESSAGES_DB (ID_MESSAGE, ENGLISH) VALUES (256, 'M256'), (619, 'M619'), (620, 'M620')"}.Concat(naredbe).ToArray())
     End Sub
 

@@ -3,15 +3,11 @@
 ''' </summary>
 Public Class RoletneTests
 
-    ' A series with one colour, and the profile kinds of shutters (bits above V_PODELA).
+    ' A series with one colour.
     Private Shared Sub Baza(ParamArray naredbe() As String)
         Dim osnova As New List(Of String) From {
             "INSERT INTO GRP_PROF (ID_GRP_PROF, IME_GRP_PROF) VALUES (1, 'S1')",
             "INSERT INTO GRP_PROF_BOJE (ID_GRP_PROF, ID_BOJE) VALUES (1, 7)"}
-        Dim tipovi() As String = {"V_KUTIJA", "V_PODELA", "V_OKLAGIJA", "KUTIJA", "1_VODJICA", "2_VODJICA", "LAMELICA", "P_LAMELICA", "SPOJNICA_KUTIJE"}
-        For i As Integer = 0 To tipovi.Length - 1
-            osnova.Add("INSERT INTO TIP_PROF (ID_TIP_PROF, NAZIV_PROG) VALUES (" & (256 << i) & ", '" & tipovi(i) & "')")
-        Next
         osnova.AddRange(naredbe)
         NovaBaza(osnova.ToArray())
     End Sub
@@ -37,7 +33,7 @@ Public Class RoletneTests
                        End Sub)
         Klik(Main().btn_novi)
         Assert.Equal(2, Poruke.Count)
-        Assert.Equal("Box|K1|1|2048", Vrednost("SELECT IME_GL_PROF || '|' || SIFRA_GL_PROF || '|' || CAST(FALC AS INT) || '|' || ID_TIP_PROF FROM GL_PROF").ToString())
+        Assert.Equal("Box|K1|1|1024", Vrednost("SELECT IME_GL_PROF || '|' || SIFRA_GL_PROF || '|' || CAST(FALC AS INT) || '|' || ID_TIP_PROF FROM GL_PROF").ToString())
         Assert.Equal(7L, Vrednost("SELECT ID_BOJE FROM BOJE_PROF_OJ WHERE ID_GL_PROF = 1"))
         Assert.Equal(1, Main().DataGridView_elementi.Rows.Count)
         Dim ime As String = Nothing
@@ -72,7 +68,7 @@ Public Class RoletneTests
                         End Sub)
         Klik(Main().btn_novi)
         Assert.Equal(3, Poruke.Count)
-        Assert.Equal("Guide|V1|40|5|2|VM-20|8192", Vrednost("SELECT IME_GL_PROF || '|' || SIFRA_GL_PROF || '|' || CAST(SIR_GL_PROF AS INT) || '|' || CAST(FALC AS INT) || '|' || CAST(DEB_GL_PROF AS INT) || '|' || NA || '|' || ID_TIP_PROF FROM GL_PROF").ToString())
+        Assert.Equal("Guide|V1|40|5|2|VM-20|4096", Vrednost("SELECT IME_GL_PROF || '|' || SIFRA_GL_PROF || '|' || CAST(SIR_GL_PROF AS INT) || '|' || CAST(FALC AS INT) || '|' || CAST(DEB_GL_PROF AS INT) || '|' || NA || '|' || ID_TIP_PROF FROM GL_PROF").ToString())
         Assert.Equal(1L, Vrednost("SELECT COUNT(*) FROM BOJE_PROF_OJ WHERE ID_GL_PROF = 1"))
         KadSeOtvori(Of vodjice)(Sub(f)
                             f.opt_1.Checked = True
@@ -80,7 +76,7 @@ Public Class RoletneTests
                             f.btn_promeni.PerformClick()
                         End Sub)
         Klik(Main().btn_promeni)
-        Assert.Equal("45|4096", Vrednost("SELECT CAST(SIR_GL_PROF AS INT) || '|' || ID_TIP_PROF FROM GL_PROF").ToString())
+        Assert.Equal("45|2048", Vrednost("SELECT CAST(SIR_GL_PROF AS INT) || '|' || ID_TIP_PROF FROM GL_PROF").ToString())
     End Sub
 
     <Fact>
@@ -99,14 +95,14 @@ Public Class RoletneTests
                          End Sub)
         Klik(Main().btn_novi)
         Assert.Equal(2, Poruke.Count)
-        Assert.Equal("Slat|37|SM/2|32768", Vrednost("SELECT IME_GL_PROF || '|' || CAST(SIR_GL_PROF AS INT) || '|' || NA || '|' || ID_TIP_PROF FROM GL_PROF").ToString())
+        Assert.Equal("Slat|37|SM/2|16384", Vrednost("SELECT IME_GL_PROF || '|' || CAST(SIR_GL_PROF AS INT) || '|' || NA || '|' || ID_TIP_PROF FROM GL_PROF").ToString())
         KadSeOtvori(Of lamelice)(Sub(f)
                              f.opt_2.Checked = True
                              f.txt_naziv.Text = "Slat2"
                              f.btn_promeni.PerformClick()
                          End Sub)
         Klik(Main().btn_promeni)
-        Assert.Equal("Slat2|16384", Vrednost("SELECT IME_GL_PROF || '|' || ID_TIP_PROF FROM GL_PROF").ToString())
+        Assert.Equal("Slat2|8192", Vrednost("SELECT IME_GL_PROF || '|' || ID_TIP_PROF FROM GL_PROF").ToString())
     End Sub
 
     <Fact>
@@ -223,7 +219,7 @@ Public Class RoletneTests
 
     ' The parts that a shutter system is made of, in series 1.
     Private Shared Sub Delovi()
-        Profil(11, 2048, "Box") : Profil(12, 65536, "Joint") : Profil(13, 32768, "First slat") : Profil(14, 16384, "Slat") : Profil(15, 4096, "Guide") : Profil(16, 8192, "Middle guide")
+        Profil(11, 1024, "Box") : Profil(12, 65536, "Joint") : Profil(13, 16384, "First slat") : Profil(14, 8192, "Slat") : Profil(15, 2048, "Guide") : Profil(16, 4096, "Middle guide")
         Izvrsi("INSERT INTO DOD_PROF (ID_DOD_PROF, ID_GRP_PROF, NAZIV_DOD_PROF, SIFRA_DOD_PROF, JED_MERE, NAMENA) VALUES (20, 1, 'Cover', 'C', 0, 1)")
         Izvrsi("INSERT INTO JED_MERE (SIMBOL_1000, ID_JED_MERE) VALUES ('m', 0)")
     End Sub
@@ -253,7 +249,7 @@ Public Class RoletneTests
         NoviSistem()
         Assert.Equal(2, Poruke.Count)
         Assert.Equal("1|1|Roll|17|18|11|11|11|11|19|12|14|13|15|16", Vrednost("SELECT ID_SIS_ROLETNE || '|' || ID_GRP_PROF || '|' || IME_SIS_ROLETNE || '|' || ID_VIRT_KUTIJE || '|' || ID_VIRT_PODELE || '|' || ID_KUT_GO || '|' || ID_KUT_DO || '|' || ID_KUT_LE || '|' || ID_KUT_DE || '|' || ID_VIRT_OKLAGIJE || '|' || ID_SPOJNICE || '|' || ID_LAMELICE || '|' || ID_PRVE_LAMELICE || '|' || ID_VODJICE_KRAJEVA || '|' || ID_VODJICE_STUBA FROM SIS_ROLETNE").ToString())
-        Assert.Equal("V_KUTIJA,V_PODELA,V_OKLAGIJA", Vrednost("SELECT GROUP_CONCAT(SIFRA_GL_PROF) FROM (SELECT SIFRA_GL_PROF FROM GL_PROF WHERE ID_GL_PROF > 16 ORDER BY ID_GL_PROF)").ToString())
+        Assert.Equal("V_KUTIJA 256,V_PODELA 512,V_OKLAGIJA 32768", Vrednost("SELECT GROUP_CONCAT(SIFRA_GL_PROF || ' ' || ID_TIP_PROF) FROM (SELECT * FROM GL_PROF WHERE ID_GL_PROF > 16 ORDER BY ID_GL_PROF)").ToString())
         KadSeOtvori(Of prid_dod_prof_rol)(Sub(f)
                                       f.cmb_namena.SelectedIndex = 3
                                       f.lstDostupni.SelectedIndex = 0

@@ -204,10 +204,10 @@ Public Class SistemiTests
     ''' A series with two frame profiles (10, 11), a mullion (12) and a sash profile (13), a sash mullion (14), a glass system and
     ''' a variant.
     ''' </summary>
-    Private Shared ReadOnly Profili As String() = {Serija, "INSERT INTO TIP_PROF VALUES (1, 'RAM')", "INSERT INTO TIP_PROF VALUES (2, 'KRILO')", "INSERT INTO TIP_PROF VALUES (4, 'STUB')",
+    Private Shared ReadOnly Profili As String() = {Serija,
         "INSERT INTO GL_PROF (ID_GL_PROF, ID_GRP_PROF, IME_GL_PROF, SIFRA_GL_PROF, ID_TIP_PROF, ID_GUME1, ID_GUME2) VALUES (10, 1, 'Ram A', 'RA', 1, 0, 0), (11, 1, 'Ram B', 'RB', 1, 0, 0), (12, 1, 'Stub', 'ST', 4, 0, 0), (13, 1, 'Krilo', 'KR', 2, 0, 0)",
         "INSERT INTO SIS_STAKLO (ID_SIS_STAKLA, NAZIV_SIS_STAKLA, ID_GRP_PROF) VALUES (7, 'Staklo', 1)", "INSERT INTO IZVODJENJA (ID_IZVODJENJA, NAZIV, ID_GRP_PROF, BOJA_GUME_RAMA, BOJA_GUME_KRILA) VALUES (3, 'Bela', 1, 0, 0)",
-        "INSERT INTO TIP_PROF VALUES (8, 'LSTUB')", "INSERT INTO GL_PROF (ID_GL_PROF, ID_GRP_PROF, IME_GL_PROF, SIFRA_GL_PROF, ID_TIP_PROF, ID_GUME1, ID_GUME2) VALUES (14, 1, 'Lstub', 'LS', 8, 0, 0)"}
+        "INSERT INTO GL_PROF (ID_GL_PROF, ID_GRP_PROF, IME_GL_PROF, SIFRA_GL_PROF, ID_TIP_PROF, ID_GUME1, ID_GUME2) VALUES (14, 1, 'Lstub', 'LS', 8, 0, 0)"}
     Private Const Ram As String = "INSERT INTO SIS_RAM VALUES (4, 1, 'Ram', 10, 10, 10, 10, 12, 12, 0, 0, 0, 0, 0, 0, 0, 0, 2, 2, 2, 2)"
 
     <Fact>
@@ -305,8 +305,7 @@ Public Class SistemiTests
     Public Sub SeriesConversionIsReplacedWhenEveryChoiceIsMade()
         Baza(Profili.Concat({Ram, "INSERT INTO SIS_KRILO (ID_SIS_KRILO, ID_GRP_PROF, IME_SIS_KRILO) VALUES (4, 1, 'Krilo')",
                              "INSERT INTO IZVODJENJA_SISTEMA VALUES (3, 4, 0), (3, 4, 1)", "INSERT INTO RAMOVI_STAKLA VALUES (4, 7)", "INSERT INTO KRILA_STAKLA VALUES (4, 7)",
-                             "INSERT INTO TIP_PROF VALUES (16, 'SPOJNICA'), (32, 'ADAPTER'), (64, 'PRODUZETAK'), (128, 'V_KUTIJA')",
-                             "INSERT INTO GL_PROF (ID_GL_PROF, ID_GRP_PROF, IME_GL_PROF, SIFRA_GL_PROF, ID_TIP_PROF) VALUES (15, 1, 'Spojnica', 'SP', 16), (16, 1, 'Adapter', 'AD', 32), (17, 1, 'Produzetak', 'PR', 64)",
+                             "INSERT INTO GL_PROF (ID_GL_PROF, ID_GRP_PROF, IME_GL_PROF, SIFRA_GL_PROF, ID_TIP_PROF) VALUES (15, 1, 'Spojnica', 'SP', 16), (16, 1, 'Adapter', 'AD', 64), (17, 1, 'Produzetak', 'PR', 128)",
                              "INSERT INTO SIS_SPR (ID_GL_PROF, DELI_STAKLO, ID_GRP_PROF) VALUES (12, 1, 1), (14, 0, 1)",
                              "INSERT INTO SISTEMI_ZA_KONVERZIJU VALUES (1, 3, 4, 4, 7, 4, 4, 16, 16, 17, 15, 12, 14, 0)"}).ToArray())
         KadSeOtvori(Of konverzija_sistema)(Sub(f)
