@@ -5,7 +5,7 @@ STUBS="$(cd "$(dirname "${BASH_SOURCE[0]}")" && pwd)"
 export OPP_DB="${OPP_DB:-$(dirname "$STUBS")/.db/OPP.sqlite}" OPP_SCHEMA="$(dirname "$STUBS")/002_SyteVel/db/schema.sql"
 export ODBCSYSINI="$(dirname "$STUBS")/.db" ODBCINI="$(dirname "$STUBS")/.db/odbc.ini"
 for b in "$STUBS"/*/build.sh; do [ -f "$b" ] && bash "$b"; done
-export LD_LIBRARY_PATH="$STUBS/sec_DB${LD_LIBRARY_PATH:+:$LD_LIBRARY_PATH}"
+export LD_LIBRARY_PATH="$STUBS/sec_DB:$STUBS/shell32${LD_LIBRARY_PATH:+:$LD_LIBRARY_PATH}"
 export MONO_IOMAP=all
 if [ -z "${DISPLAY:-}" ]; then
   export DISPLAY=:99

@@ -169,8 +169,6 @@ Partial Friend Class MainFrame
             Dim commandKey As RegistryKey = Nothing
 
             Try
-                Dim pristup As RegistrySecurity = Registry.ClassesRoot.GetAccessControl()
-
                 ' Keys under the current user need no administrator rights, and Windows shows them
                 ' merged into HKEY_CLASSES_ROOT.
                 extKey = Registry.CurrentUser.CreateSubKey("Software\Classes\" & extension)

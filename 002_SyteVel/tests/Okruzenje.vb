@@ -42,9 +42,8 @@ Public Module Okruzenje
         sifre_profila.Clear()
         imena_profila.Clear()
         PopuniKolekcijeProfila()
-        ' Under Mono this gives False (no shell32.dll, no registry access control), on which Load
-        ' shows "Unable to associate file extensions!"; that box is left out too.
-        Pozovi(mf, "CreateFileAssociation", ".op3", "OPPDBDoc", "OpenPRO import file", Application.ExecutablePath)
+        ' On False Load shows "Unable to associate file extensions!".
+        Assert.True(Pozovi(mf, "CreateFileAssociation", ".op3", "OPPDBDoc", "OpenPRO import file", Application.ExecutablePath))
         Pozovi(mf, "InicijalizacijaKorisnika")
         If mf.OpenPro IsNot Nothing Then mf.OpenPro.Dispose()
         mf.OpenPro = New OpenPROmain2(True)
