@@ -7,6 +7,8 @@ export ODBCSYSINI="$(dirname "$STUBS")/.db" ODBCINI="$(dirname "$STUBS")/.db/odb
 for b in "$STUBS"/*/build.sh; do [ -f "$b" ] && bash "$b"; done
 export LD_LIBRARY_PATH="$STUBS/sec_DB${LD_LIBRARY_PATH:+:$LD_LIBRARY_PATH}"
 export MONO_IOMAP=all
+# The fonts that the forms name (stubs/fonts.conf).
+export FONTCONFIG_FILE="$STUBS/fonts.conf"
 if [ -z "${DISPLAY:-}" ]; then
   export DISPLAY=:99
   pgrep -f "Xvfb :99" >/dev/null || { Xvfb :99 -screen 0 1280x1024x24 >/dev/null 2>&1 & sleep 1; }
