@@ -11,7 +11,7 @@ home=$(mktemp -d)
 for dll in $(ls 00*/tests/bin/Debug/net48/*.Tests.dll); do
   # A run that Mono ends before its summary (a crash of its Windows Forms, not a failed test) is run once more.
   for try in 1 2; do
-    out=$(cd "$(dirname "$dll")" && HOME="$home" timeout 900 mono "$runner" "$(basename "$dll")" -parallel none -noappdomain 2>&1)
+    out=$(cd "$(dirname "$dll")" && HOME="$home" timeout -k 30 900 mono "$runner" "$(basename "$dll")" -parallel none -noappdomain 2>&1)
     echo "$out"
     line=$(echo "$out" | grep -E "Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+" | tail -1)
     [ -n "$line" ] && break
