@@ -345,7 +345,7 @@ Partial Friend Class boje
 
         ' Edit mode opens only if the requested id was found among the loaded rows.
         If _stanjeForme = StanjeForme.ePromena And izabrani <> -1 Then
-            DataGridView_boje.Item(1, izabrani).Selected = True
+            DataGridView_boje.CurrentCell = DataGridView_boje.Item(1, izabrani)
             Call ButtonPromenaBoje_Click(Nothing, Nothing)
         End If
     End Sub
