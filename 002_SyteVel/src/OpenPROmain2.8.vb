@@ -543,7 +543,7 @@ Partial Public Class OpenPROmain2
                     komandaCom.Execute()
 
                     strSQL = "DELETE FROM SIS_DOD WHERE ID_SISTEMA = " & idSisKitlajsne
-                    strSQL = strSQL + " AND TIP_SISTEMA = 1"
+                    strSQL = strSQL + " AND TIP_SISTEMA = 3"
                     komandaCom.let_ActiveConnection(MainFrame.DefInstance.conn)
                     komandaCom.CommandText = strSQL
                     komandaCom.Execute()

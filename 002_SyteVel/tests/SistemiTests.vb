@@ -180,6 +180,15 @@ Public Class SistemiTests
     End Sub
 
     <Fact>
+    Public Sub GlazingBeadSystemIsDeletedWithItsOwnEquipment()
+        Baza(Serija, "INSERT INTO KITLAJSNA (ID_KITLAJSNE, NAZIV_KITLAJSNE, ID_GRP_PROF) VALUES (5, 'K5', 1)",
+             "INSERT INTO SIS_KITLAJSNA VALUES (4, 1, 'Sis', 5, 5, 5, 5, 1, 0, 3, 2, 0, 1, 2, 3)", "INSERT INTO SIS_DOD VALUES (4, 3, 30, 1), (4, 1, 30, 1)")
+        Otvori(OpenPROmain2.RADNI_ELEMENT.RE_KONSTRUKCIJA_KITLASJNI, "btn_obrisi")
+        Assert.Equal(0L, Vrednost("SELECT COUNT(*) FROM SIS_KITLAJSNA"))
+        Assert.Equal("1", Vrednost("SELECT GROUP_CONCAT(TIP_SISTEMA) FROM SIS_DOD"))
+    End Sub
+
+    <Fact>
     Public Sub SystemEquipmentIsAssignedMadeDefaultAndRemoved()
         Baza(Profili.Concat({Ram, "INSERT INTO OPREME (ID_OPREME, NAZIV_OPREME, ID_GRP_PROF) VALUES (30, 'Okapnica', 1)", "INSERT INTO OPREME (ID_OPREME, NAZIV_OPREME, ID_GRP_PROF) VALUES (31, 'Podprozorska', 1)",
              "INSERT INTO OPREME (ID_OPREME, NAZIV_OPREME, ID_GRP_PROF) VALUES (32, 'Tuđa', 2)"}).ToArray())
