@@ -402,8 +402,7 @@ Partial Friend Class Sistemi_kr
 
     ''' <summary>
     ''' Fills lst_sis with the sash systems whose top profile belongs to the chosen group. Columns 0
-    ''' to 7 are the name, the seven profile codes, and then the id, which overwrites the lstub
-    ''' code.
+    ''' to 7 are the name and the seven profile codes; item 9, which no column shows, is the id.
     ''' </summary>
     Private Sub PopuniListuDefinisanihSistema()
         Dim item1 As System.Windows.Forms.ListViewItem
@@ -439,10 +438,8 @@ Partial Friend Class Sistemi_kr
                     s(5) = .Fields("OB1").Value.ToString()
                     s(6) = .Fields("OB2").Value.ToString()
                     s(7) = .Fields("LSTUB").Value.ToString()
-                    ' This assignment replaces the LSTUB code written just above, so column 7
-                    ' shows the system id. btnKopiraj_Click parses this column as ID_SIS_KRILO, so
-                    ' the two must move together.
-                    s(7) = .Fields("ID_SIS_KRILO").Value.ToString()
+                    ' btnKopiraj_Click parses item 9 as ID_SIS_KRILO, so the two must move together.
+                    s(9) = .Fields("ID_SIS_KRILO").Value.ToString()
                     item1 = New System.Windows.Forms.ListViewItem(s)
                     lst_sis.Items.Add(item1)
                     .MoveNext()
@@ -463,10 +460,9 @@ Partial Friend Class Sistemi_kr
         ' preselects from id_kopiranog_sis_krila.
         kopiranje = True
 
-        ' SubItems(7) holds ID_SIS_KRILO, because PopuniListuDefinisanihSistema writes the id into
-        ' index 7 after the LSTUB code. At least one row of lst_sis must be selected, or
-        ' SelectedItems.Item(0) throws.
-        id_kopiranog_sis_krila = Integer.Parse(lst_sis.SelectedItems.Item(0).SubItems(7).Text)
+        ' SubItems(9) holds ID_SIS_KRILO, written by PopuniListuDefinisanihSistema. At least one
+        ' row of lst_sis must be selected, or SelectedItems.Item(0) throws.
+        id_kopiranog_sis_krila = Integer.Parse(lst_sis.SelectedItems.Item(0).SubItems(9).Text)
 
         'da potrebe za pozivanjem funkcije koja popunjava stakla
         RemoveHandler cmb_gore.SelectedIndexChanged, AddressOf cmb_gore_SelectedIndexChanged

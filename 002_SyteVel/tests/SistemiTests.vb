@@ -297,6 +297,7 @@ Public Class SistemiTests
                              "INSERT INTO KRILA_STAKLA VALUES (5, 7)"}).ToArray())
         KadSeOtvori(Of Sistemi_kr)(Sub(f)
                                 Assert.False(Kontrola(Of ListBox)(f, "lst_stakla").GetSelected(0))
+                                Assert.Equal("LS", Kontrola(Of ListView)(f, "lst_sis").Items(0).SubItems(7).Text)
                                 Kontrola(Of ListView)(f, "lst_sis").Items.Cast(Of ListViewItem).First(Function(i) i.Text = "Zadnje").Selected = True
                                 Klikni(f, "btnKopiraj")
                                 Tekst(f, "XTextBox_podizanje2OTV", "x")
