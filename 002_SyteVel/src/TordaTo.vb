@@ -14,6 +14,7 @@ Module TordaTo
     ''' <remarks>
     ''' Current application's command line options are:
     ''' 0 = without parameters
+    ''' 1 = a file to import (.op3)
     ''' ====================================
     ''' /checkVersion &lt; remoteVersion &gt;
     ''' /code &lt; updateCode &gt;
@@ -25,8 +26,8 @@ Module TordaTo
         Dim appParams As List(Of String) = New List(Of String)(CmdArgs.Length)
         appParams.AddRange(CmdArgs)
 
-        If appParams.Count = 0 Then
-            'No parameters
+        If appParams.Count <= 1 Then
+            'No parameters, or a file to import (MainFrame_Load imports it)
             MainFrame.DefInstance.ShowDialog()
             Return 0
         ElseIf appParams.Count = 2 Then
