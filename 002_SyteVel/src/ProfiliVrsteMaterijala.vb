@@ -153,7 +153,9 @@ Public Class ProfiliVrsteMaterijala
         Me.PopuniBindingListuSvihProfila()
         Me.PopuniComboGrpProf()
 
-        Me.ListView_profili.AutoResizeColumns(ColumnHeaderAutoResizeStyle.ColumnContent)
+        ' Mono sizes a column to its content by enumerating Items, which a virtual list refuses when
+        ' it is empty; so an empty list keeps the widths given above.
+        If Me.ListView_profili.VirtualListSize > 0 Then Me.ListView_profili.AutoResizeColumns(ColumnHeaderAutoResizeStyle.ColumnContent)
 
     End Sub
 

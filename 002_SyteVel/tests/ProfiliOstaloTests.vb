@@ -213,6 +213,15 @@ Public Class ProfiliOstaloTests
     End Sub
 
     <Fact>
+    Public Sub MaterialKindsOpenOnASeriesWithNoElements()
+        Baza()
+        Dim redova As Integer = -1
+        KadSeOtvori(Of ProfiliVrsteMaterijala)(Sub(f) redova = f.ListView_profili.VirtualListSize)
+        Klik(MainFrame.DefInstance._tb_elementi_items_vrste_materijala)
+        Assert.Equal(0, redova)
+    End Sub
+
+    <Fact>
     Public Sub RawMaterialsAreAssignedAndRemoved()
         Baza(Profil(7, 1, "Ram"), Profil(8, 1, "Drugi"), "INSERT INTO SIROVINE VALUES (1, 'Aluminij', 'A'), (2, 'Celik', 'C')",
              "INSERT INTO SIROVINE_PROFILA VALUES (8, 1, 1.5, 3)")
