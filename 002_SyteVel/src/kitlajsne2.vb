@@ -106,7 +106,7 @@ Friend Class kitlajsne2
             ' This INSERT names no columns, so the values must follow the table's column order.
             strSQL = strSQL & "', " & CType(cmb_grp_prof.SelectedItem, UredjeniPar).Drugi
 
-            strSQL = strSQL & ",' " & Replace(txt_putanjaSlike.Text, "'", "''") & "' "
+            strSQL = strSQL & ",'" & Replace(txt_putanjaSlike.Text, "'", "''") & "' "
 
             strSQL &= ", 'FFFFFFFFFFFFFFFFFFFFFFFFFFFFFF', 0, 0)"
 

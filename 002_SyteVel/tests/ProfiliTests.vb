@@ -267,6 +267,27 @@ Public Class ProfiliTests
     End Sub
 
     <Fact>
+    Public Sub NewGlazingBeadKeepsItsChosenPicture()
+        Serija()
+        Dim dir As String = IO.Path.Combine(IO.Path.GetDirectoryName(Environment.GetEnvironmentVariable("OPP_DB")), "SlikeElemenata", "Kitlajsne")
+        IO.Directory.CreateDirectory(dir)
+        IO.File.WriteAllBytes(IO.Path.Combine(dir, "lajsna.png"), {})
+        KadSeOtvori(Of SlikeElemenata)(Sub(f)
+                                           CType(Kontrola(Of Control)(f, "opt_postojeca"), RadioButton).Checked = True
+                                           Kontrola(Of ListBox)(f, "lst_bitmap").SelectedIndex = 0
+                                           Klikni(f, "Button_OK")
+                                       End Sub)
+        Odgovor = DialogResult.Yes
+        Radi(Of kitlajsne2)(OpenPROmain2.RADNI_ELEMENT.RE_KITLAJSNA, Nothing, "btn_novi",
+                            Sub(f)
+                                Kontrola(Of TextBox)(f, "txt_naziv").Text = "Lajsna"
+                                Klikni(f, "btn_fileDialog")
+                                Klikni(f, "btn_zatvori")
+                            End Sub)
+        Assert.Equal("lajsna.png", Vrednost("SELECT PUTANJA_SLIKE FROM KITLAJSNA"))
+    End Sub
+
+    <Fact>
     Public Sub GlassNewAndChanged()
         Serija("INSERT INTO STAKLO VALUES (3, 'Float', 4, 10, 0, 'FFFFFFFFFFFFFFFFFFFFFFFFFFFFFF', 0)")
         Radi(Of Stakla)(OpenPROmain2.RADNI_ELEMENT.RE_STAKLO, Nothing, "btn_novi",
