@@ -59,7 +59,6 @@ Friend Class brisanje_ojacanja
         cmb_ojacanja.Enabled = False
 
         PopuniKombo()
-        PopuniKombo() 'jos nesto zbog hangovanja
     End Sub
 
     ''' <summary>

@@ -160,6 +160,7 @@ Public Class ProfiliOstaloTests
         Radi(Of brisanje_ojacanja)(RE.RE_OJACANJE, "Celik", "btn_obrisi",
                                    Sub(f)
                                        Assert.Equal("Jace", f.cmb_ojacanja.Text)
+                                       Assert.Equal(1, f.cmb_ojacanja.Items.Count)
                                        f.optZameni.Checked = True
                                        f.btnObrisi.PerformClick()
                                    End Sub)
