@@ -159,6 +159,7 @@ Public Class ProfiliOstaloTests
         Radi(Of brisanje_ojacanja)(RE.RE_OJACANJE, "Celik", "btn_obrisi",
                                    Sub(f)
                                        Assert.Equal("Jace", f.cmb_ojacanja.Text)
+                                       Assert.Equal(1, f.cmb_ojacanja.Items.Count)
                                        f.optZameni.Checked = True
                                        f.btnObrisi.PerformClick()
                                    End Sub)
@@ -209,6 +210,15 @@ Public Class ProfiliOstaloTests
         Klik(MainFrame.DefInstance._tb_elementi_items_vrste_materijala)
         Poruke_(1269)
         Assert.Equal("2|3|4", Vrednost("SELECT (SELECT ID_VRSTA_MATERIJALA FROM GL_PROF) || '|' || (SELECT ID_VRSTA_MATERIJALA FROM KITLAJSNA) || '|' || (SELECT ID_VRSTA_MATERIJALA FROM DOD_PROF)"))
+    End Sub
+
+    <Fact>
+    Public Sub MaterialKindsOpenOnASeriesWithNoElements()
+        Baza()
+        Dim redova As Integer = -1
+        KadSeOtvori(Of ProfiliVrsteMaterijala)(Sub(f) redova = f.ListView_profili.VirtualListSize)
+        Klik(MainFrame.DefInstance._tb_elementi_items_vrste_materijala)
+        Assert.Equal(0, redova)
     End Sub
 
     <Fact>
