@@ -402,7 +402,7 @@ Partial Friend Class Sistemi_kr
 
     ''' <summary>
     ''' Fills lst_sis with the sash systems whose top profile belongs to the chosen group. Columns 0
-    ''' to 7 are the name and the seven profile codes; item 9, which no column shows, is the id.
+    ''' to 7 are the name and the seven profile codes; item 8, in the zero-width column, is the id.
     ''' </summary>
     Private Sub PopuniListuDefinisanihSistema()
         Dim item1 As System.Windows.Forms.ListViewItem
@@ -438,8 +438,8 @@ Partial Friend Class Sistemi_kr
                     s(5) = .Fields("OB1").Value.ToString()
                     s(6) = .Fields("OB2").Value.ToString()
                     s(7) = .Fields("LSTUB").Value.ToString()
-                    ' btnKopiraj_Click parses item 9 as ID_SIS_KRILO, so the two must move together.
-                    s(9) = .Fields("ID_SIS_KRILO").Value.ToString()
+                    ' btnKopiraj_Click parses item 8 as ID_SIS_KRILO, so the two must move together.
+                    s(8) = .Fields("ID_SIS_KRILO").Value.ToString()
                     item1 = New System.Windows.Forms.ListViewItem(s)
                     lst_sis.Items.Add(item1)
                     .MoveNext()
@@ -460,9 +460,9 @@ Partial Friend Class Sistemi_kr
         ' preselects from id_kopiranog_sis_krila.
         kopiranje = True
 
-        ' SubItems(9) holds ID_SIS_KRILO, written by PopuniListuDefinisanihSistema. At least one
+        ' SubItems(8) holds ID_SIS_KRILO, written by PopuniListuDefinisanihSistema. At least one
         ' row of lst_sis must be selected, or SelectedItems.Item(0) throws.
-        id_kopiranog_sis_krila = Integer.Parse(lst_sis.SelectedItems.Item(0).SubItems(9).Text)
+        id_kopiranog_sis_krila = Integer.Parse(lst_sis.SelectedItems.Item(0).SubItems(8).Text)
 
         'da potrebe za pozivanjem funkcije koja popunjava stakla
         RemoveHandler cmb_gore.SelectedIndexChanged, AddressOf cmb_gore_SelectedIndexChanged

@@ -209,6 +209,8 @@ Public Class GlavniTests
     <Fact>
     Public Sub HistoryShowsWhatTheSessionDeletedAndIsDeleted()
         NovaBaza(Elementi.Concat({"INSERT INTO MESSAGES_DB VALUES (229, 'Glass ')", "INSERT INTO MESSAGES_DB VALUES (826, 'No history')"}).ToArray())
+        ' A session is found by its start time, to the second: an earlier test's session must not share it.
+        Threading.Thread.Sleep(1000)
         nestoJePromenjeno = False
         Glavni().SelektujTreeNode(RE.RE_STAKLO)
         Odgovor = DialogResult.Cancel
