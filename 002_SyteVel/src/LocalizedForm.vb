@@ -151,6 +151,21 @@ Partial Public Class LocalizedForm
         Next
     End Sub
 
+    ''' <summary>
+    ''' A form with no control box gets its caption bar with its text. .NET keeps the client size
+    ''' then; Mono keeps the window size and cuts the bottom of the form, so the client size is set again.
+    ''' </summary>
+    Public Overrides Property Text() As String
+        Get
+            Return MyBase.Text
+        End Get
+        Set(ByVal value As String)
+            Dim velicina As System.Drawing.Size = Me.ClientSize
+            MyBase.Text = value
+            If Not Me.ControlBox Then Me.ClientSize = velicina
+        End Set
+    End Property
+
     Private Sub LocalizedForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         Dim gOsobinaSirine As Object = Osobine_dijaloga.SkladisteOsobinaDijaloga.Instanca.VratiOsobinu(Me.GetType(), "Sirina")
         Dim gOsobinaVisine As Object = Osobine_dijaloga.SkladisteOsobinaDijaloga.Instanca.VratiOsobinu(Me.GetType(), "Visina")
