@@ -71,6 +71,37 @@ Public Module Okruzenje
         Return CType(forma.Controls.Find(ime, True)(0), T)
     End Function
 
+    ''' <summary>
+    ''' The main dialog shows the list re with the row showing red selected (Nothing: none) and its
+    ''' button dugme is clicked; the window T it opens (if any) is worked by radnja and closed.
+    ''' </summary>
+    Public Sub Radi(Of T As Form)(ByVal re As OpenPROmain2.RADNI_ELEMENT, ByVal red As String, ByVal dugme As String, Optional ByVal radnja As Action(Of T) = Nothing)
+        If radnja IsNot Nothing Then KadSeOtvori(Of T)(radnja)
+        Dim op As OpenPROmain2 = MainFrame.DefInstance.OpenPro
+        op.SelektujTreeNode(re)
+        op.DataGridView_elementi.ClearSelection()
+        If red IsNot Nothing Then op.DataGridView_elementi.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells.Cast(Of DataGridViewCell).Any(Function(c) CStr(c.Value) = red)).Selected = True
+        Klik(Kontrola(Of Button)(op, dugme))
+    End Sub
+
+    ''' <summary>
+    ''' Clicks the control named dugme of window f.
+    ''' </summary>
+    Public Sub Klikni(ByVal f As Form, ByVal dugme As String)
+        Dim b As Control = Kontrola(Of Control)(f, dugme)
+        b.GetType().GetMethod("PerformClick").Invoke(b, Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' Types tekst into cell (red, kolona) of the grid through its editor, as a user does.
+    ''' </summary>
+    Public Sub Upisi(ByVal grid As DataGridView, ByVal red As Integer, ByVal kolona As Integer, ByVal tekst As String)
+        grid.CurrentCell = grid.Rows(red).Cells(kolona)
+        grid.BeginEdit(True)
+        grid.EditingControl.Text = tekst
+        grid.EndEdit()
+    End Sub
+
     Public Sub Klik(ByVal dugme As Object)
         Klik(Sub() dugme.PerformClick())
     End Sub

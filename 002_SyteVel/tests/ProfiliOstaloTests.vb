@@ -21,19 +21,6 @@ Public Class ProfiliOstaloTests
         Return String.Format("INSERT INTO GL_PROF VALUES ({0}, 1, '{2}', 'S{0}', 5, 5, 5, 5, 5, 5, 'VM', 'VM', 'VM', 'VM', 5, 5, 5, 5, 5, 5, {1}, 0, 0, '', 'FFFFFFFFFFFFFFFFFFFFFFFFFFFFFF', 0, 0, 0, 0, 0, 0)", id, tip, naziv)
     End Function
 
-    ''' <summary>
-    ''' The main dialog shows the list re with the row showing red selected (Nothing: none) and its
-    ''' button dugme is clicked; the window T it opens (if any) is worked by radnja and closed.
-    ''' </summary>
-    Private Shared Sub Radi(Of T As Form)(ByVal re As RE, ByVal red As String, ByVal dugme As String, Optional ByVal radnja As Action(Of T) = Nothing)
-        If radnja IsNot Nothing Then KadSeOtvori(Of T)(radnja)
-        Dim op As OpenPROmain2 = MainFrame.DefInstance.OpenPro
-        op.SelektujTreeNode(re)
-        op.DataGridView_elementi.ClearSelection()
-        If red IsNot Nothing Then op.DataGridView_elementi.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells.Cast(Of DataGridViewCell).Any(Function(c) CStr(c.Value) = red)).Selected = True
-        Klik(Kontrola(Of Button)(op, dugme))
-    End Sub
-
     Private Shared Sub Poruke_(ParamArray id() As Integer)
         Assert.Equal(String.Join("|", id.Select(Function(i) "m" & i)), String.Join("|", Poruke))
     End Sub

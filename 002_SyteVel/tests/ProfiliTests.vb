@@ -18,26 +18,6 @@ Public Class ProfiliTests
     End Function
 
     ''' <summary>
-    ''' Works the next window T with radnja and closes it, after the main dialog shows the list re
-    ''' and its row showing red (Nothing: none) is selected.
-    ''' </summary>
-    Private Shared Sub Radi(Of T As Form)(ByVal re As OpenPROmain2.RADNI_ELEMENT, ByVal red As String, ByVal dugme As String, ByVal radnja As Action(Of T))
-        KadSeOtvori(Of T)(Sub(f)
-                              radnja(f)
-                              f.Close()
-                          End Sub)
-        Dim op As OpenPROmain2 = MainFrame.DefInstance.OpenPro
-        op.SelektujTreeNode(re)
-        op.DataGridView_elementi.ClearSelection()
-        If red IsNot Nothing Then op.DataGridView_elementi.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells.Cast(Of DataGridViewCell).Any(Function(c) CStr(c.Value) = red)).Selected = True
-        Klik(Kontrola(Of Button)(op, dugme))
-    End Sub
-
-    Private Shared Sub Klikni(ByVal f As Form, ByVal dugme As String)
-        Kontrola(Of Button)(f, dugme).PerformClick()
-    End Sub
-
-    ''' <summary>
     ''' Fills every empty text box of a profile screen: a name, a code, formulas and numbers.
     ''' </summary>
     Private Shared Sub PopuniProfil(ByVal c As Control)

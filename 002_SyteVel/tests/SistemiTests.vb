@@ -5,11 +5,6 @@
 Public Class SistemiTests
     Private Const Serija As String = "INSERT INTO GRP_PROF VALUES (1, 'S1')"
 
-    Private Shared Sub Klikni(ByVal f As Form, ByVal dugme As String)
-        Dim b As Control = Kontrola(Of Control)(f, dugme)
-        b.GetType().GetMethod("PerformClick").Invoke(b, Nothing)
-    End Sub
-
     Private Shared Sub Baza(ParamArray naredbe() As String)
         NovaBaza({"INSERT INTO MESSAGES_DB (ID_MESSAGE, ENGLISH) VALUES (256, 'M256'), (590, 'M590'), (598, 'M598'), (745, 'M745'), (843, 'M843'), (886, 'M886'), (1212, 'M1212')"}.Concat(naredbe).ToArray())
     End Sub
