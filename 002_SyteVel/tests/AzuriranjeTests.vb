@@ -1,7 +1,3 @@
-Imports System.IO
-Imports System.IO.Compression
-Imports System.Net
-
 ''' <summary>
 ''' The update check (CheckVersion, TordaTo.Main's /checkVersion) and the network import (Update)
 ''' against the update server stand-in (stubs/update-server), and the .op3 import (ImportPodataka)

@@ -1,6 +1,3 @@
-Imports System.Reflection
-Imports RE = SyteVel.OpenPROmain2.RADNI_ELEMENT
-
 ''' <summary>
 ''' The main window (MainFrame after the licence check: captions, menus, Exit, Help, History), the
 ''' main dialog OpenPROmain2 (tree, grid, find box, the buttons on the selected element, the series

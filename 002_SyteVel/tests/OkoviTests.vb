@@ -1,5 +1,3 @@
-Imports RE = SyteVel.OpenPROmain2.RADNI_ELEMENT
-
 ''' <summary>
 ''' The fittings screens (groups, kinds, variants, parts, machining, client kinds, copies, sets and
 ''' the raster), opened from the main dialog's tree and buttons as the program opens them.

@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' Where every test of 002 starts: a fresh database file made from the schema, opened as the
 ''' program's connection on DSN OPP, and what MainFrame_Load sets up after the licence check (which

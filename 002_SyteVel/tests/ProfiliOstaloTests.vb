@@ -1,5 +1,3 @@
-Imports RE = SyteVel.OpenPROmain2.RADNI_ELEMENT
-
 ''' <summary>
 ''' Glazing bars, additional profiles, gaskets, deleting reinforcements and profiles, material kinds,
 ''' raw materials of profiles and the codes of a fittings part per series and colour.

@@ -1,8 +1,3 @@
-Imports System.Data.Odbc
-Imports System.IO
-Imports System.Windows.Forms
-Imports Xunit
-
 Public Class MainFormTests
     ' Catalogs with gaps in their ids; ID_GRP_PROF holds each row's old id, so a reference's target is known after the run.
     Shared ReadOnly Katalozi As String() = {"GL_PROF.ID_GL_PROF 3,7", "SIS_RAM.ID_SIS_RAM 4,8", "SIS_KRILO.ID_SIS_KRILO 5,9",
