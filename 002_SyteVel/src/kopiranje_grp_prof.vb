@@ -1407,7 +1407,7 @@ Friend Class kopiranje_grp_prof
 			' Crank, motor, strap and insect-screen references all point to equipment, so each
 			' uses the equipment offset.
 			strSQL = "INSERT INTO ROLETNE_ZA_KONVERZIJU ( ID_GRP_PROF, ID_SIS_ROLETNE, ID_IZVODJENJA, ID_KURBLA, ID_MOTOR, ID_GURTNA, ID_KOMARNIK) "
-			strSQL = strSQL & "SELECT " & nova_sifra_grp_prof & ", ID_SIS_ROLETNE + " & identMinSIS_ROLETNE & ",ID_IZVODJENJA + " & identMinIZVODJENJE
+			strSQL = strSQL & "SELECT " & nova_sifra_grp_prof & ", ID_SIS_ROLETNE + " & identMinSIS_ROLETNE & ",ID_IZVODJENJA + " & identMinIZV_ROLETNE
 			strSQL = strSQL & ", ID_KURBLA + " & identMinOPREME & ", ID_MOTOR + " & identMinOPREME
 			strSQL = strSQL & ", ID_GURTNA + " & identMinOPREME & ", ID_KOMARNIK + " & identMinOPREME
 			strSQL = strSQL & " FROM ROLETNE_ZA_KONVERZIJU WHERE ID_GRP_PROF = " & id_grp_prof
