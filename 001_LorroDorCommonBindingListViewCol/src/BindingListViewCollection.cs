@@ -68,10 +68,9 @@ namespace LorroDor.Common.BindingListViewCollection {
             set {
                 if (filterString != value) {
                     filterString = value;
-                    // Dropping the engine makes the FilterEngine getter rebuild a default engine
-                    // from the new string, so a custom engine set earlier is discarded whenever
-                    // the filter text changes.
-                    filterEngine = null;
+                    // The current engine, custom or default, takes the new string, so a custom
+                    // engine set earlier is kept when the filter text changes.
+                    FilterEngine.FilterString = filterString;
                     UpdateView();
                 }
             }
@@ -292,16 +291,23 @@ namespace LorroDor.Common.BindingListViewCollection {
                     // I hope that a given item will appear only once in the list!  I have no way to be sure.
                     newIndex = e.NewIndex;
                     item = list[newIndex];
-                    // New items are appended at the end of the view without checking the filter or
-                    // the sort order. Their base index is taken directly, so items inserted before
-                    // existing rows leave the later base indexes unshifted.
-                    this.viewIndex.Add(new ListItem(item, newIndex, sortProperties));
-                    viewIndex = this.viewIndex.Count - 1; // last one added
+                    // Later source positions move up by one to make room for the new item.
+                    foreach (ListItem item1 in this.viewIndex) {
+                        if (item1.BaseIndex >= newIndex) {
+                            item1.BaseIndex += 1;
+                        }
+                    }
+                    // An unsorted view takes the new item in source order, a sorted one at its end. The
+                    // filter is not applied, so the row that a grid's AddNew makes stays last, where
+                    // the grid looks for it.
+                    ListItem newItem = new ListItem(item, newIndex, sortProperties);
+                    viewIndex = this.sorted ? this.viewIndex.Count : ~this.viewIndex.BinarySearch(newItem, this.sortComparer);
+                    this.viewIndex.Insert(viewIndex, newItem);
                     this.OnListChanged(new ListChangedEventArgs(e.ListChangedType, viewIndex));
                     break;
                 case ListChangedType.ItemChanged:
                     // we need to loop through the viewIndex and find our index based on the original indexes
-                    newIndex = e.OldIndex;
+                    newIndex = e.NewIndex;
                     // The base index is used to find the view position. Because the item is looked
                     // up by base index, a change to a row that the filter hides is ignored, and a
                     // change that would make a row leave the filter leaves it in place.
@@ -400,9 +406,6 @@ namespace LorroDor.Common.BindingListViewCollection {
         public void AddRange(IEnumerable<T> collection) {
             // WARNING: Fires the ItemAdded for each item added to the list.
             IEnumerator<T> enumerator = collection.GetEnumerator();
-            // Reset is called on a fresh enumerator; iterator-generated enumerators throw
-            // NotSupportedException from Reset, so such sequences cannot be passed here.
-            enumerator.Reset();
             while (enumerator.MoveNext()) {
                 list.Add(enumerator.Current);
             }
@@ -411,7 +414,6 @@ namespace LorroDor.Common.BindingListViewCollection {
 
         public void AddRange(IEnumerable collection) {
             IEnumerator enumerator = collection.GetEnumerator();
-            enumerator.Reset();
             while (enumerator.MoveNext()) {
                 list.Add((T)enumerator.Current);
             }
@@ -685,23 +687,21 @@ namespace LorroDor.Common.BindingListViewCollection {
                 IComparable xComparableValue = xValue as IComparable;
                 if (xComparableValue != null) {
                     // Only x's comparer is used when it exists. When only y is comparable,
-                    // y.CompareTo(x) is returned without negation, which yields the reversed
-                    // sense. A null value that meets another null falls through to ToString and
-                    // throws.
+                    // y.CompareTo(x) is negated to keep the sense of x against y.
                     compareResult = xComparableValue.CompareTo(yValue);
                     valueComparable = true;
                 }
                 else {
                     IComparable yComparableValue = yValue as IComparable;
                     if (yComparableValue != null) {
-                        compareResult = yComparableValue.CompareTo(xValue);
+                        compareResult = -yComparableValue.CompareTo(xValue);
                         valueComparable = true;
                     }
                 }
                 if (!valueComparable) {
                     // Neither side is comparable, so the values are compared as strings using the
                     // current culture.
-                    compareResult = xValue.ToString().CompareTo(yValue.ToString());
+                    compareResult = string.Compare(Convert.ToString(xValue, CultureInfo.CurrentCulture), Convert.ToString(yValue, CultureInfo.CurrentCulture));
                 }
 
                 if (sortDirection == ListSortDirection.Descending) {
@@ -962,22 +962,25 @@ namespace LorroDor.Common.BindingListViewCollection {
         #region ICancelAddNew Members
 
         /// <summary>
-        /// The itemIndex is passed to the source unchanged, so it is treated as a source position.
+        /// The itemIndex is a view position and is translated to its source position when it lies
+        /// within the view.
         /// </summary>
         public void CancelNew(int itemIndex) {
             ICancelAddNew cancelable = list as ICancelAddNew;
+            int baseIndex = (itemIndex >= 0 && itemIndex < viewIndex.Count) ? GetOriginalPosition(itemIndex) : itemIndex;
             if (cancelable != null) {
-                cancelable.CancelNew(itemIndex);
+                cancelable.CancelNew(baseIndex);
             }
             else {
-                list.RemoveAt(itemIndex);
+                list.RemoveAt(baseIndex);
+                UpdateView();
             }
         }
 
         public void EndNew(int itemIndex) {
             ICancelAddNew cancelable = list as ICancelAddNew;
             if (cancelable != null) {
-                cancelable.EndNew(itemIndex);
+                cancelable.EndNew((itemIndex >= 0 && itemIndex < viewIndex.Count) ? GetOriginalPosition(itemIndex) : itemIndex);
             }
         }
 

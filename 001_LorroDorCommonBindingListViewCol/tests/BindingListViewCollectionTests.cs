@@ -71,6 +71,26 @@ public class BindingListViewCollectionTests
         c.RemoveAt(1);
         Assert.Equal("1,5", Ids(c));
         Assert.Equal(4, c.List.Count);
+        c.AddRange(new[] { 6, 7 }.Select(id => new Row { Id = id, On = true }));
+        Assert.Equal("1,5,6,7", Ids(c));
+    }
+
+    [Fact]
+    public void BindingListSource_InsertsAndChangesReachTheView()
+    {
+        var source = new BindingList<Row>(Rows().List);
+        var c = new BindingListViewCollection<Row>(source);
+        source.Insert(0, new Row { Id = 0 });
+        Assert.Equal("0,1,2,3", Ids(c));
+        source[2] = new Row { Id = 9 };
+        Assert.Equal(9, c[2].Id);
+        c.Filter = "Id != 0";
+        c.Sort = "Id DESC";
+        var added = (Row)c.AddNew();
+        Assert.Same(added, c[c.Count - 1]);
+        c.CancelNew(c.Count - 1);
+        Assert.Equal("9,3,1", Ids(c));
+        Assert.Equal(4, source.Count);
     }
 
     [Fact]
@@ -93,6 +113,9 @@ public class BindingListViewCollectionTests
         Assert.Equal("1,3", Ids(c));
         Assert.Equal("Limit DESC", c.Sort);
         Assert.Throws<ArgumentException>(() => c.Sort = "Nope ASC");
+        c = new BindingListViewCollection<Row>(new List<Row> { new Row { Id = 1, Name = "b" }, new Row { Id = 2 }, new Row { Id = 3 } });
+        c.Sort = "Name DESC";
+        Assert.Equal(1, c[0].Id);
     }
 
     [Fact]
