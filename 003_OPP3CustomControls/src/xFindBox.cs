@@ -312,7 +312,7 @@ namespace OPP3CustomControls
 				for (int i = 0; i < oldListView.Items.Count; i++)
 				{
 					ListViewItem listItem = oldListView.Items[i];
-					for (int j = 0; j < oldListView.Columns.Count; j++)
+					for (int j = 0; j < oldListView.Columns.Count && j < listItem.SubItems.Count; j++)
 					{
 						string strValue = _caseSensitiveSearch ? listItem.SubItems[j].Text : listItem.SubItems[j].Text.ToLower();
 						// Columns of width 0 are hidden and are skipped.

@@ -160,9 +160,13 @@ public class FindBoxTests : IDisposable
         v.Columns.Add("hidden", 0);
         v.Items.Add(new ListViewItem(new[] { "one", "key" }));
         v.Items.Add(new ListViewItem(new[] { "key", "two" }));
+        v.Columns.Add("b", 50);
+        v.Items.Add(new ListViewItem("keys"));
         find.BoundGridControl = v;
         Type("key");
         Assert.Equal(new[] { 1 }, v.SelectedIndices.Cast<int>());
+        Forward.PerformClick();
+        Assert.Equal(new[] { 2 }, v.SelectedIndices.Cast<int>());
     }
 
     [Fact]
