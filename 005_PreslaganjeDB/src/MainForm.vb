@@ -56,9 +56,8 @@ Public Class MainForm
 
         ' The whole command line is searched, so any argument containing "/silent" turns silent
         ' mode on.
-        Dim comanda As String = System.Environment.CommandLine
         ' ako je u komandnoj liniji /silent onda smo u silent modu
-        Dim silent = comanda.Contains("/silent")
+        Dim silent = System.Environment.CommandLine.Contains("/silent")
         Dim TransakcijaIspravna As Boolean = False
 
         conn = New OdbcConnection("DSN=OPP;uid=;pwd=<password>;")
@@ -693,8 +692,7 @@ Public Class MainForm
                 novi_bt = max_id + 1
 
                 While (reader.Read())
-                    Dim par = New uredjeni_par(reader(ID), novi_bt)
-                    stari_novi.Add(par)
+                    stari_novi.Add(New uredjeni_par(reader(ID), novi_bt))
                     novi_bt += 1
                 End While
                 If Not reader Is Nothing Then
