@@ -225,7 +225,7 @@ static SQLRETURN connect(SQLHDBC dbc, SQLHWND w, SQLCHAR *in, SQLSMALLINT inlen,
 SQLRETURN SQLConnect(SQLHDBC dbc, SQLCHAR *dsn, SQLSMALLINT dsnlen, SQLCHAR *uid, SQLSMALLINT uidlen, SQLCHAR *pwd, SQLSMALLINT pwdlen)
 {
     char cs[300];
-    snprintf(cs, sizeof cs, "DSN=%.*s;", (int)(dsnlen == SQL_NTS ? (int)strlen((char *)dsn) : dsnlen), (char *)dsn);
+    snprintf(cs, sizeof cs, "DSN=%.*s;", dsnlen == SQL_NTS ? (int)strlen((char *)dsn) : dsnlen, (char *)dsn);
     return connect(dbc, 0, (SQLCHAR *)cs, SQL_NTS, 0, 0, 0, SQL_DRIVER_NOPROMPT);
 }
 SQLRETURN SQLDriverConnect(SQLHDBC dbc, SQLHWND w, SQLCHAR *in, SQLSMALLINT inlen, SQLCHAR *out, SQLSMALLINT outmax, SQLSMALLINT *outlen, SQLUSMALLINT compl)
@@ -250,7 +250,7 @@ SQLRETURN SQLGetConnectAttr(SQLHDBC dbc, SQLINTEGER attr, SQLPOINTER val, SQLINT
 /* SQLite names a column taken through a parenthesised join NAME:1; Access names it NAME. */
 static void plainname(SQLRETURN r, SQLPOINTER name, SQLSMALLINT *len)
 {
-    char *c = SQL_SUCCEEDED(r) && name ? strrchr((char *)name, ':') : 0;
+    char *c = SQL_SUCCEEDED(r) && name ? strrchr(name, ':') : 0;
     if (!c || !c[1] || c[1 + strspn(c + 1, "0123456789")]) return;
     *c = 0;
     if (len) *len = (SQLSMALLINT)(c - (char *)name);
