@@ -397,7 +397,7 @@ namespace OPP2XLS
 						currentWS.Cells[1, 6] = this.ponuda[poz].serijaProfila;
 						currentWS.Cells[2, 9] = this.ponuda[poz].komada;
 						currentWS.Cells[2, 10] = this.ponuda[poz].izvodjenje;
-						currentWS.Cells[2, maxStakala] = this.ponuda[poz].upustanjaKrila;
+						currentWS.Cells[2, 12] = this.ponuda[poz].upustanjaKrila;
 						currentWS.Cells[19, 7] = this.ponuda[poz].sirina;
 						currentWS.Cells[19, 9] = this.ponuda[poz].visina;
 						//-------------------------------------------------
