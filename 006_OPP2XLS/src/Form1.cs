@@ -710,16 +710,16 @@ namespace OPP2XLS
 				currentWS.Cells[4 + stakloCount, 7] = stakloCount + index * maxStakala;
 			}
 			// Numbering matches the two-block layout: entries 1..8 go in column 1, entries 9..16
-			// go in column 7 on the same rows 24..31. The literal 16 must equal maxOstaloga.
+			// go in column 7 on the same rows 24..31.
 			for(int sveOstaloCount = 1; sveOstaloCount <= maxOstaloga; sveOstaloCount++)
 			{
 				if(sveOstaloCount < 9)
 				{
-					currentWS.Cells[23 + sveOstaloCount, 1] = sveOstaloCount + index * 16;
+					currentWS.Cells[23 + sveOstaloCount, 1] = sveOstaloCount + index * maxOstaloga;
 				}
 				else
 				{
-					currentWS.Cells[23 + sveOstaloCount - 8, 7] = sveOstaloCount + index * 16;
+					currentWS.Cells[23 + sveOstaloCount - 8, 7] = sveOstaloCount + index * maxOstaloga;
 				}
 			}
 		}
