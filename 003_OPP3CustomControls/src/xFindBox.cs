@@ -101,9 +101,9 @@ namespace OPP3CustomControls
 		/// </summary>
 		private void grid_EnabledChanged(object sender, EventArgs e)
 		{
-			Control oldControl = sender as Control;
-			if (oldControl != null)
-				panel1.Enabled = oldControl.Enabled;
+			Control control = sender as Control;
+			if (control != null)
+				panel1.Enabled = control.Enabled;
 		}
 
 		private void listView_ColumnClick(object sender, ColumnClickEventArgs e)
@@ -193,22 +193,22 @@ namespace OPP3CustomControls
 		/// </summary>
 		private void PlugInEvents()
 		{
-			DataGridView oldDataGridView = _bindGridControl as DataGridView;
-			ListView oldListView = _bindGridControl as ListView;
-			ListBox oldListBox = _bindGridControl as ListBox;
+			DataGridView dataGridView = _bindGridControl as DataGridView;
+			ListView listView = _bindGridControl as ListView;
+			ListBox listBox = _bindGridControl as ListBox;
 
 			_bindGridControl.EnabledChanged += new EventHandler(grid_EnabledChanged);
 
-			if (oldDataGridView != null)
+			if (dataGridView != null)
 			{
-				oldDataGridView.ColumnHeaderMouseClick += new DataGridViewCellMouseEventHandler(dataGrid_ColumnHeaderMouseClick);
+				dataGridView.ColumnHeaderMouseClick += new DataGridViewCellMouseEventHandler(dataGrid_ColumnHeaderMouseClick);
 			}
-			else if (oldListView != null)
+			else if (listView != null)
 			{
-				oldListView.ColumnClick += new ColumnClickEventHandler(listView_ColumnClick);
+				listView.ColumnClick += new ColumnClickEventHandler(listView_ColumnClick);
 				return;
 			}
-			else if (oldListBox != null)
+			else if (listBox != null)
 			{
 				return;
 			}
@@ -224,38 +224,38 @@ namespace OPP3CustomControls
 		/// </summary>
 		private void ChangeSelection()
 		{
-			DataGridView oldDataGridView = _bindGridControl as DataGridView;
-			ListView oldListView = _bindGridControl as ListView;
-			ListBox oldListBox = _bindGridControl as ListBox;
+			DataGridView dataGridView = _bindGridControl as DataGridView;
+			ListView listView = _bindGridControl as ListView;
+			ListBox listBox = _bindGridControl as ListBox;
 
-			if (oldDataGridView != null)
+			if (dataGridView != null)
 			{
-				for (int i = 0; i < oldDataGridView.Rows.Count; i++)
-					oldDataGridView.Rows[i].Selected = false;
-				if (_filteredItems[_currentIndex] < oldDataGridView.Rows.Count)
+				for (int i = 0; i < dataGridView.Rows.Count; i++)
+					dataGridView.Rows[i].Selected = false;
+				if (_filteredItems[_currentIndex] < dataGridView.Rows.Count)
 				{
-					oldDataGridView.Rows[_filteredItems[_currentIndex]].Selected = true;
+					dataGridView.Rows[_filteredItems[_currentIndex]].Selected = true;
 					// Moving CurrentCell to the selected row makes the grid scroll that row into
 					// view.
-					oldDataGridView.CurrentCell = oldDataGridView.SelectedRows[0].Cells[0];
+					dataGridView.CurrentCell = dataGridView.SelectedRows[0].Cells[0];
 				}
 			}
-			else if (oldListView != null)
+			else if (listView != null)
 			{
-				for (int i = 0; i < oldListView.Items.Count; i++)
-					oldListView.Items[i].Selected = false;
-				if (_filteredItems[_currentIndex] < oldListView.Items.Count)
+				for (int i = 0; i < listView.Items.Count; i++)
+					listView.Items[i].Selected = false;
+				if (_filteredItems[_currentIndex] < listView.Items.Count)
 				{
-					oldListView.Items[_filteredItems[_currentIndex]].Selected = true;
-					oldListView.EnsureVisible(_filteredItems[_currentIndex]);
+					listView.Items[_filteredItems[_currentIndex]].Selected = true;
+					listView.EnsureVisible(_filteredItems[_currentIndex]);
 				}
 			}
-			else if (oldListBox != null)
+			else if (listBox != null)
 			{
-				oldListBox.SelectedItems.Clear();
-				if (_filteredItems[_currentIndex] < oldListBox.Items.Count)
+				listBox.SelectedItems.Clear();
+				if (_filteredItems[_currentIndex] < listBox.Items.Count)
 				{
-					oldListBox.SelectedIndex = _filteredItems[_currentIndex];
+					listBox.SelectedIndex = _filteredItems[_currentIndex];
 				}
 			}
 			else
@@ -276,21 +276,21 @@ namespace OPP3CustomControls
 			if (_bindGridControl == null)
 				return;
 
-			DataGridView oldDataGridView = _bindGridControl as DataGridView;
-			ListView oldListView = _bindGridControl as ListView;
-			ListBox oldListBox = _bindGridControl as ListBox;
+			DataGridView dataGridView = _bindGridControl as DataGridView;
+			ListView listView = _bindGridControl as ListView;
+			ListBox listBox = _bindGridControl as ListBox;
 
-			if (oldDataGridView != null)
+			if (dataGridView != null)
 			{
-				for (int i = 0; i < oldDataGridView.Rows.Count; i++)
+				for (int i = 0; i < dataGridView.Rows.Count; i++)
 				{
-					DataGridViewRow dataRow = oldDataGridView.Rows[i];
+					DataGridViewRow dataRow = dataGridView.Rows[i];
 					for (int j = 0; j < dataRow.Cells.Count; j++)
 					{
 						string strValue = _caseSensitiveSearch ? Convert.ToString(dataRow.Cells[j].Value) : Convert.ToString(dataRow.Cells[j].Value).ToLower();
 						// Only read-only columns are searched; editable columns never produce a
 						// match.
-						if (oldDataGridView.Columns[j].ReadOnly && !string.IsNullOrEmpty(strValue) && !string.IsNullOrEmpty(xTextBox_value.Text) && (strValue.IndexOf(_caseSensitiveSearch ? xTextBox_value.Text : xTextBox_value.Text.ToLower()) != -1))
+						if (dataGridView.Columns[j].ReadOnly && !string.IsNullOrEmpty(strValue) && !string.IsNullOrEmpty(xTextBox_value.Text) && (strValue.IndexOf(_caseSensitiveSearch ? xTextBox_value.Text : xTextBox_value.Text.ToLower()) != -1))
 						{
 							_filteredItems.Add(i);
 							// One entry per row, even when several cells match.
@@ -298,55 +298,55 @@ namespace OPP3CustomControls
 						}
 					}
 				}
-				for (int i = 0; i < oldDataGridView.Rows.Count; i++)
-					oldDataGridView.Rows[i].Selected = false;
+				for (int i = 0; i < dataGridView.Rows.Count; i++)
+					dataGridView.Rows[i].Selected = false;
 				if (_filteredItems.Count > 0)
 				{
 					_currentIndex = 0;
-					oldDataGridView.Rows[_filteredItems[0]].Selected = true;
-					oldDataGridView.CurrentCell = oldDataGridView.SelectedRows[0].Cells[0];
+					dataGridView.Rows[_filteredItems[0]].Selected = true;
+					dataGridView.CurrentCell = dataGridView.SelectedRows[0].Cells[0];
 				}
 			}
-			else if (oldListView != null)
+			else if (listView != null)
 			{
-				for (int i = 0; i < oldListView.Items.Count; i++)
+				for (int i = 0; i < listView.Items.Count; i++)
 				{
-					ListViewItem listItem = oldListView.Items[i];
-					for (int j = 0; j < oldListView.Columns.Count && j < listItem.SubItems.Count; j++)
+					ListViewItem listItem = listView.Items[i];
+					for (int j = 0; j < listView.Columns.Count && j < listItem.SubItems.Count; j++)
 					{
 						string strValue = _caseSensitiveSearch ? listItem.SubItems[j].Text : listItem.SubItems[j].Text.ToLower();
 						// Columns of width 0 are hidden and are skipped.
-						if (oldListView.Columns[j].Width > 0 && !string.IsNullOrEmpty(strValue) && !string.IsNullOrEmpty(xTextBox_value.Text) && (strValue.IndexOf(_caseSensitiveSearch ? xTextBox_value.Text : xTextBox_value.Text.ToLower()) != -1))
+						if (listView.Columns[j].Width > 0 && !string.IsNullOrEmpty(strValue) && !string.IsNullOrEmpty(xTextBox_value.Text) && (strValue.IndexOf(_caseSensitiveSearch ? xTextBox_value.Text : xTextBox_value.Text.ToLower()) != -1))
 						{
 							_filteredItems.Add(i);
 							break;
 						}
 					}
 				}
-				for (int i = 0; i < oldListView.Items.Count; i++)
-					oldListView.Items[i].Selected = false;
+				for (int i = 0; i < listView.Items.Count; i++)
+					listView.Items[i].Selected = false;
 				if (_filteredItems.Count > 0)
 				{
 					_currentIndex = 0;
-					oldListView.Items[_filteredItems[0]].Selected = true; ;
-					oldListView.EnsureVisible(_filteredItems[0]);
+					listView.Items[_filteredItems[0]].Selected = true; ;
+					listView.EnsureVisible(_filteredItems[0]);
 				}
 			}
-			else if (oldListBox != null)
+			else if (listBox != null)
 			{
-				for (int i = 0; i < oldListBox.Items.Count; i++)
+				for (int i = 0; i < listBox.Items.Count; i++)
 				{
-					string strValue = _caseSensitiveSearch ? oldListBox.Items[i].ToString() : oldListBox.Items[i].ToString().ToLower();
+					string strValue = _caseSensitiveSearch ? listBox.Items[i].ToString() : listBox.Items[i].ToString().ToLower();
 					if (!string.IsNullOrEmpty(strValue) && !string.IsNullOrEmpty(xTextBox_value.Text) && (strValue.IndexOf(_caseSensitiveSearch ? xTextBox_value.Text : xTextBox_value.Text.ToLower()) != -1))
 					{
 						_filteredItems.Add(i);
 					}
 				}
-				oldListBox.SelectedItems.Clear();
+				listBox.SelectedItems.Clear();
 				if (_filteredItems.Count > 0)
 				{
 					_currentIndex = 0;
-					oldListBox.SelectedIndex = _filteredItems[0];
+					listBox.SelectedIndex = _filteredItems[0];
 				}
 			}
 			else
