@@ -433,8 +433,8 @@ Public Class DostupnostRoletni
             If obj Is Nothing OrElse Not Me.GetType().Equals(obj.GetType()) Then
                 Return False
             Else
-                Dim comOrganizationTemp As DostupnostUBojama = CType(obj, DostupnostUBojama)
-                Return _id_grp_prof = comOrganizationTemp._id_grp_prof And _id_boje = comOrganizationTemp._id_boje
+                Dim dostupnost As DostupnostUBojama = CType(obj, DostupnostUBojama)
+                Return _id_grp_prof = dostupnost._id_grp_prof And _id_boje = dostupnost._id_boje
 
             End If
         End Function

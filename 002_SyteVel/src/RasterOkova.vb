@@ -1261,13 +1261,13 @@ Public Class RasterOkova
             If Not .BOF And Not .EOF Then
                 .MoveFirst()
 
-                Dim intDierno As Integer = -1
+                Dim intDimenzija As Integer = -1
                 While Not .EOF
-                    intDierno = -1
+                    intDimenzija = -1
                     ' A DIMENZIJA that does not parse as an integer adds 0, since TryParse sets
                     ' the result to 0 on failure.
-                    Integer.TryParse(.Fields("DIMENZIJA").Value, intDierno)
-                    falcne_sirine.Add(intDierno)
+                    Integer.TryParse(.Fields("DIMENZIJA").Value, intDimenzija)
+                    falcne_sirine.Add(intDimenzija)
                     .MoveNext()
                 End While
 
@@ -1281,12 +1281,12 @@ Public Class RasterOkova
             If Not .BOF And Not .EOF Then
                 .MoveFirst()
 
-                Dim intDierno As Integer = -1
+                Dim intDimenzija As Integer = -1
 
                 While Not .EOF
-                    intDierno = -1
-                    Integer.TryParse(.Fields("DIMENZIJA").Value, intDierno)
-                    falcne_visine.Add(intDierno)
+                    intDimenzija = -1
+                    Integer.TryParse(.Fields("DIMENZIJA").Value, intDimenzija)
+                    falcne_visine.Add(intDimenzija)
                     .MoveNext()
                 End While
             End If

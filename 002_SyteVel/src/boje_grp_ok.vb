@@ -231,7 +231,7 @@ Friend Class boje_grp_ok
 
     Private Sub btnZatvori_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnZatvori.Click
 
-        Dim pellerio_omiljene As Boolean = False
+        Dim imaPromena As Boolean = False
 
         '(Za svaki slucaj) Podesavamo filter da ne bismo dobili podskup liste!
         _pridruzene_boje.Filter = String.Empty
@@ -242,11 +242,11 @@ Friend Class boje_grp_ok
             ' Any state other than eNedefinisano counts as a pending change. The user is asked to
             ' confirm only when there is one.
             If boja_grp_prof.Stanje <> eStanjeGrpProfBoje.eNedefinisano Then
-                pellerio_omiljene = True
+                imaPromena = True
             End If
         Next boja_grp_prof
 
-        If pellerio_omiljene Then
+        If imaPromena Then
             If MsgBox(Prevedi(1059), MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
         End If
 

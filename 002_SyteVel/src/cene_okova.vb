@@ -232,12 +232,12 @@ Friend Class cene_okova
         End If
 
         Dim i As Integer
-        Dim tazi As Boolean = False
+        Dim nasao As Boolean = False
         ' If id_boje matches no item, no colour is selected and the part list is not reloaded.
         For i = 0 To Me.cmbBoja.Items.Count - 1
             If CType(cmbBoja.Items(i), UredjeniPar).Drugi = id_boje Then
                 cmbBoja.SelectedIndex = i
-                tazi = True
+                nasao = True
                 Exit For
             End If
         Next
@@ -464,16 +464,16 @@ Friend Class cene_okova
 
         ' selektovace se iste vr. koja je imala prilikom zatvaranja forme
         Dim i As Integer
-        Dim tazi As Boolean = False
+        Dim nasao As Boolean = False
         For i = 0 To Me.cmb_grp_prof.Items.Count - 1
             If CType(Me.cmb_grp_prof.Items(i), UredjeniPar).Drugi = Me.id_grp_prof Then
                 Me.cmb_grp_prof.SelectedIndex = i
-                tazi = True
+                nasao = True
                 Exit For
             End If
         Next
 
-        If Not tazi Then
+        If Not nasao Then
             ' The combo is sorted, so index 0 is the first name alphabetically.
             Me.cmb_grp_prof.SelectedIndex = 0
         End If
@@ -513,16 +513,16 @@ Friend Class cene_okova
 
         ' selektovace se ista vr. koja je imala prilikom zatvaranja forme
         Dim i As Integer
-        Dim tazi As Boolean = False
+        Dim nasao As Boolean = False
         For i = 0 To Me.cmb_grp_ok.Items.Count - 1
             If CType(Me.cmb_grp_ok.Items(i), UredjeniPar).Drugi = Me.id_grp_ok Then
                 Me.cmb_grp_ok.SelectedIndex = i
-                tazi = True
+                nasao = True
                 Exit For
             End If
         Next
 
-        If Not tazi Then
+        If Not nasao Then
             ' The combo is sorted, so index 0 is the first name alphabetically.
             Me.cmb_grp_ok.SelectedIndex = 0
         End If

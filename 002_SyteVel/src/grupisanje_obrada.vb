@@ -482,11 +482,11 @@ Public Class grupisanje_obrada
     End Sub
 
     Private Sub btn_podrazumevana_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_podrazumevana.Click
-        Dim respoisano As Boolean
-        respoisano = CType(lst_grp_obrade.SelectedItem, Nez_obrade).Podrazumevana
+        Dim podrazumevana As Boolean
+        podrazumevana = CType(lst_grp_obrade.SelectedItem, Nez_obrade).Podrazumevana
         ' Flips the flag between 0 and 1 for the selected group. Other groups keep their DEFAULT
         ' value.
-        strSQL = "UPDATE NEZ_OBRADE SET DEFAULT = " & IIf(respoisano, 0, 1)
+        strSQL = "UPDATE NEZ_OBRADE SET DEFAULT = " & IIf(podrazumevana, 0, 1)
         strSQL = strSQL & " WHERE ID_NEZ_OBR = " & lst_grp_obrade.SelectedItem.ID_nez_obr
         komandaCom.ActiveConnection = MainFrame.DefInstance.conn
         komandaCom.CommandText = strSQL

@@ -37,7 +37,7 @@ Partial Friend Class kopiranje_roletni
         Dim DOD_postoji As Boolean
         Dim OpremeKolekcija_novo As ArrayList
         Dim IzvodenjeKod As Delovi_ROL
-        Dim tom As CWaitCursor
+        Dim kursor As CWaitCursor
         Dim PROF_gumai1 As Integer
         Dim PROF_gumai2 As Integer
         Dim idx_gume As Integer
@@ -46,7 +46,7 @@ Partial Friend Class kopiranje_roletni
         Dim element_O As Deo_opreme
         Dim oprema_SD As Oprema_roletni
         Dim element_N As Deo_opreme
-        tom = New CWaitCursor
+        kursor = New CWaitCursor
         ' Both a name and a target group are required before anything is read.
         If txt_naziv_nove.Text = "" Or cmb_nova_grp_prof.SelectedIndex < 0 Then
             MsgBox(prevedi(496))
@@ -157,12 +157,12 @@ Partial Friend Class kopiranje_roletni
             End If
         End If
         ' Nothing is written before the user answers Yes. The wait cursor is shown only after
-        ' this point, even though tom is created at the start.
+        ' this point, even though kursor is created at the start.
         If MsgBox(prevedi(502), MsgBoxStyle.YesNo) = MsgBoxResult.No Then
             Exit Sub
         End If
 
-        tom.SetCursor()
+        kursor.SetCursor()
 
         tmp_stara_nov_OJ = 0
         tmp_novi_nov_OJ = 0

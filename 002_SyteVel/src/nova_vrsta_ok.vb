@@ -126,7 +126,7 @@ Err_Handler:
 	
 	Private Sub btn_unesi_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btn_unesi.Click
 		Dim id_vrsta_ok As Integer
-        Dim sntx As Short
+        Dim akcija As Short
         Dim komentar As String
 
         On Error GoTo Err_Handler
@@ -196,9 +196,9 @@ Err_Handler:
 
             ' 0 marks an insert here and 1 marks an update in the edit branch. Both pass the same
             ' comment text.
-            sntx = 0
+            akcija = 0
             komentar = deklaracije.Prevedi(407) & " " & txt_naziv.Text
-            deklaracije.NapraviLockFajl(sntx, komentar)
+            deklaracije.NapraviLockFajl(akcija, komentar)
 		Else
 			
 			If txt_naziv.Text = "" Then
@@ -259,9 +259,9 @@ Err_Handler:
             End If
 
             MainFrame.DefInstance.conn.CommitTrans()
-            sntx = 1
+            akcija = 1
             komentar = deklaracije.Prevedi(407) & " " & txt_naziv.Text
-            deklaracije.NapraviLockFajl(sntx, komentar)
+            deklaracije.NapraviLockFajl(akcija, komentar)
         End If
 
         MainFrame.DefInstance.OpenPro.SelektujKombo()
