@@ -398,7 +398,7 @@ Public Class KlijentskeVrsteOkova
 
 
             'Oznacavanje nove vrste kao klijentske izmene prethodne standardne vrste okova
-            strSQL = "UPDATE VRSTE_OK_KLIJENTI SET ID_VRSTE_OK_KLIJENT = " + CStr(CInt(max_id_vrste_ok + 1))
+            strSQL = "UPDATE VRSTE_OK_KLIJENTI SET ID_VRSTE_OK_KLIJENT = " + CStr(max_id_vrste_ok + 1)
             strSQL = strSQL + " WHERE ID_VRSTE_OK_DEFAULT = " + CStr(red.Drugi)
             strSQL = strSQL + " AND ID_GRP_OK = " + CStr(_id_grp_ok)
             strSQL = strSQL + " AND ID_KLIJENTA = " + CStr(_id_klijenta)
@@ -507,7 +507,7 @@ Public Class KlijentskeVrsteOkova
             dlg = Nothing
         End If
 
-        dlg = New nova_vrsta_ok(Integer.Parse(CStr(par_okova.id_vrste_klijent)), _id_grp_ok, -1)
+        dlg = New nova_vrsta_ok(par_okova.id_vrste_klijent, _id_grp_ok, -1)
         dlg.ShowDialog()
 
     End Sub

@@ -588,7 +588,7 @@ Friend Class kopiranje_grp_prof
 			strSQL = "INSERT INTO SIS_KITLAJSNA ( ID_SIS_KITLAJSNE, ID_GRP_PROF, "
 			strSQL = strSQL & "NAZIV_SIS_KITLAJSNE, ID_GORE, ID_DOLE, ID_LEVO, ID_DESNO, "
 			strSQL = strSQL & "GO_DE, GO_LE, DO_DE, DO_LE, LE_GO, LE_DO, DE_GO, DE_DO ) "
-			strSQL = strSQL & "SELECT " & CInt(identMinSisKitLajsna) & " + ID_SIS_KITLAJSNE , "
+			strSQL = strSQL & "SELECT " & identMinSisKitLajsna & " + ID_SIS_KITLAJSNE , "
 			strSQL = strSQL & nova_sifra_grp_prof & ", NAZIV_SIS_KITLAJSNE, "
 			' The four side references point to single beads in KITLAJSNA, so they use the bead
 			' offset, not the bead-system offset.
@@ -614,7 +614,7 @@ Friend Class kopiranje_grp_prof
 			Refresh()
 			strSQL = "INSERT INTO OJ_PROF ( ID_OJ_PROF, NAZIV_OJ, FOR_OJ, CENA, "
 			strSQL = strSQL & "RABATNA_GRUPA, ID_GRP_PROF, NOMINALNA_DUZINA, PUTANJA_SLIKE, RADNA_MESTA, DEBLJINA_NOZA ) "
-			strSQL = strSQL & "SELECT " & CInt(identMinOJ_prof) & " + ID_OJ_PROF, "
+			strSQL = strSQL & "SELECT " & identMinOJ_prof & " + ID_OJ_PROF, "
 			strSQL = strSQL & "NAZIV_OJ, "
 			strSQL = strSQL & "FOR_OJ, CENA, RABATNA_GRUPA, "
 			strSQL = strSQL & nova_sifra_grp_prof & ", NOMINALNA_DUZINA, PUTANJA_SLIKE, RADNA_MESTA, DEBLJINA_NOZA FROM OJ_PROF WHERE ID_GRP_PROF =" & id_grp_prof

@@ -209,10 +209,10 @@ Friend Class produzetak
                     If dodatni_profili.Count > 0 Then
                         For Each dod_prof As dod_prof_prid In dodatni_profili
                             strSQL = "INSERT INTO PRID_DOD_EL VALUES (" & max_gl_prof + 1
-                            strSQL = strSQL + "," & CType(dod_prof, dod_prof_prid).ID
-                            strSQL = strSQL + "," & CType(dod_prof, dod_prof_prid).Tip
-                            strSQL = strSQL + "," & CType(dod_prof, dod_prof_prid).Visestruki
-                            strSQL = strSQL + ",'" & Replace(CType(dod_prof, dod_prof_prid).Formula, "'", "''") + "')"
+                            strSQL = strSQL + "," & dod_prof.ID
+                            strSQL = strSQL + "," & dod_prof.Tip
+                            strSQL = strSQL + "," & dod_prof.Visestruki
+                            strSQL = strSQL + ",'" & Replace(dod_prof.Formula, "'", "''") + "')"
                             comm.CommandText = strSQL
                             comm.Execute()
                         Next
@@ -272,10 +272,10 @@ Friend Class produzetak
                         comm.Execute()
                         For Each dod_prof As dod_prof_prid In dodatni_profili
                             strSQL = "INSERT INTO PRID_DOD_EL VALUES (" & id_gl_prof
-                            strSQL = strSQL + "," & CType(dod_prof, dod_prof_prid).ID
-                            strSQL = strSQL + "," & CType(dod_prof, dod_prof_prid).Tip
-                            strSQL = strSQL + "," & CType(dod_prof, dod_prof_prid).Visestruki
-                            strSQL = strSQL + ",'" & Replace(CType(dod_prof, dod_prof_prid).Formula, "'", "''") + "')"
+                            strSQL = strSQL + "," & dod_prof.ID
+                            strSQL = strSQL + "," & dod_prof.Tip
+                            strSQL = strSQL + "," & dod_prof.Visestruki
+                            strSQL = strSQL + ",'" & Replace(dod_prof.Formula, "'", "''") + "')"
                             comm.CommandText = strSQL
                             comm.Execute()
                         Next

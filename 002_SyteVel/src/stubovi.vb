@@ -198,10 +198,10 @@ Friend Class stubovi
                     Dim dodatni As dod_prof_prid
                     For Each dodatni In dodatni_profili
                         strSQL = "INSERT INTO PRID_DOD_EL VALUES (" & CType(id_gl_prof + 1, String)
-                        strSQL = strSQL & "," & CType(CType(dodatni, dod_prof_prid).ID, String)
-                        strSQL = strSQL & "," & CStr(CType(dodatni, dod_prof_prid).Tip)
-                        strSQL = strSQL & "," & CStr(CType(dodatni, dod_prof_prid).Visestruki)
-                        strSQL = strSQL & ",'" & Replace(CType(dodatni, dod_prof_prid).Formula, "'", "''") & "')"
+                        strSQL = strSQL & "," & CType(dodatni.ID, String)
+                        strSQL = strSQL & "," & CStr(dodatni.Tip)
+                        strSQL = strSQL & "," & CStr(dodatni.Visestruki)
+                        strSQL = strSQL & ",'" & Replace(dodatni.Formula, "'", "''") & "')"
 
                         comm.CommandText = strSQL
                         comm.Execute()
@@ -266,10 +266,10 @@ Friend Class stubovi
                     Dim dodatni As dod_prof_prid
                     For Each dodatni In dodatni_profili
                         strSQL = "INSERT INTO PRID_DOD_EL VALUES (" & CType(id_gl_prof, String)
-                        strSQL = strSQL & "," & CType(CType(dodatni, dod_prof_prid).ID, String)
-                        strSQL = strSQL & "," & CStr(CType(dodatni, dod_prof_prid).Tip)
-                        strSQL = strSQL & "," & CStr(CType(dodatni, dod_prof_prid).Visestruki)
-                        strSQL = strSQL & ",'" & Replace(CType(dodatni, dod_prof_prid).Formula, "'", "''") & "')"
+                        strSQL = strSQL & "," & CType(dodatni.ID, String)
+                        strSQL = strSQL & "," & CStr(dodatni.Tip)
+                        strSQL = strSQL & "," & CStr(dodatni.Visestruki)
+                        strSQL = strSQL & ",'" & Replace(dodatni.Formula, "'", "''") & "')"
 
                         comm.CommandText = strSQL
                         comm.Execute()
