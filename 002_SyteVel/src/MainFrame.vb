@@ -279,8 +279,7 @@ Partial Friend Class MainFrame
     Private Function GetCommandLineArgs() As String()
         Dim split As String = " "
         Dim Command_Args As String = Microsoft.VisualBasic.Command()
-        Dim aaargs As String() = Command_Args.Split(split.ToCharArray)
-        Return aaargs
+        Return Command_Args.Split(split.ToCharArray)
     End Function
     ''' <summary>
     ''' Three entries set the password when args(1) is "/pass", otherwise the username. Four entries

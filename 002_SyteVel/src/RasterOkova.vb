@@ -1177,8 +1177,7 @@ Public Class RasterOkova
         ListBox_sir.ClearItems()
 
         For Each sirina As Double In _sirine
-            Dim cete As Integer = CInt(sirina)
-            ListBox_sir.AddItem(cete)
+            ListBox_sir.AddItem(CInt(sirina))
         Next
     End Sub
 
@@ -1188,8 +1187,7 @@ Public Class RasterOkova
         ListBox_vis.ClearItems()
 
         For Each visina As Double In _visine
-            Dim cete As Integer = CInt(visina)
-            ListBox_vis.AddItem(cete)
+            ListBox_vis.AddItem(CInt(visina))
         Next
     End Sub
 

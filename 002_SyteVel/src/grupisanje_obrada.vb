@@ -44,8 +44,7 @@ Public Class grupisanje_obrada
         Public Overrides Function ToString() As String
             ' The default group is shown in brackets. A group named A shows as "[ A ]" when
             ' default and as "A" otherwise.
-            Dim out As String = IIf(Podrazumevana = True, "[ " & Naziv & " ]", Naziv)
-            Return out
+            Return IIf(Podrazumevana = True, "[ " & Naziv & " ]", Naziv)
         End Function
 
         Public Sub New(ByVal ID As Int32, ByVal Naziv As String, ByVal podrazumevana As Integer)

@@ -34,8 +34,7 @@ Friend Class gume2
         ''' The colour name is what lst_boje and cmb_boja display.
         ''' </summary>
         Public Overrides Function ToString() As String
-            Dim sreturn As String = _naziv_boje
-            Return sreturn
+            Return _naziv_boje
         End Function
 
     End Class
