@@ -531,31 +531,31 @@ Partial Public Class OpenPROmain2
                                         ' Integer.Parse on ID_TIP_PROF throws if the field is Null
                                         ' or not numeric, and that sends the whole list into the
                                         ' Catch.
-                                        If ProveriTipProfila(Integer.Parse(.Fields("ID_TIP_PROF").Value), 0) Then
+                                        If ProveriTipProfila(Integer.Parse(.Fields("ID_TIP_PROF").Value), TipProfila.ram) Then
                                             fProvera = True
                                         End If
                                     Case RADNI_ELEMENT.RE_PROFIL_KRILO
-                                        If ProveriTipProfila(Integer.Parse(.Fields("ID_TIP_PROF").Value), 1) Then
+                                        If ProveriTipProfila(Integer.Parse(.Fields("ID_TIP_PROF").Value), TipProfila.krilo) Then
                                             fProvera = True
                                         End If
                                     Case RADNI_ELEMENT.RE_PROFIL_STUB
-                                        If ProveriTipProfila(Integer.Parse(.Fields("ID_TIP_PROF").Value), 2) Then
+                                        If ProveriTipProfila(Integer.Parse(.Fields("ID_TIP_PROF").Value), TipProfila.stub) Then
                                             fProvera = True
                                         End If
                                     Case RADNI_ELEMENT.RE_PROFIL_LSTUB
-                                        If ProveriTipProfila(Integer.Parse(.Fields("ID_TIP_PROF").Value), 3) Then
+                                        If ProveriTipProfila(Integer.Parse(.Fields("ID_TIP_PROF").Value), TipProfila.lstub) Then
                                             fProvera = True
                                         End If
                                     Case RADNI_ELEMENT.RE_PROFIL_SPOJNICA
-                                        If ProveriTipProfila(Integer.Parse(.Fields("ID_TIP_PROF").Value), 4) Then
+                                        If ProveriTipProfila(Integer.Parse(.Fields("ID_TIP_PROF").Value), TipProfila.spojnica) Then
                                             fProvera = True
                                         End If
                                     Case RADNI_ELEMENT.RE_PROFIL_PRODUZETAK
-                                        If ProveriTipProfila(Integer.Parse(.Fields("ID_TIP_PROF").Value), 7) Then
+                                        If ProveriTipProfila(Integer.Parse(.Fields("ID_TIP_PROF").Value), TipProfila.produzetak) Then
                                             fProvera = True
                                         End If
                                     Case RADNI_ELEMENT.RE_PROFIL_ADAPTER
-                                        If ProveriTipProfila(Integer.Parse(.Fields("ID_TIP_PROF").Value), 6) Then
+                                        If ProveriTipProfila(Integer.Parse(.Fields("ID_TIP_PROF").Value), TipProfila.adapter) Then
                                             fProvera = True
                                         End If
                                 End Select
@@ -1021,23 +1021,23 @@ Partial Public Class OpenPROmain2
                                     Case RADNI_ELEMENT.RE_PROFILI_ROLETNI
                                         fProvera = True
                                     Case RADNI_ELEMENT.RE_ROLETNA_KUTIJA
-                                        If ProveriTipProfila(Integer.Parse(.Fields("ID_TIP_PROF").Value), 10) Then
+                                        If ProveriTipProfila(Integer.Parse(.Fields("ID_TIP_PROF").Value), TipProfila.kutija) Then
                                             fProvera = True
                                         End If
                                     Case RADNI_ELEMENT.RE_ROLETNA_VODJICA
                                         ' Two type codes are accepted here and for LAMELICA. Or
                                         ' evaluates both calls, so the field is parsed twice.
-                                        If ProveriTipProfila(Integer.Parse(.Fields("ID_TIP_PROF").Value), 11) _
-                                        Or ProveriTipProfila(Integer.Parse(.Fields("ID_TIP_PROF").Value), 12) Then
+                                        If ProveriTipProfila(Integer.Parse(.Fields("ID_TIP_PROF").Value), TipProfila.jvodjica) _
+                                        Or ProveriTipProfila(Integer.Parse(.Fields("ID_TIP_PROF").Value), TipProfila.dvodjica) Then
                                             fProvera = True
                                         End If
                                     Case RADNI_ELEMENT.RE_ROLETNA_LAMELICA
-                                        If ProveriTipProfila(Integer.Parse(.Fields("ID_TIP_PROF").Value), 13) _
-                                        Or ProveriTipProfila(Integer.Parse(.Fields("ID_TIP_PROF").Value), 14) Then
+                                        If ProveriTipProfila(Integer.Parse(.Fields("ID_TIP_PROF").Value), TipProfila.lamelica) _
+                                        Or ProveriTipProfila(Integer.Parse(.Fields("ID_TIP_PROF").Value), TipProfila.plamelica) Then
                                             fProvera = True
                                         End If
                                     Case RADNI_ELEMENT.RE_ROLETNA_SPOJNICA
-                                        If ProveriTipProfila(Integer.Parse(.Fields("ID_TIP_PROF").Value), 16) Then
+                                        If ProveriTipProfila(Integer.Parse(.Fields("ID_TIP_PROF").Value), TipProfila.spojnicakutije) Then
                                             fProvera = True
                                         End If
                                 End Select

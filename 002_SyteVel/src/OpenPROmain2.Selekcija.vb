@@ -13,40 +13,40 @@ Partial Public Class OpenPROmain2
            Dim res As Boolean
            Dim brojnik As Integer
            Select Case tip
-               Case 0
+               Case TipProfila.ram
                    ret = deklaracije.VratiTipProfilaLong("RAM")
-               Case 1
+               Case TipProfila.krilo
                    ret = deklaracije.VratiTipProfilaLong("KRILO")
-               Case 2
+               Case TipProfila.stub
                    ret = deklaracije.VratiTipProfilaLong("STUB")
-               Case 5
+               Case TipProfila.preckica
                    ret = deklaracije.VratiTipProfilaLong("PRECKICA")
-               Case 3
+               Case TipProfila.lstub
                    ret = deklaracije.VratiTipProfilaLong("LSTUB")
-               Case 4
+               Case TipProfila.spojnica
                    ret = deklaracije.VratiTipProfilaLong("SPOJNICA")
-               Case 6
+               Case TipProfila.adapter
                    ret = deklaracije.VratiTipProfilaLong("ADAPTER")
-               Case 7
+               Case TipProfila.produzetak
                    ret = deklaracije.VratiTipProfilaLong("PRODUZETAK")
-               Case 8
+               Case TipProfila.vkutija
                    ret = deklaracije.VratiTipProfilaLong("V_KUTIJA")
-               Case 9
+               Case TipProfila.vpodela
                    ret = deklaracije.VratiTipProfilaLong("V_PODELA")
-               Case 10
+               Case TipProfila.kutija
                    ret = deklaracije.VratiTipProfilaLong("KUTIJA")
-               Case 11
+               Case TipProfila.jvodjica
                    ret = deklaracije.VratiTipProfilaLong("1_VODJICA")
-               Case 12
+               Case TipProfila.dvodjica
                    ret = deklaracije.VratiTipProfilaLong("2_VODJICA")
 
-               Case 13
+               Case TipProfila.lamelica
                    ret = deklaracije.VratiTipProfilaLong("LAMELICA")
-               Case 14
+               Case TipProfila.plamelica
                    ret = deklaracije.VratiTipProfilaLong("P_LAMELICA")
-               Case 15
+               Case TipProfila.voklagija
                    ret = deklaracije.VratiTipProfilaLong("V_OKLAGIJA")
-               Case 16
+               Case TipProfila.spojnicakutije
                    ret = deklaracije.VratiTipProfilaLong("SPOJNICA_KUTIJE")
 
            End Select

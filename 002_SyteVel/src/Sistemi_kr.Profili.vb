@@ -105,10 +105,10 @@ Partial Friend Class Sistemi_kr
 
                     Do While Not .EOF
 
-                        ' Profiles that pass check 1 fill the four side combos and both ob combos.
-                        ' Profiles that pass check 3 fill the post combo. One profile may pass
-                        ' both checks and appear in both sets.
-                        If OpenPROmain2.ProveriTipProfila(Integer.Parse(CStr(.Fields("id_tip_prof").Value)), 1) Then
+                        ' Profiles that pass the krilo check fill the four side combos and both ob
+                        ' combos. Profiles that pass the lstub check fill the post combo. One profile
+                        ' may pass both checks and appear in both sets.
+                        If OpenPROmain2.ProveriTipProfila(Integer.Parse(CStr(.Fields("id_tip_prof").Value)), TipProfila.krilo) Then
                             unos = .Fields("SIFRA_GL_PROF").Value.ToString & " - " & .Fields("IME_GL_PROF").Value.ToString
                             ' Each combo gets its own UredjeniPar instance with the same text and
                             ' id.
@@ -119,7 +119,7 @@ Partial Friend Class Sistemi_kr
                             cmb_ob1.Items.Add(New UredjeniPar(unos, Integer.Parse(CStr(.Fields("id_gl_prof").Value))))
                             cmb_ob2.Items.Add(New UredjeniPar(unos, Integer.Parse(CStr(.Fields("id_gl_prof").Value))))
                         End If
-                        If OpenPROmain2.ProveriTipProfila(Integer.Parse(CStr(.Fields("id_tip_prof").Value)), 3) Then
+                        If OpenPROmain2.ProveriTipProfila(Integer.Parse(CStr(.Fields("id_tip_prof").Value)), TipProfila.lstub) Then
                             unos = .Fields("SIFRA_GL_PROF").Value.ToString & " - " & .Fields("IME_GL_PROF").Value.ToString
                             cmb_lstub.Items.Add(New UredjeniPar(unos, Integer.Parse(CStr(.Fields("id_gl_prof").Value))))
                         End If
@@ -438,7 +438,7 @@ Partial Friend Class Sistemi_kr
                     Do While Not .EOF
                         ' Same split by type check as in popuniProfile. The two fill paths must
                         ' stay alike, so a new system and an edited one offer the same profiles.
-                        If OpenPROmain2.ProveriTipProfila(Integer.Parse(CStr(.Fields("id_tip_prof").Value)), 1) Then
+                        If OpenPROmain2.ProveriTipProfila(Integer.Parse(CStr(.Fields("id_tip_prof").Value)), TipProfila.krilo) Then
                             unos = .Fields("SIFRA_GL_PROF").Value.ToString & " - " & .Fields("IME_GL_PROF").Value.ToString
                             cmb_gore.Items.Add(New UredjeniPar(unos, Integer.Parse(CStr(.Fields("id_gl_prof").Value))))
                             cmb_dole.Items.Add(New UredjeniPar(unos, Integer.Parse(CStr(.Fields("id_gl_prof").Value))))
@@ -447,7 +447,7 @@ Partial Friend Class Sistemi_kr
                             cmb_ob1.Items.Add(New UredjeniPar(unos, Integer.Parse(CStr(.Fields("id_gl_prof").Value))))
                             cmb_ob2.Items.Add(New UredjeniPar(unos, Integer.Parse(CStr(.Fields("id_gl_prof").Value))))
                         End If
-                        If OpenPROmain2.ProveriTipProfila(Integer.Parse(CStr(.Fields("id_tip_prof").Value)), 3) Then
+                        If OpenPROmain2.ProveriTipProfila(Integer.Parse(CStr(.Fields("id_tip_prof").Value)), TipProfila.lstub) Then
                             unos = .Fields("SIFRA_GL_PROF").Value.ToString & " - " & .Fields("IME_GL_PROF").Value.ToString
                             cmb_lstub.Items.Add(New UredjeniPar(unos, Integer.Parse(CStr(.Fields("id_gl_prof").Value))))
                         End If

@@ -92,11 +92,11 @@ Friend Class lamelice
             End If
         Next
 
-        If stanje = 1 Then
+        If stanje = StanjeKontrole.sk_novo Then
             txt_putanjaSlike.Text = String.Empty
         End If
 
-        If stanje = 2 Then
+        If stanje = StanjeKontrole.sk_promena Then
             strSQL = "SELECT * FROM GL_PROF WHERE ID_GL_PROF = " & id_gl_prof
             Me.LameliceSet.Open(strSQL, MainFrame.DefInstance.conn)
             With Me.LameliceSet
@@ -144,7 +144,7 @@ Friend Class lamelice
         Dim args() As String
         Dim lockVal As Short
 
-        If stanje = 1 Then
+        If stanje = StanjeKontrole.sk_novo Then
             ' All four fields must be filled, the width numeric and the formula accepted by
             ' ProveraFormule. Otherwise the dialog stays open.
             If (txt_naziv.Text = "") Or (txt_sifra.Text = "") Or (txt_formula.Text = "") Or (txt_sirina.Text = "") Or Not (deklaracije.IsNumeric(txt_sirina.Text)) Or Not (deklaracije.ProveraFormule(txt_formula.Text)) Then
