@@ -195,7 +195,6 @@ Friend Class cene_kitlajsni
     Me.lst_profili.MultiSelect = False
     Me.lst_profili.Enabled = False
 
-    ' OLD bug fix #P0246
     If Me.lst_profili.SelectedIndices.Count() > 0 Then
       Me.seqIndex = Me.lst_profili.SelectedIndices.Item(0)
 
@@ -206,7 +205,6 @@ Friend Class cene_kitlajsni
       Me.lst_profili.Items.Item(Me.seqIndex).Selected = True
       lst_profili_SelectedIndexChanged(lst_profili, New System.EventArgs())
     End If
-    ' END OLD
 
     PrevediSpecificnePoruke(Me._tip_unosa)
     XFindBox1.BoundGridControl = Me.lst_profili
@@ -293,11 +291,9 @@ Friend Class cene_kitlajsni
             End If
           Next
         Next
-        ' OLD BUG FIX #P0258
         If Me.lst_profili.SelectedIndices.Count > 0 Then
           Me.lst_profili.EnsureVisible(Me.lst_profili.SelectedIndices.Item(0))
         End If
-        ' END OLD
       End If
 
     End If
