@@ -348,6 +348,12 @@ namespace LorroDor.Common.BindingListViewCollection {
             return viewIndex[viewPosition].BaseIndex;
         }
         /// <summary>
+        /// CancelNew and EndNew get a view position; one outside the view is passed on unchanged.
+        /// </summary>
+        private int GetAddNewPosition(int viewPosition) {
+            return (viewPosition >= 0 && viewPosition < viewIndex.Count) ? GetOriginalPosition(viewPosition) : viewPosition;
+        }
+        /// <summary>
         /// A linear scan returning -1 when the source position is filtered out or is -1 itself, as
         /// with an item that is not present in IndexOf.
         /// </summary>
@@ -967,7 +973,7 @@ namespace LorroDor.Common.BindingListViewCollection {
         /// </summary>
         public void CancelNew(int itemIndex) {
             ICancelAddNew cancelable = list as ICancelAddNew;
-            int baseIndex = (itemIndex >= 0 && itemIndex < viewIndex.Count) ? GetOriginalPosition(itemIndex) : itemIndex;
+            int baseIndex = GetAddNewPosition(itemIndex);
             if (cancelable != null) {
                 cancelable.CancelNew(baseIndex);
             }
@@ -980,7 +986,7 @@ namespace LorroDor.Common.BindingListViewCollection {
         public void EndNew(int itemIndex) {
             ICancelAddNew cancelable = list as ICancelAddNew;
             if (cancelable != null) {
-                cancelable.EndNew((itemIndex >= 0 && itemIndex < viewIndex.Count) ? GetOriginalPosition(itemIndex) : itemIndex);
+                cancelable.EndNew(GetAddNewPosition(itemIndex));
             }
         }
 
