@@ -305,7 +305,7 @@ Public Class CeneDoradaPozicija
         Else
             ' cena
             Dim item As CeneDorada = CType(Me._cene(Me.lst_cene.SelectedIndices(0)), CeneDorada)
-            item.Cena = CDbl(cena)
+            item.Cena = Double.Parse(cena, NumberStyles.Any, CultureInfo.InvariantCulture)
             item.Promenjen = True
 
             ' A new price can only be entered after selecting a row again.
