@@ -212,7 +212,7 @@ Public Class CeneDoradaRoletni
     Private Sub button_cena_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles button_cena.Click
         Dim cena As String = TextBox_cena.Text
 
-        If TextBox_cena.Text.IndexOf(",") <> -1 Then cena = cena.Replace(",", ".")
+        If TextBox_cena.Text.IndexOf(",") <> -1 Then cena = cena.Replace(",", System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator)
         If cena = String.Empty Or Not IsNumeric(cena) Then
             MsgBox(Prevedi(315))
             Exit Sub
