@@ -193,6 +193,10 @@ Friend Class cene_ojacanja
             MsgBox(Prevedi(337))
             Exit Sub
         End If
+        If stanje = StanjeCeneOjacanja.prva_boja AndAlso deklaracije.IsNumeric(((txt_cena.Text))) = False Then
+            MsgBox(Prevedi(337))
+            Exit Sub
+        End If
 
 
         '============Prva provera za ISPRAVnOST podataka=============
@@ -223,7 +227,7 @@ Friend Class cene_ojacanja
             End If
 
             'druga provera vazi uvek a to je da je d_do2>d_do1
-            If Val(txt_sir_do2.Text) < Val(txt_sir_do1.Text) Then
+            If System.Double.Parse(txt_sir_do2.Text) < System.Double.Parse(txt_sir_do1.Text) Then
                 MsgBox(Prevedi(339))
                 Exit Sub
             End If
@@ -239,7 +243,7 @@ Friend Class cene_ojacanja
                     MsgBox(Prevedi(340))
                     Exit Sub
                 End If
-                If Val(txt_sir_do3.Text) < Val(txt_sir_do2.Text) Then
+                If System.Double.Parse(txt_sir_do3.Text) < System.Double.Parse(txt_sir_do2.Text) Then
                     MsgBox(Prevedi(341))
                     Exit Sub
                 End If
@@ -271,7 +275,7 @@ MoveOnVis:
             End If
 
             'druga provera vazi uvek a to je da je d_do2>d_do1
-            If Val(txt_vis_do2.Text) < Val(txt_vis_do1.Text) Then
+            If System.Double.Parse(txt_vis_do2.Text) < System.Double.Parse(txt_vis_do1.Text) Then
                 MsgBox(Prevedi(343))
                 Exit Sub
             End If
@@ -287,7 +291,7 @@ MoveOnVis:
                     MsgBox(Prevedi(344))
                     Exit Sub
                 End If
-                If Val(txt_vis_do3.Text) < Val(txt_vis_do2.Text) Then
+                If System.Double.Parse(txt_vis_do3.Text) < System.Double.Parse(txt_vis_do2.Text) Then
                     MsgBox(Prevedi(345))
                     Exit Sub
                 End If
