@@ -33,25 +33,27 @@ Public Class ComboIcon
         ZeSize = ListaImg1.ImageSize
         ZeRect = e.Bounds
         ZeRect.Height = 32
+        Using oBrush As New SolidBrush(e.ForeColor)
         Try
             oItem = DirectCast(Me.Items(e.Index), ComboBoxIconItem)
 
             'Draw text and image if the item has an image index
             If (oItem.ImageIndex <> -1) Then
                 ImageList.Draw(e.Graphics, ZeRect.Left, ZeRect.Top, oItem.ImageIndex)
-                e.Graphics.DrawString(oItem.Text, e.Font, New SolidBrush(e.ForeColor), ZeRect.Left + ZeSize.Width, ZeRect.Top)
+                e.Graphics.DrawString(oItem.Text, e.Font, oBrush, ZeRect.Left + ZeSize.Width, ZeRect.Top)
             Else
-                e.Graphics.DrawString(oItem.Text, e.Font, New SolidBrush(e.ForeColor), ZeRect.Left, ZeRect.Top)
+                e.Graphics.DrawString(oItem.Text, e.Font, oBrush, ZeRect.Left, ZeRect.Top)
             End If
 
         
         Catch ex As Exception
             If e.Index <> -1 Then
-                e.Graphics.DrawString(Me.Items(e.Index).ToString(), e.Font, New SolidBrush(e.ForeColor), ZeRect.Left, ZeRect.Top)
+                e.Graphics.DrawString(Me.Items(e.Index).ToString(), e.Font, oBrush, ZeRect.Left, ZeRect.Top)
             Else
-                e.Graphics.DrawString(Me.Text, e.Font, New SolidBrush(e.ForeColor), ZeRect.Left, ZeRect.Top)
+                e.Graphics.DrawString(Me.Text, e.Font, oBrush, ZeRect.Left, ZeRect.Top)
             End If
         End Try
+        End Using
 
         MyBase.OnDrawItem(e)
     End Sub
@@ -63,7 +65,7 @@ Friend Class ComboBoxIconItem
 
     Private _text As String
     Private _key As String
-    Private _imageIndex As Integer
+    Private _imageIndex As Integer = -1
 
 #End Region
 
