@@ -244,7 +244,7 @@ Public Class DoradaPozicija
         strSQL &= " ID_GRP_PROF = " & CType(ComboBox_grp_prof.SelectedItem, UredjeniPar).Drugi
         strSQL &= " AND (ID_TIP_PROF < " & deklaracije.VratiTipProfilaLong("V_KUTIJA")
         strSQL &= " OR ID_TIP_PROF > " & deklaracije.VratiTipProfilaLong("V_PODELA")
-        strSQL &= " OR ID_TIP_PROF <> " & deklaracije.VratiTipProfilaLong("V_OKLAGIJA")
+        strSQL &= ") AND (ID_TIP_PROF <> " & deklaracije.VratiTipProfilaLong("V_OKLAGIJA")
         ' Chr(41) is ")" and closes the group opened after AND. 2147483647 is Integer.MaxValue.
         strSQL &= Chr(41) & " AND ID_TIP_PROF <> 2147483647 "
         strSQL &= "ORDER BY SIFRA_GL_PROF"
