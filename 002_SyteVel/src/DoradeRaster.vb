@@ -272,8 +272,10 @@ Friend Class DoradeRaster
 	Private Sub lstDosDorade_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lstDosDorade.SelectedIndexChanged
         If lstDosDorade.SelectedIndices.Count <> 0 Then
             ' Both lists share this one collection. A selection in either list replaces its
-            ' contents, so the ids sent by either button come from whichever list last had a
-            ' selection.
+            ' contents and clears the other list's selection and button, so each button sends
+            ' only the ids of its own list.
+            lstPridDorade.ClearSelected()
+            Me.btnIzbaci.Enabled = False
             _doradeZaModifikaciju.Clear()
 
             Dim tempPar As UredjeniPar
@@ -286,6 +288,8 @@ Friend Class DoradeRaster
 
     Private Sub lstPridDorade_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstPridDorade.SelectedIndexChanged
         If lstPridDorade.SelectedIndices.Count <> 0 Then
+            lstDosDorade.ClearSelected()
+            Me.btnUnesi.Enabled = False
             _doradeZaModifikaciju.Clear()
 
             Dim tempPar As UredjeniPar
@@ -301,6 +305,13 @@ Friend Class DoradeRaster
 		If Me.combo_grp_prof.SelectedIndex >= 0 Then
 			_id_grp_prof = DirectCast(Me.combo_grp_prof.SelectedItem, UredjeniPar).Drugi
 			Call PopuniComboRastera()
+			If Me.combo_rasteri.SelectedIndex < 0 Then
+				_doradeZaModifikaciju.Clear()
+				Me.lstPridDorade.Items.Clear()
+				Me.lstDosDorade.Items.Clear()
+				btnIzbaci.Enabled = False
+				btnUnesi.Enabled = False
+			End If
 		End If
 	End Sub
 	
