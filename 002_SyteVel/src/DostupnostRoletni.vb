@@ -236,6 +236,8 @@ Public Class DostupnostRoletni
 
             Dim item As DostupnostUBojama
             For Each item In Me.ListBox_boje.SelectedItems
+                Dim idx As Integer = _pridruzivanjaZaPromenu.IndexOf(item)
+                If idx >= 0 Then item = CType(_pridruzivanjaZaPromenu(idx), DostupnostUBojama)
                 commonProcessing(0) += item._kutija
                 commonProcessing(1) += item._vodjica
                 commonProcessing(2) += item._lamelica
@@ -285,6 +287,8 @@ Public Class DostupnostRoletni
         ' One click applies the same value to every selected colour.
         For i As Integer = 0 To Me.ListBox_boje.SelectedItems.Count - 1
             obj = Me.ListBox_boje.SelectedItems(i)
+            Dim idx As Integer = _pridruzivanjaZaPromenu.IndexOf(obj)
+            If idx >= 0 Then obj = CType(_pridruzivanjaZaPromenu(idx), DostupnostUBojama)
             obj._promena = True
 
             ' Any new state other than Checked, Indeterminate included, is stored as 0.
