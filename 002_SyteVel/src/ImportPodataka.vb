@@ -49,8 +49,8 @@ Public Class ImportPodataka
         PopuniPodatke()
     End Sub
     Public Sub UncompressFile(ByVal inFile As String, ByVal outFile As String)
-        Dim originalFileStream As FileStream = File.OpenRead(inFile)
-        Dim decompressedFileStream As FileStream = File.Create(outFile)
+        Using originalFileStream As FileStream = File.OpenRead(inFile)
+        Using decompressedFileStream As FileStream = File.Create(outFile)
         ' Bytes from file will be stored in here 
         Dim byteArray(4096) As Byte
         Dim bytesRead As Int32
@@ -65,14 +65,14 @@ Public Class ImportPodataka
                 ' Now write the chunk just read out to the file. 
                 decompressedFileStream.Write(byteArray, 0, bytesRead)
 
-                ' at the end of file, bytesRead will be less than the buffer length
-                If (bytesRead < byteArray.Length) Then
+                ' at the end of file, bytesRead will be zero
+                If (bytesRead = 0) Then
                     Exit While
                 End If
             End While
         End Using
-        originalFileStream.Close()
-        decompressedFileStream.Close()
+        End Using
+        End Using
 
 
     End Sub
@@ -1498,7 +1498,7 @@ Public Class ImportPodataka
                     If Not .BOF And Not .EOF Then
                         .MoveFirst()
                         id_grp_ok = CInt(.Fields("ID_GRP_OK").Value.ToString) + 1
-                        serija._id_novi_serije = id_grp_profila
+                        serija._id_novi_serije = id_grp_ok
                     End If
                 End With
                 kopiranjeSet.Close()
@@ -1660,11 +1660,9 @@ Public Class ImportPodataka
                             Return
                         End If
                     Next
-
-                    Me.ProgressBar1.Value += 1
-                    Me.ProgressBar1.Refresh()
-
                 Next
+                Me.ProgressBar1.Value += 1
+                Me.ProgressBar1.Refresh()
 
                 'kopiraj okove sifre
                 Dim mas As List(Of Integer) = New List(Of Integer)
@@ -1842,6 +1840,8 @@ Public Class ImportPodataka
         For i As Integer = 0 To vrednosti.Length - 1
             If TypeOf vrednosti(i) Is String Then
                 rezultat(i) = CStr(vrednosti(i)).Replace("'", "''")
+            ElseIf TypeOf vrednosti(i) Is Double OrElse TypeOf vrednosti(i) Is Single OrElse TypeOf vrednosti(i) Is Decimal Then
+                rezultat(i) = CType(vrednosti(i), IFormattable).ToString(Nothing, System.Globalization.CultureInfo.InvariantCulture)
             Else
                 rezultat(i) = vrednosti(i)
             End If
