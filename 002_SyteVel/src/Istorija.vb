@@ -55,8 +55,8 @@ Friend Partial Class Istorija
         Loop Until EOF(FileHandle)
         FileClose(FileHandle)
 
-        ' The session holds only its start line, so the list keeps its previous rows.
-        If i = 1 Then Exit Sub
+        ' The session holds only its start line, so the list is emptied.
+        If i = 1 Then lst_istorija.Items.Clear() : Exit Sub
 
         i = 0
         FileHandle = FreeFile()
@@ -77,8 +77,8 @@ Friend Partial Class Istorija
                         Dim subitems(2) As String
                         subitems(0) = LineContent.Substring(0, 9)
                         ' For a 25-character line, the time column gets characters 0-8 and the
-                        ' event column characters 9-23; the last character is dropped.
-                        subitems(1) = LineContent.Substring(9, Len(LineContent) - 10)
+                        ' event column characters 9-24.
+                        subitems(1) = LineContent.Substring(9, Len(LineContent) - 9)
                         Dim subitem As New ListViewItem(subitems)
                         lst_istorija.Items.Add(subitem)
                     End If
