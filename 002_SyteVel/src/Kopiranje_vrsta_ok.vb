@@ -119,6 +119,7 @@ L0:
         Exit Sub
 
 L1:
+        KopiranjeSet.Close()
         MsgBox(Prevedi(121))
         Resume L0
 
