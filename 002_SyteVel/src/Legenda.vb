@@ -472,6 +472,7 @@ Friend Class Legenda
 
         ' Appends to the end of the existing text, not at the caret, then closes.
         CType(pozivna_kontrola, Control).Text &= lst_profili.SelectedItems(0).SubItems(0).Text
+        MainFrame.VB7Forms.Forms.Remove(Me)
         Me.Close()
     End Sub
     ''' <summary>
