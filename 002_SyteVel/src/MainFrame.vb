@@ -58,7 +58,7 @@ Partial Friend Class MainFrame
         Dim start As STARTUPINFO
 
         ' Windows requires cb to hold the structure size.
-        start.cb = Len(start)
+        start.cb = Marshal.SizeOf(start)
 
 
         If Hide = True Then
@@ -68,66 +68,71 @@ Partial Friend Class MainFrame
         End If
 
         ' Creation flag 32 is NORMAL_PRIORITY_CLASS, and handles are inherited by the new process.
-        CreateProcessA(0, CommandLine, 0, 0, 1, 32, 0, 0, start, proc)
+        If CreateProcessA(IntPtr.Zero, CommandLine, IntPtr.Zero, IntPtr.Zero, 1, 32, IntPtr.Zero, IntPtr.Zero, start, proc) <> 0 Then
+            CloseHandle(proc.hThread)
+            CloseHandle(proc.hProcess)
+        End If
 
     End Sub
     Public Structure PROCESS_INFORMATION
 
-        Dim hProcess As Long
+        Dim hProcess As IntPtr
 
-        Dim hThread As Long
+        Dim hThread As IntPtr
 
-        Dim dwProcessID As Long
+        Dim dwProcessID As Integer
 
-        Dim dwThreadID As Long
+        Dim dwThreadID As Integer
 
     End Structure
 
     Public Structure STARTUPINFO
-        Dim cb As Long
+        Dim cb As Integer
 
-        Dim lpReserved As Long
+        Dim lpReserved As IntPtr
 
-        Dim lpDesktop As Long
+        Dim lpDesktop As IntPtr
 
-        Dim lpTitle As Long
+        Dim lpTitle As IntPtr
 
-        Dim dwX As Long
+        Dim dwX As Integer
 
-        Dim dwY As Long
+        Dim dwY As Integer
 
-        Dim dwXSize As Long
+        Dim dwXSize As Integer
 
-        Dim dwYSize As Long
+        Dim dwYSize As Integer
 
-        Dim dwXCountChars As Long
+        Dim dwXCountChars As Integer
 
-        Dim dwYCountChars As Long
+        Dim dwYCountChars As Integer
 
-        Dim dwFillAttribute As Long
+        Dim dwFillAttribute As Integer
 
-        Dim dwFlags As Long
+        Dim dwFlags As Integer
 
-        Dim wShowWindow As Integer
+        Dim wShowWindow As Short
 
-        Dim cbReserved2 As Integer
+        Dim cbReserved2 As Short
 
-        Dim lpReserved2 As Long
+        Dim lpReserved2 As IntPtr
 
-        Dim hStdInput As Long
+        Dim hStdInput As IntPtr
 
-        Dim hStdOutput As Long
+        Dim hStdOutput As IntPtr
 
-        Dim hStdError As Long
+        Dim hStdError As IntPtr
 
     End Structure
 
     Declare Function CreateProcessA Lib "Kernel32" (ByVal lpApplicationName As _
-    Long, ByVal lpCommandLine As String, ByVal lpProcessAttributes As Long, ByVal _
-    lpThreadAttributes As Long, ByVal bInheritHandles As Long, ByVal dwCreationFlags _
-    As Long, ByVal lpEnvironment As Long, ByVal lpCurrentDirectory As _
-    Long, ByVal lpStartupInfo As STARTUPINFO, ByVal lpProcessInformation As _
-    PROCESS_INFORMATION) As Long
+    IntPtr, ByVal lpCommandLine As String, ByVal lpProcessAttributes As IntPtr, ByVal _
+    lpThreadAttributes As IntPtr, ByVal bInheritHandles As Integer, ByVal dwCreationFlags _
+    As Integer, ByVal lpEnvironment As IntPtr, ByVal lpCurrentDirectory As _
+    IntPtr, ByRef lpStartupInfo As STARTUPINFO, ByRef lpProcessInformation As _
+    PROCESS_INFORMATION) As Integer
+
+    Private Declare Function CloseHandle Lib "Kernel32" (ByVal hObject As IntPtr) As Integer
 
     <DllImport("shell32.dll")> _
     Public Shared Sub SHChangeNotify(ByVal wEventId As Integer, ByVal uFlags As Integer, ByVal dwItem1 As Integer, ByVal dwItem2 As Integer)
@@ -970,7 +975,7 @@ Partial Friend Class MainFrame
         Dim cmdStr As String = "start " & Chr(34) & System.Windows.Forms.Application.StartupPath & "\Uputstvo za bazu podataka.pdf" & Chr(34)
 
         Try
-            Microsoft.VisualBasic.Shell(cmdStr, AppWinStyle.MaximizedFocus, False)
+            System.Diagnostics.Process.Start(System.Windows.Forms.Application.StartupPath & "\Uputstvo za bazu podataka.pdf")
             StartProcess(cmdStr, False)
         Catch
             MsgBox("File not found in application path")
