@@ -326,9 +326,14 @@ Partial Friend Class Nezavisni_delovi
 
     Private Sub btn_nadesno_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btn_nadesno.Click
         If lst_zav_delovi.SelectedIndices.Count = 0 Then Exit Sub
-        ' The ListView row index is used as an index into the filtered _zavisni_delovi. This works
-        ' only because popuniListuZavisnihDelova fills the list in collection order.
-        Dim pj As pridruzeni_deo = _zavisni_delovi(lst_zav_delovi.SelectedIndices(0))
+        ' The selected row is matched to _zavisni_delovi by the part id in its first column, so
+        ' sorting the list doesn't change which part is taken.
+        Dim id_izabranog As Integer = Integer.Parse(lst_zav_delovi.SelectedItems(0).Text)
+        Dim pj As pridruzeni_deo = Nothing
+        For Each zd As pridruzeni_deo In _zavisni_delovi
+            If zd.Id_pojed_del = id_izabranog Then pj = zd : Exit For
+        Next
+        If pj Is Nothing Then Exit Sub
         ' Available parts are built with quantity 0, so the copy starts at 1. The available entry
         ' itself is only hidden, not moved.
         _izabrani_nezavisni_deo.PridruzeniDelovi.Add(New pridruzeni_deo(pj.Id_pojed_del, pj.Naziv, pj.Sifra, IIf(pj.Komada <> 0, pj.Komada, 1)))
@@ -536,6 +541,17 @@ Partial Friend Class Nezavisni_delovi
                     komandaCom.Execute()
                     If MainFrame.DefInstance.conn.Errors.Count > 0 Then MainFrame.DefInstance.conn.RollbackTrans() : Exit Sub
                 Next
+            End If
+        Next
+        ' The set rows of deleted groups are removed last, so the type lookups above still find
+        ' them. Rows under an id that a new group took over in this save were rewritten and stay.
+        For Each j As nezavisni_deo In _nezavisni_delovi
+            If j.Stanje = eStanje_nez_delovi.eObrisan Then
+                strSQL = String.Format("DELETE FROM SET_OK WHERE ID_GRP_OK = {0} AND ID_NEZ_DELA = {1} AND ID_NEZ_DELA NOT IN (SELECT ID_POJED_DEL FROM POJED_DEL WHERE ID_GRP_OK = {0})", j.Id_grp_ok, j.Id_nez_dela)
+                komandaCom.let_ActiveConnection(MainFrame.DefInstance.conn)
+                komandaCom.CommandText = strSQL
+                komandaCom.Execute()
+                If MainFrame.DefInstance.conn.Errors.Count > 0 Then MainFrame.DefInstance.conn.RollbackTrans() : Exit Sub
             End If
         Next
         MainFrame.DefInstance.conn.CommitTrans()
@@ -866,7 +882,7 @@ f2:
         _zavisni_delovi.Clear()
 
         'nadji id vrste zavisnih delova 
-        Dim id_vrsta_zav_delova As Integer
+        Dim id_vrsta_zav_delova As Integer = -1
 
         strSQL = "SELECT ID_VRSTE_OK FROM VRSTE_OK WHERE NAZIV_VRSTE_OK = 'Zavisni'"
 
@@ -987,6 +1003,15 @@ f2:
                 ' Selects the first loaded group. It stays Nothing if the database had none.
                 If _nezavisni_delovi.Count > 0 Then _izabrani_nezavisni_deo = _nezavisni_delovi(0)
             Catch ex As Exception
+                DeloviSet2.Close()
+                DeloviSet.Close()
+                Dim ucitani As New List(Of nezavisni_deo)
+                For Each nd As nezavisni_deo In _nezavisni_delovi
+                    ucitani.Add(nd)
+                Next
+                For Each nd As nezavisni_deo In ucitani
+                    _nezavisni_delovi.Remove(nd)
+                Next
                 MsgBox("Error!")
             End Try
         End If
@@ -1017,7 +1042,7 @@ f2:
         ' Unsaved groups have no row to attach processing to, so nothing opens for them.
         If nd.Id_nez_dela <> -1 Then
             id_nez_dela_obrade = nd.Id_nez_dela
-            Dim obr As New okovi_obrade(_id_grp_ok, id_nez_dela_obrade)
+            Dim obr As New okovi_obrade(nd.Id_grp_ok, id_nez_dela_obrade)
             obr.ShowDialog()
         End If
     End Sub
@@ -1248,6 +1273,7 @@ f2:
         Next
 
         'ISTO URADI I U KOLEKCIJI ZAVISNIH DELOVA
+        _zavisni_delovi.RemoveFilter()
         For Each jd As pridruzeni_deo In _zavisni_delovi
             If jd.Id_pojed_del = pj.Id_pojed_del Then
                 jd.Stanje = eStanje_nez_delovi.eNedefinisano
