@@ -357,8 +357,8 @@ Partial Public Class OpenPROmain2
 #End Region
         TreeView1.EndUpdate()
 
-        TreeView1.Nodes(1).Expand()
-        TreeView1.Nodes(2).Expand()
+        TreeView1.Nodes(6).Expand()
+        TreeView1.Nodes(7).Expand()
 
         ' EnsureVisible below needs SelectedNode to be set by this call, or it has no node to act
         ' on. Both run after EndUpdate, so the scroll applies to the finished tree.
