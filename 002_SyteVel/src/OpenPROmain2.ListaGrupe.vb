@@ -1576,7 +1576,8 @@ Partial Public Class OpenPROmain2
         Catch ex As Exception
             ' Any exception in any case ends here with one fixed message. Rows added before the
             ' failure stay in _elementi, RowCount is not updated, the reselect is skipped, and
-            ' that case's opmSet.Close does not run.
+            ' opmSet is closed here if that case left it open.
+            opmSet.Close()
             MsgBox("Greska!!!")
         End Try
 
