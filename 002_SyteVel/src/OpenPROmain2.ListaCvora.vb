@@ -635,6 +635,7 @@ Partial Public Class OpenPROmain2
         Catch ex As Exception
             ' Any failure in the rebuild ends here. The grid keeps whatever columns and rows were
             ' set before the failing step.
+            opmSet.Close()
             MsgBox("Greska!")
         End Try
 
