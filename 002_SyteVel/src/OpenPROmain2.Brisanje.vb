@@ -436,6 +436,7 @@ Partial Public Class OpenPROmain2
                 If MsgBox(Prevedi(114), MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
 
                     If Not ObrisiIzvodjenjaOpremeZaProfil(idGlavnogProfila) Then
+                        Exit Sub
 
                     End If
 
