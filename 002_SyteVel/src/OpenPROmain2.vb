@@ -403,7 +403,7 @@ Partial Public Class OpenPROmain2
             odgovor = False
 
         End Try
-        Return False
+        Return odgovor
     End Function
     ''' <summary>
     ''' Deletes the SIS_DOD rows of TIP_SISTEMA 2 for every SIS_STAKLO row that uses this glass in
@@ -444,7 +444,7 @@ Partial Public Class OpenPROmain2
         Catch
             odgovor = False
         End Try
-        Return False
+        Return odgovor
     End Function
 
 End Class
