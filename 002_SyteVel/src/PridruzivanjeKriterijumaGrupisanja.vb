@@ -154,6 +154,7 @@ Public Class PridruzivanjeKriterijumaGrupisanja
         ' The filter is cleared first so the loops below see every item, including those of other
         ' series and element types. With a filter still set, edits made under an earlier view
         ' would be neither found nor saved.
+        Dim filter As String = Me._profili.Filter
         Me._profili.Filter = String.Empty
         For Each profil As PridruzivanjaKriterijuma In Me._profili
             If profil.Promena Then
@@ -165,6 +166,7 @@ Public Class PridruzivanjeKriterijumaGrupisanja
         If _imaPromena Then
             ' Answering No leaves the dialog open with the edits still in memory.
             If MsgBox(Prevedi(1269), MsgBoxStyle.YesNo) = MsgBoxResult.No Then
+                Me._profili.Filter = filter
                 Exit Sub
             End If
             ' Clearing the collection first means the checks below count only errors raised during
@@ -258,6 +260,10 @@ Public Class PridruzivanjeKriterijumaGrupisanja
             ' in the collection, so the commit is skipped.
             If MainFrame.DefInstance.conn.Errors.Count = 0 Then
                 MainFrame.DefInstance.conn.CommitTrans()
+            Else
+                MsgBox(MainFrame.DefInstance.conn.Errors(0))
+                Me._profili.Filter = filter
+                Exit Sub
             End If
         End If
 
