@@ -19,6 +19,7 @@ Partial Public Class PridruzivanjeSirovina
         Private _odnos As Double
         Private _procenat_otpada As Double
         Private _stanje As StanjeSirovinaElemenata
+        Private _id_sirovine_stara As Integer
 
         Public Sub New(ByVal id_grp_prof As Integer, ByVal id_elementa As Integer, ByVal naziv As String, ByVal sifra As String, _
                       ByVal id_sirovine As Integer, ByVal tip As RadnaMestaPridruzivanje.TipElementa, ByVal odnos As Double, _
@@ -29,6 +30,7 @@ Partial Public Class PridruzivanjeSirovina
             _naziv = naziv
             _sifra = sifra
             _id_sirovine = id_sirovine
+            _id_sirovine_stara = id_sirovine
             _odnos = odnos
             _procenat_otpada = procenat_otpada
             _tip = tip
@@ -44,16 +46,16 @@ Partial Public Class PridruzivanjeSirovina
                 If _tip = RadnaMestaPridruzivanje.TipElementa.TE_PROFIL Then
                     ' InvariantCulture keeps '.' as the decimal separator in the SQL text, e.g.
                     ' 1,5 entered in a comma culture is written as 1.5. The WHERE matches on the
-                    ' element id only, so every material row of that profile is updated.
+                    ' element id and the loaded material id, so only that material row is updated.
                     strSQL__1 = String.Format(CultureInfo.InvariantCulture, _
                                  "UPDATE SIROVINE_PROFILA SET ODNOS = {0}, PROCENAT_OTPADA = {1}, " & _
-                                 "ID_SIROVINE={2} WHERE ID_GL_PROF = {3}", _
-                                 _odnos, _procenat_otpada, _id_sirovine, _id_elementa)
+                                 "ID_SIROVINE={2} WHERE ID_GL_PROF = {3} AND ID_SIROVINE = {4}", _
+                                 _odnos, _procenat_otpada, _id_sirovine, _id_elementa, _id_sirovine_stara)
                 ElseIf _tip = RadnaMestaPridruzivanje.TipElementa.TE_KITLAJSNA Then
                     strSQL__1 = String.Format(CultureInfo.InvariantCulture, _
                                 "UPDATE SIROVINE_KITLAJSNI SET ODNOS = {0}, PROCENAT_OTPADA = {1}, " & _
-                                "ID_SIROVINE = {2} WHERE ID_KITLAJSNE = {3}", _
-                                _odnos, _procenat_otpada, _id_sirovine, _id_elementa)
+                                "ID_SIROVINE = {2} WHERE ID_KITLAJSNE = {3} AND ID_SIROVINE = {4}", _
+                                _odnos, _procenat_otpada, _id_sirovine, _id_elementa, _id_sirovine_stara)
                 Else
                     ' Any other type gets an empty statement.
                     strSQL__1 = String.Empty
@@ -89,10 +91,10 @@ Partial Public Class PridruzivanjeSirovina
 
                 If _tip = RadnaMestaPridruzivanje.TipElementa.TE_PROFIL Then
                     strSQL__1 = String.Format("DELETE * FROM SIROVINE_PROFILA WHERE ID_GL_PROF = {0} AND ID_SIROVINE = {1}", _
-                                  _id_elementa, _id_sirovine)
+                                  _id_elementa, _id_sirovine_stara)
                 ElseIf _tip = RadnaMestaPridruzivanje.TipElementa.TE_KITLAJSNA Then
                     strSQL__1 = String.Format("DELETE * FROM SIROVINE_KITLAJSNI WHERE ID_KITLAJSNE = {0} AND ID_SIROVINE = {1}", _
-                                  _id_elementa, _id_sirovine)
+                                  _id_elementa, _id_sirovine_stara)
                 Else
                     strSQL__1 = String.Empty
                 End If
@@ -174,7 +176,11 @@ Partial Public Class PridruzivanjeSirovina
                 ElseIf _stanje = StanjeSirovinaElemenata.sse_nova Then
 
                 ElseIf _stanje = StanjeSirovinaElemenata.sse_obrisana Then
-                    _stanje = StanjeSirovinaElemenata.sse_promenjena
+                    If _id_sirovine_stara = -1 Then
+                        _stanje = StanjeSirovinaElemenata.sse_nova
+                    Else
+                        _stanje = StanjeSirovinaElemenata.sse_promenjena
+                    End If
                 ElseIf _stanje = StanjeSirovinaElemenata.sse_promenjena Then
                 ElseIf _stanje = StanjeSirovinaElemenata.sse_nedefinisano Then
                     _stanje = StanjeSirovinaElemenata.sse_promenjena
@@ -243,6 +249,7 @@ Partial Public Class PridruzivanjeSirovina
 
         ' The filter is cleared so that rows of every profile series and both element types are
         ' checked and saved, not only the visible ones.
+        Dim filter As String = _sirovineElemenata.Filter
         _sirovineElemenata.Filter = String.Empty
 
         For Each s As SirovineElementi In _sirovineElemenata
@@ -259,6 +266,7 @@ Partial Public Class PridruzivanjeSirovina
             Dim res As MsgBoxResult = MsgBox(deklaracije.Prevedi(1350), MsgBoxStyle.YesNo)
             ' Answering No keeps the dialog open with all pending states intact.
             If res = MsgBoxResult.No Then
+                _sirovineElemenata.Filter = filter
                 Exit Sub
             End If
 
@@ -285,6 +293,7 @@ Partial Public Class PridruzivanjeSirovina
                 If MainFrame.DefInstance.conn.Errors.Count > 0 Then
                     MainFrame.DefInstance.conn.RollbackTrans()
                     Console.Write("Greska u transakciji!!!")
+                    _sirovineElemenata.Filter = filter
                     Exit Sub
                 End If
             Next s
@@ -666,10 +675,11 @@ Partial Public Class PridruzivanjeSirovina
     Private Sub ListView_elementi_VirtualItemsSelectionRangeChanged(ByVal sender As Object, _
             ByVal e As System.Windows.Forms.ListViewVirtualItemsSelectionRangeChangedEventArgs) _
             Handles ListView_elementi.VirtualItemsSelectionRangeChanged
-        ' The range is inclusive from StartIndex to EndIndex. Unlike SelectedIndexChanged, this
-        ' does not enable GroupBox_sirovine.
+        ' The range is inclusive from StartIndex to EndIndex. Like SelectedIndexChanged, this
+        ' also enables GroupBox_sirovine.
         Me.XButton_pridruzi.Enabled = e.IsSelected
         Me.XButton_razdruzi.Enabled = e.IsSelected
+        Me.GroupBox_sirovine.Enabled = e.IsSelected
 
         If e.IsSelected = True Then
             Dim otpad_nista_ne_znaci As Boolean = True
