@@ -294,7 +294,7 @@ Protected Sub btn_kopiraj_Click(ByVal eventSender As System.Object, ByVal eventA
     End Sub
 	
     Protected Sub lst_profili_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lst_profili.SelectedIndexChanged
-        btn_kopiraj.Enabled = True
+        btn_kopiraj.Enabled = (lst_profili.SelectedIndex >= 0)
     End Sub
 	
     Protected Sub txt_KO_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txt_KO.KeyPress
