@@ -164,8 +164,9 @@ Public Class ProfiliVrsteMaterijala
 
         Dim changes As Boolean = False
         ' The filter is cleared so the loop sees every loaded row, not only the visible series and
-        ' type. Rows changed under an earlier filter would otherwise never be saved. The dialog
-        ' closes afterwards, so the filter is not put back.
+        ' type. Rows changed under an earlier filter would otherwise never be saved. The filter is
+        ' put back whenever the dialog stays open.
+        Dim filter As String = Me._profili.Filter
         Me._profili.Filter = String.Empty
 
         For Each p As PridruzivanjaVrsteMaterijala In Me._profili
@@ -179,7 +180,10 @@ Public Class ProfiliVrsteMaterijala
 
             ' Answering No returns with the dialog still open and all edits kept, so the user can
             ' go on or save later.
-            If MsgBox(deklaracije.Prevedi(1269), MsgBoxStyle.YesNo) = MsgBoxResult.No Then Return
+            If MsgBox(deklaracije.Prevedi(1269), MsgBoxStyle.YesNo) = MsgBoxResult.No Then
+                Me._profili.Filter = filter
+                Return
+            End If
 
             ' Old errors are cleared first so the checks below count only errors raised by these
             ' updates.
@@ -218,7 +222,11 @@ Public Class ProfiliVrsteMaterijala
             Next
 
             ' Commit happens only when no update raised an error.
-            If MainFrame.DefInstance.conn.Errors.Count = 0 Then MainFrame.DefInstance.conn.CommitTrans()
+            If MainFrame.DefInstance.conn.Errors.Count > 0 Then
+                Me._profili.Filter = filter
+                Return
+            End If
+            MainFrame.DefInstance.conn.CommitTrans()
 
         End If
 
