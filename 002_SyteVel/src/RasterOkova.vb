@@ -64,7 +64,7 @@ Public Class RasterOkova
     ''' <summary>
     ''' Id tipa okova za koji se vezuje vrsta rastera
     ''' </summary>
-    Private _id_tip_ok As Integer
+    Private _id_tip_ok As Integer = -1
 
 
     ''' <summary>
@@ -491,6 +491,8 @@ Public Class RasterOkova
         If _sirine.Count > broj_elemenata Then
             _sirine.Sort()
             PopuniListuSirina()
+            _cene_rastera = Nothing
+            _sifre_rastera = Nothing
         End If
 
 
@@ -557,6 +559,8 @@ Public Class RasterOkova
         If _visine.Count > broj_elemenata Then
             _visine.Sort()
             PopuniListuVisina()
+            _cene_rastera = Nothing
+            _sifre_rastera = Nothing
         End If
 
 
@@ -589,6 +593,8 @@ Public Class RasterOkova
         Next
 
         PopuniListuSirina()
+        _cene_rastera = Nothing
+        _sifre_rastera = Nothing
     End Sub
 
     Private Sub Button_vis_izbaci_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_vis_izbaci.Click
@@ -609,6 +615,8 @@ Public Class RasterOkova
         Next
 
         PopuniListuVisina()
+        _cene_rastera = Nothing
+        _sifre_rastera = Nothing
 
     End Sub
 
@@ -624,6 +632,7 @@ Public Class RasterOkova
                 ' For a new raster, changing the series resets the opening selection. That can
                 ' already refill the type combo through imgcmb_otvaranja_SelectedIndexChanged
                 ' before the call below.
+                _id_tip_ok = -1
                 imgcmb_otvaranja.SelectedIndex = 0
 
                 If Not String.IsNullOrEmpty(_naziv_tip_ok) Then
@@ -747,9 +756,9 @@ Public Class RasterOkova
         End If
 
         Try
-            ' One handler serves both grids. The target table is chosen by _tip_prikaza, which is
-            ' set by the Cene/Sifre radio buttons.
-            If _tip_prikaza = RasteriPozicijaDetalj.TipPrikaza.TP_CENE Then
+            ' One handler serves both grids. The target table is chosen by the grid that raised
+            ' the event.
+            If sender Is grid_cene Then
                 ' A value that cannot be converted is ignored, so the table keeps its previous
                 ' value.
                 _cene_rastera.Rows(e.Position.Row - 1).Item(e.Position.Column - 1) = CType(e.Cell.GetValue(e.Position), Double)
@@ -776,7 +785,7 @@ Public Class RasterOkova
     End Sub
 
     ''' <summary>
-    ''' Also decides which table CellLostFocus writes to.
+    ''' Also switches which grid is shown.
     ''' </summary>
     Private Sub RadioButton_cene_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton_cene.CheckedChanged
         If RadioButton_cene.Checked Then
@@ -1304,6 +1313,8 @@ Public Class RasterOkova
         If _sirine.Count > broj_sirina_pre Then
             _sirine.Sort()
             PopuniListuSirina()
+            _cene_rastera = Nothing
+            _sifre_rastera = Nothing
         End If
 
         Dim broj_visina_pre As Integer = _visine.Count
@@ -1317,6 +1328,8 @@ Public Class RasterOkova
         If _visine.Count > broj_visina_pre Then
             _visine.Sort()
             PopuniListuVisina()
+            _cene_rastera = Nothing
+            _sifre_rastera = Nothing
         End If
 
     End Sub
