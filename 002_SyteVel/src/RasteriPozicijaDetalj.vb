@@ -89,6 +89,7 @@ Public Class RasteriPozicijaDetalj
         ' Moving focus to the header cell makes the cell being edited fire CellLostFocus, which
         ' copies its pending value into the DataTable before the tables are read below.
         Me._grid_cene.SetFocusCell(New Position(0, 0), True)
+        Me._grid_sifre.SetFocusCell(New Position(0, 0), True)
 
         MainFrame.DefInstance.conn.BeginTrans()
 
@@ -104,9 +105,9 @@ Public Class RasteriPozicijaDetalj
 
                 ' InvariantCulture keeps a dot as the decimal separator in the SQL text whatever
                 ' the user's locale, e.g. 12.5 is written as 12.5 and not 12,5.
-                strSQL = "UPDATE RASTER_POZICIJE_DETALJ SET CENA_FIKS = " & CDbl(cene_rastera(0).Rows(i)(j)).ToString(Globalization.CultureInfo.InvariantCulture)
-                strSQL = strSQL & ", CENA_JEDNOKRILNI = " & CDbl(cene_rastera(1).Rows(i)(j)).ToString(Globalization.CultureInfo.InvariantCulture)
-                strSQL = strSQL & ", CENA_DVOKRILNI = " & CDbl(cene_rastera(2).Rows(i)(j)).ToString(Globalization.CultureInfo.InvariantCulture)
+                strSQL = "UPDATE RASTER_POZICIJE_DETALJ SET CENA_FIKS = " & CenaZaSQL(cene_rastera(0).Rows(i)(j))
+                strSQL = strSQL & ", CENA_JEDNOKRILNI = " & CenaZaSQL(cene_rastera(1).Rows(i)(j))
+                strSQL = strSQL & ", CENA_DVOKRILNI = " & CenaZaSQL(cene_rastera(2).Rows(i)(j))
 
                 ' Single quotes are doubled so a code can sit inside a SQL string literal, e.g.
                 ' O'K becomes O''K.
@@ -142,6 +143,11 @@ Public Class RasteriPozicijaDetalj
         'zatvaranje prozora
         Me.Close()
     End Sub
+
+    Private Shared Function CenaZaSQL(ByVal vrednost As Object) As String
+        If IsDBNull(vrednost) Then Return "NULL"
+        Return CDbl(vrednost).ToString(Globalization.CultureInfo.InvariantCulture)
+    End Function
 
     Private Sub Button_odustani_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_odustani.Click
         ' Edits live only in the DataTables, so cancelling writes nothing.
@@ -353,7 +359,7 @@ Public Class RasteriPozicijaDetalj
             ' i sirine koje su unete za tu visinu za ovaj raster, time i popunjava se
             ' jedan red data table-a.
             strSQL = "SELECT SIRINA, CENA_FIKS, CENA_JEDNOKRILNI, CENA_DVOKRILNI, SIFRA_FIKS, SIFRA_JEDNOKRILNI, SIFRA_DVOKRILNI FROM RASTER_POZICIJE_DETALJ WHERE ID_RASTERA = " & id_rastera & " AND VISINA = " & _
-                        tempVisina & " ORDER BY VISINA ASC"
+                        tempVisina.ToString(Globalization.CultureInfo.InvariantCulture) & " ORDER BY VISINA ASC"
 
             recSet.Open(strSQL, MainFrame.DefInstance.conn)
 
@@ -490,10 +496,12 @@ Public Class RasteriPozicijaDetalj
         ' Na svaku promenu unutar kontrole odgovarajuci podatak treba promeniti i u data-tabeli.
         ' Ovo je najjednostavnije uraditi prilikom razmene fokusa.
         ' 
-        If _tipPrikaza = TipPrikaza.TP_CENE Then
+        If sender Is Me._grid_cene Then
             ' Vrsi se update cene.
-            cene_rastera(_tipPozicije).Rows(e.Position.Row - 1)(e.Position.Column - 1) = _
-                    CType(e.Cell.GetValue(e.Position), Double)
+            If Not IsDBNull(e.Cell.GetValue(e.Position)) Then
+                cene_rastera(_tipPozicije).Rows(e.Position.Row - 1)(e.Position.Column - 1) = _
+                        CType(e.Cell.GetValue(e.Position), Double)
+            End If
         Else
             ' Vrsi se update sifre.
             sifre_rastera(_tipPozicije).Rows(e.Position.Row - 1)(e.Position.Column - 1) = _
