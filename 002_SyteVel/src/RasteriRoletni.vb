@@ -93,9 +93,16 @@ Public Class RasteriRoletni
         recordSet.Close()
 
         If ComboBox_grp_prof.Items.Count > 0 Then
-            ' Selecting the first series triggers loading its grids. With no series, the grid list
-            ' stays as it is.
-            ComboBox_grp_prof.SelectedIndex = 0
+            ' Selecting the given series, or else the first, triggers loading its grids. With no
+            ' series, the grid list stays as it is.
+            Dim izabrani As Integer = 0
+            For i As Integer = 0 To ComboBox_grp_prof.Items.Count - 1
+                If CType(ComboBox_grp_prof.Items(i), UredjeniPar).Drugi = _id_grp_prof Then
+                    izabrani = i
+                    Exit For
+                End If
+            Next
+            ComboBox_grp_prof.SelectedIndex = izabrani
         End If
     End Sub
 
@@ -170,6 +177,7 @@ Public Class RasteriRoletni
         Dim pozivajuciPar As UredjeniPar = CType(ListBox_rasteri.SelectedItem, UredjeniPar)
         Dim RasteriRoletniDetalj As New RasteriRoletniDetalj(pozivajuciPar.Drugi)
         RasteriRoletniDetalj.ShowDialog(Me)
+        RasteriRoletniDetalj.Dispose()
     End Sub
 
     'brisanje raster-a
