@@ -174,8 +174,9 @@ Partial Public Class RasteriRoletniDetalj
         For i = 0 To visine_.Count - 1
             For j = 0 To sirine_.Count - 1
                 'Ako postoji promena u celiji, azuriraj je u bazi
-                If cene_rastera.Rows(i).Item(j) <> _grid_cene(i + 1, j + 1).Value Or _
-                sifre_rastera.Rows(i).Item(j) <> _grid_sifre(i + 1, j + 1).Value Then
+                If Not IsDBNull(cene_rastera.Rows(i).Item(j)) AndAlso _
+                (cene_rastera.Rows(i).Item(j) <> _grid_cene(i + 1, j + 1).Value Or _
+                sifre_rastera.Rows(i).Item(j) <> _grid_sifre(i + 1, j + 1).Value) Then
 
                     'Azuriranje polja u SQL bazi
 
@@ -345,7 +346,7 @@ Partial Public Class RasteriRoletniDetalj
         'napuni datatable podacima o cenama
         For Each visina As Double In visine_
             ' A width with no record for this height leaves that cell DBNull in the new row.
-            strSQL = "SELECT SIRINA, CENA, SIFRA FROM RASTER_ROLETNE_DETALJ WHERE ID_RASTERA = " & CStr(id_rastera) & " AND VISINA = " & CStr(visina) & " ORDER BY VISINA ASC"
+            strSQL = "SELECT SIRINA, CENA, SIFRA FROM RASTER_ROLETNE_DETALJ WHERE ID_RASTERA = " & CStr(id_rastera) & " AND VISINA = " & visina.ToString(CultureInfo.InvariantCulture) & " ORDER BY VISINA ASC"
             recordSet.Open(strSQL, MainFrame.DefInstance.conn)
             With recordSet
                 If Not .BOF And Not .EOF Then
@@ -439,7 +440,8 @@ Partial Public Class RasteriRoletniDetalj
         Next
 
         brush.Dispose()
-        graph.Dispose()
+        font.Dispose()
+        brushFont.Dispose()
 
     End Sub
 
