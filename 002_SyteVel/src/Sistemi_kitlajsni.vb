@@ -135,8 +135,9 @@ Friend Class Sistemi_kitlajsni
                 If Not .BOF And Not .EOF Then
                     .MoveFirst()
                     ' Setting le_go to index 1 fires the handler that also sets go_le to 1. The
-                    ' stored go_le value is read afterwards and overwrites that, so each combo
-                    ' ends with its own stored value.
+                    ' stored go_le value is read afterwards and overwrites that. Setting go_le to
+                    ' index 1 forces le_go the same way, so the first four are read again after
+                    ' the last four, and each combo ends with its own stored value.
                     id = Integer.Parse(.Fields("le_go").Value)
                     le_go.SelectedIndex = vratiIndexKomboa(id)
                     id = Integer.Parse(.Fields("le_do").Value)
@@ -153,6 +154,10 @@ Friend Class Sistemi_kitlajsni
                     do_le.SelectedIndex = vratiIndexKomboa(id)
                     id = Integer.Parse(.Fields("do_de").Value)
                     do_de.SelectedIndex = vratiIndexKomboa(id)
+                    le_go.SelectedIndex = vratiIndexKomboa(Integer.Parse(.Fields("le_go").Value))
+                    le_do.SelectedIndex = vratiIndexKomboa(Integer.Parse(.Fields("le_do").Value))
+                    de_go.SelectedIndex = vratiIndexKomboa(Integer.Parse(.Fields("de_go").Value))
+                    de_do.SelectedIndex = vratiIndexKomboa(Integer.Parse(.Fields("de_do").Value))
                     txt_naziv.Text = .Fields("NAZIV_SIS_KITLAJSNE").Value.ToString()
                     cmb_grp_prof.SelectedIndex = 0
                     'selektuje vrednost iz kombo kutije za sistem
