@@ -179,6 +179,7 @@ Partial Friend Class Sistemi_kr
             strSQL = strSQL & "WHERE ID_SIS_KRILO = " & id_sis_krila
 
             SistemiSet.Open(strSQL, MainFrame.DefInstance.conn)
+            Try
 
             With SistemiSet
                 If Not .BOF And Not .EOF Then
@@ -266,7 +267,7 @@ Partial Friend Class Sistemi_kr
                         End If
                     Next i
 
-                    cmb_lstub.SelectedIndex = 0
+                    If cmb_lstub.Items.Count > 0 Then cmb_lstub.SelectedIndex = 0
                     For i = 0 To cmb_lstub.Items.Count - 1
                         If DirectCast(cmb_lstub.Items(i), UredjeniPar).Drugi = Integer.Parse(CStr(.Fields("PROF_LS").Value)) Then
                             cmb_lstub.SelectedIndex = i
@@ -275,7 +276,9 @@ Partial Friend Class Sistemi_kr
                     Next i
                 End If
             End With
-            SistemiSet.Close()
+            Finally
+                SistemiSet.Close()
+            End Try
 
         Else
             ' New state needs at least one item in each joint combo, or setting index 0 throws.
