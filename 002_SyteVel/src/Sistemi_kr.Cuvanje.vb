@@ -71,7 +71,7 @@ Partial Friend Class Sistemi_kr
 				strSQL = strSQL & ", " & CStr(CType(de_go.SelectedItem, UredjeniPar).Drugi)
 				strSQL = strSQL & ", " & CStr(CType(lst_do.SelectedItem, UredjeniPar).Drugi)
 				strSQL = strSQL & ", " & CStr(CType(lst_go.SelectedItem, UredjeniPar).Drugi)
-				strSQL = strSQL & ", " & XTextBox_podizanje2OTV.Text
+				strSQL = strSQL & ", " & XTextBox_podizanje2OTV.Text.Replace(",", ".")
 				strSQL = strSQL & ")"
 				
 				komandaCom.let_ActiveConnection(MainFrame.DefInstance.conn)
@@ -163,7 +163,7 @@ Partial Friend Class Sistemi_kr
                 strSQL = strSQL & ", POV_DE_DO = " & CStr(CType(de_do.SelectedItem, UredjeniPar).Drugi)
                 strSQL = strSQL & ", POV_LS_GO = " & CStr(CType(lst_go.SelectedItem, UredjeniPar).Drugi)
                 strSQL = strSQL & ", POV_LS_DO = " & CStr(CType(lst_do.SelectedItem, UredjeniPar).Drugi)
-                strSQL = strSQL & ", PODIZANJE_DRUGOG_OTVARANJA = " & XTextBox_podizanje2OTV.Text
+                strSQL = strSQL & ", PODIZANJE_DRUGOG_OTVARANJA = " & XTextBox_podizanje2OTV.Text.Replace(",", ".")
                 strSQL = strSQL & " WHERE ID_SIS_KRILO = " & CStr(id_sis_krila)
 
                 komandaCom.let_ActiveConnection(MainFrame.DefInstance.conn)
@@ -233,7 +233,7 @@ Partial Friend Class Sistemi_kr
                 MainFrame.DefInstance.OpenPro.SelektujKombo()
 
                 Dim azuriraj As Short = 1
-                Dim natpis_akcije As String = Prevedi(227) & txt_naziv.Text
+                Dim natpis_akcije As String = Prevedi(227) & " " & txt_naziv.Text
                 NapraviLockFajl(azuriraj, natpis_akcije)
 
                 MainFrame.VB7Forms.Forms.Remove(Me)
