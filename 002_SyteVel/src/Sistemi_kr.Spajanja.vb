@@ -476,6 +476,7 @@ Partial Friend Class Sistemi_kr
         strSQL = "SELECT * FROM SIS_KRILO WHERE ID_SIS_KRILO = " & id_kopiranog_sis_krila
         SistemiSet.Open(strSQL, MainFrame.DefInstance.conn)
 
+        Try
         With SistemiSet
             If Not .BOF And Not .EOF Then
                 .MoveFirst()
@@ -547,15 +548,6 @@ Partial Friend Class Sistemi_kr
                     Next
                 End If
 
-                'vracanje eventova na prethodno stanje
-                AddHandler cmb_gore.SelectedIndexChanged, AddressOf cmb_gore_SelectedIndexChanged
-                AddHandler cmb_dole.SelectedIndexChanged, AddressOf cmb_dole_SelectedIndexChanged
-                AddHandler cmb_levo.SelectedIndexChanged, AddressOf cmb_levo_SelectedIndexChanged
-                AddHandler cmb_desno.SelectedIndexChanged, AddressOf cmb_desno_SelectedIndexChanged
-                AddHandler cmb_ob1.SelectedIndexChanged, AddressOf cmb_ob1_SelectedIndexChanged
-                AddHandler cmb_ob2.SelectedIndexChanged, AddressOf cmb_ob2_SelectedIndexChanged
-                AddHandler cmb_lstub.SelectedIndexChanged, AddressOf cmb_lstub_SelectedIndexChanged
-
 
                 'sad povezujemo
                 Dim ind As Integer
@@ -599,7 +591,21 @@ Partial Friend Class Sistemi_kr
             End If
         End With
 
-        SistemiSet.Close()
+        Catch
+            kopiranje = False
+            Throw
+        Finally
+            'vracanje eventova na prethodno stanje
+            AddHandler cmb_gore.SelectedIndexChanged, AddressOf cmb_gore_SelectedIndexChanged
+            AddHandler cmb_dole.SelectedIndexChanged, AddressOf cmb_dole_SelectedIndexChanged
+            AddHandler cmb_levo.SelectedIndexChanged, AddressOf cmb_levo_SelectedIndexChanged
+            AddHandler cmb_desno.SelectedIndexChanged, AddressOf cmb_desno_SelectedIndexChanged
+            AddHandler cmb_ob1.SelectedIndexChanged, AddressOf cmb_ob1_SelectedIndexChanged
+            AddHandler cmb_ob2.SelectedIndexChanged, AddressOf cmb_ob2_SelectedIndexChanged
+            AddHandler cmb_lstub.SelectedIndexChanged, AddressOf cmb_lstub_SelectedIndexChanged
+
+            SistemiSet.Close()
+        End Try
 
         ' Only one copy can be made per selection, until the button is enabled again.
         btnKopiraj.Enabled = False
