@@ -174,7 +174,7 @@ Partial Friend Class Sistemi_ram
                     txt_naziv.Text = .Fields("IME_SIS_RAM").Value.ToString
 
                     ' Index 0 is the fallback when the stored profile id is not in the list. It
-                    ' throws if the list is empty. Each assignment raises the combo's handler, so
+                    ' throws if a side list is empty. Each assignment raises the combo's handler, so
                     ' with XCheckBox_profili checked, automatic selection runs during loading.
                     cmb_gore.SelectedIndex = 0
                     For i = 0 To cmb_gore.Items.Count - 1
@@ -208,7 +208,7 @@ Partial Friend Class Sistemi_ram
                         End If
                     Next i
 
-                    cmb_stub.SelectedIndex = 0
+                    If cmb_stub.Items.Count > 0 Then cmb_stub.SelectedIndex = 0
                     For i = 0 To cmb_stub.Items.Count - 1
                         If CType(cmb_stub.Items.Item(i), UredjeniPar).Drugi = Integer.Parse(CStr(.Fields("PROF_ST").Value)) Then
                             cmb_stub.SelectedIndex = i
@@ -216,7 +216,7 @@ Partial Friend Class Sistemi_ram
                         End If
                     Next i
 
-                    cmb_precka.SelectedIndex = 0
+                    If cmb_precka.Items.Count > 0 Then cmb_precka.SelectedIndex = 0
                     For i = 0 To cmb_precka.Items.Count - 1
                         If CType(cmb_precka.Items.Item(i), UredjeniPar).Drugi = Integer.Parse(CStr(.Fields("PROF_PR").Value)) Then
                             cmb_precka.SelectedIndex = i
