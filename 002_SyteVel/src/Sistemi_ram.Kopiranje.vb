@@ -142,6 +142,13 @@ Partial Friend Class Sistemi_ram
                 pr_de.SelectedIndex = vratiIndexKomboaStPr(b)
 
 
+            Else
+                AddHandler cmb_gore.SelectedIndexChanged, AddressOf cmb_gore_SelectedIndexChanged
+                AddHandler cmb_dole.SelectedIndexChanged, AddressOf cmb_dole_SelectedIndexChanged
+                AddHandler cmb_levo.SelectedIndexChanged, AddressOf cmb_levo_SelectedIndexChanged
+                AddHandler cmb_desno.SelectedIndexChanged, AddressOf cmb_desno_SelectedIndexChanged
+                AddHandler cmb_stub.SelectedIndexChanged, AddressOf cmb_stub_SelectedIndexChanged
+                AddHandler cmb_precka.SelectedIndexChanged, AddressOf cmb_precka_SelectedIndexChanged
             End If
         End With
         SistemiSet.Close()
