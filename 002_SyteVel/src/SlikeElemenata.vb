@@ -77,6 +77,7 @@ Public Class SlikeElemenata
         Catch ex As Exception
             MessageBox.Show("Unable to access/create images directories!")
             Me.Close()
+            Exit Sub
         End Try
 
         'subfolder depends on _tipArtikla
@@ -103,6 +104,7 @@ Public Class SlikeElemenata
         Catch ex As Exception
             MessageBox.Show("Unable to access/create specific images directory!")
             Me.Close()
+            Exit Sub
         End Try
 
         'get files...
