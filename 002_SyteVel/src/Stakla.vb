@@ -76,8 +76,9 @@ Friend Class Stakla
                        ' continues.
                        If IO.File.Exists(putanja) Then
                            Try
-                               Dim dddd As System.Drawing.Image = System.Drawing.Image.FromFile(putanja)
-                               Me.PostaviSliku(System.Drawing.Image.FromFile(putanja))
+                               Using dddd As System.Drawing.Image = System.Drawing.Image.FromFile(putanja)
+                                   Me.PostaviSliku(New System.Drawing.Bitmap(dddd))
+                               End Using
                            Catch ex As Exception
                            End Try
                        End If
@@ -141,7 +142,7 @@ Friend Class Stakla
                        End If
                        ' A file name is required whenever the fill image is checked, even for the
                        ' glass type.
-                       If txt_putanja.Text = "" Then
+                       If txt_putanja.Text = "" Or Not IsNumeric(txt_sirina.Text) Or Not IsNumeric(txt_visina.Text) Then
                            MsgBox(Prevedi(256))
                            Exit Sub
                        End If
@@ -157,7 +158,7 @@ Friend Class Stakla
                                .MoveFirst()
                                ' The new id is derived from the highest existing ID_STAKLA.
                                ' brojac stays 0 when STAKLO is empty.
-                               brojac = Integer.Parse(.Fields("id_stakla").Value) + 1
+                               brojac = Integer.Parse(.Fields("id_stakla").Value)
                            End If
                        End With
                        StaklaSet.Close()
@@ -210,6 +211,7 @@ Friend Class Stakla
                        ' tip 0 records an addition and tip 1 a change.
                        NapraviLockFajl(tip, opis)
 
+                       Me.DialogResult = System.Windows.Forms.DialogResult.OK
                        ' This matches the VB7Forms.Forms.Add in Stakla_Load.
                        MainFrame.VB7Forms.Forms.Remove(Me)
                        Me.Close()
@@ -236,7 +238,7 @@ Friend Class Stakla
                                End If
                            End If
                        End If
-                       If txt_putanja.Text = "" Then
+                       If txt_putanja.Text = "" Or Not IsNumeric(txt_sirina.Text) Or Not IsNumeric(txt_visina.Text) Then
                            MsgBox(Prevedi(256))
                            Exit Sub
                        End If
@@ -287,12 +289,12 @@ Friend Class Stakla
                        Dim tip As Short = 1
                        Dim opis As String = Prevedi(229) & " " & txt_naziv_stakla.Text
                        NapraviLockFajl(tip, opis)
+                       Me.DialogResult = System.Windows.Forms.DialogResult.OK
                        MainFrame.VB7Forms.Forms.Remove(Me)
                        Me.Close()
                    End If
                End If
            End If
-           Me.DialogResult = System.Windows.Forms.DialogResult.OK
        End Sub
 
        Private Sub cmb_zatvori_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmb_zatvori.Click
@@ -321,6 +323,7 @@ Friend Class Stakla
            Catch ex As Exception
                MsgBox("Unable to find path to glass images folder!")
                Me.Close()
+               Return
            End Try
 
            ' Each row overwrites the fields, so if several rows matched, the last one would win.
@@ -393,8 +396,9 @@ Friend Class Stakla
                'preview
                If System.IO.File.Exists(puna_putanja) Then
                    Try
-                       Dim bitmapa As System.Drawing.Image = System.Drawing.Image.FromFile(puna_putanja)
-                       Me.PostaviSliku(System.Drawing.Image.FromFile(puna_putanja))
+                       Using bitmapa As System.Drawing.Image = System.Drawing.Image.FromFile(puna_putanja)
+                           Me.PostaviSliku(New System.Drawing.Bitmap(bitmapa))
+                       End Using
                    Catch ex As Exception
                    End Try
                End If
@@ -434,7 +438,9 @@ Friend Class Stakla
        ''' StretchImage set in Stakla_Load.
        ''' </summary>
        Private Sub PostaviSliku(ByVal image As Image)
+           Dim staraSlika As Image = Me.PictureBox1.Image
            Me.PictureBox1.Image = image
+           If staraSlika IsNot Nothing AndAlso staraSlika IsNot image Then staraSlika.Dispose()
            If image.Width < Me.PictureBox1.Width And image.Height < Me.PictureBox1.Height Then
                Me.PictureBox1.SizeMode = PictureBoxSizeMode.CenterImage
                Return
