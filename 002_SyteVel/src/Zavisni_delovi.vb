@@ -213,7 +213,8 @@ L1:
         Dim naziv_dela As String
         Dim veza_grp_prof As Boolean
 
-        ' Needs a selected row, since Integer.Parse on the first subitem is not guarded.
+        ' Needs a selected row. Without one the click does nothing.
+        If lst_zav_del.SelectedItems.Count = 0 Then Exit Sub
         id_zav_dela = Integer.Parse(lst_zav_del.SelectedItems(0).SubItems(0).Text)
 
         strSQL = "SELECT NAZIV_DELA, VEZAN_ZA_GRP_PROF FROM POJED_DEL WHERE ID_GRP_OK = " & ID_grp_ok
@@ -817,7 +818,7 @@ L1:
             MainFrame.DefInstance.conn.CommitTrans()
 
             komanda_lock = 0
-            tekst_lock = deklaracije.Prevedi(820) & " " & CType( _
+            tekst_lock = deklaracije.Prevedi(819) & " " & CType( _
                     cmb_grp_ok.SelectedItem, UredjeniPar).Prvi
             deklaracije.NapraviLockFajl(komanda_lock, tekst_lock)
 
@@ -1116,8 +1117,8 @@ L1:
         Resume L0
     End Function
     ''' <summary>
-    ''' With promeni False it only counts parts, disabling the part buttons when the count is 0. It
-    ''' rebuilds the list only when promeni is True.
+    ''' With promeni False it only counts parts, disabling the part buttons and emptying the list
+    ''' when the count is 0. It rebuilds the list only when promeni is True.
     ''' </summary>
     Private Sub popuniListuZavisnihDelova(ByRef promeni As Boolean)
         On Error GoTo L1
@@ -1138,8 +1139,9 @@ L1:
         End With
         GridSet.Close()
 
-        ' With no parts the list is left as it is and nothing is reselected.
+        ' With no parts the list is emptied and nothing is reselected.
         If BrojDelova = 0 Then
+            lst_zav_del.Items.Clear()
             btn_ok_pr.Enabled = False
             btn_brisanje_dela.Enabled = False
             Exit Sub
