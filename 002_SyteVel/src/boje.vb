@@ -372,7 +372,7 @@ Partial Friend Class boje
 
     Private Sub DataGridView_boje_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView_boje.CellClick
 
-        If e.ColumnIndex <> 0 Then Exit Sub
+        If e.ColumnIndex <> 0 Or e.RowIndex < 0 Then Exit Sub
 
         ' A click on the swatch column always leaves the selection on the name cell of the same
         ' row.
@@ -422,6 +422,7 @@ Partial Friend Class boje
     Private Sub ButtonOdustani_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOdustani.Click
         _stanjeForme = StanjeForme.eNedefinisano
         PromeniVidljivostKontrola(False)
+        DataGridView_boje_SelectionChanged(sender, e)
     End Sub
 
     Private Sub DataGridView_boje_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridView_boje.SelectionChanged
@@ -431,6 +432,8 @@ Partial Friend Class boje
             Exit Sub
         End If
 
+        If _stanjeForme = StanjeForme.eNovo Then Exit Sub
+
         ' In edit mode the change button stays disabled.
         If _stanjeForme <> StanjeForme.ePromena Then
             ButtonPromenaBoje.Enabled = True
@@ -438,14 +441,16 @@ Partial Friend Class boje
             _stanjeForme = StanjeForme.ePromena
         End If
 
-        ' _izabranaBoja follows the selected row in every state, and btnUnesi writes into
-        ' whichever element it holds.
+        ' _izabranaBoja follows the selected row in every state except while a new colour is
+        ' being entered, and btnUnesi writes into whichever element it holds.
         _izabranaBoja = _boje(DataGridView_boje.SelectedCells.Item(0).RowIndex)
 
     End Sub
 
     Private Sub DataGridView_boje_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridView_boje.DoubleClick
 
+        If DataGridView_boje.SelectedCells.Count = 0 Then Exit Sub
+        If _stanjeForme = StanjeForme.eNovo Then _stanjeForme = StanjeForme.eNedefinisano
         ' This syncs _izabranaBoja with the clicked row before the edit panel is filled from it.
         DataGridView_boje_SelectionChanged(sender, e)
         ButtonPromenaBoje_Click(Nothing, Nothing)
