@@ -11,6 +11,7 @@ Friend Class boje_grp_ok
             _id_grp_ok = id_grp_ok
             _naziv = naziv
             _sifra = sifra
+            _nova = nova
             ' Entries created with nova False stay eNedefinisano until they are edited or removed.
             If nova Then
                 _stanje = eStanjeGrpProfBoje.eNova
@@ -28,6 +29,13 @@ Friend Class boje_grp_ok
         Public ReadOnly Property ID_grp_ok() As Integer
             Get
                 Return _id_grp_ok
+            End Get
+        End Property
+
+        Private _nova As Boolean
+        Public ReadOnly Property Nova() As Boolean
+            Get
+                Return _nova
             End Get
         End Property
 
@@ -202,7 +210,7 @@ Friend Class boje_grp_ok
                 If _pridruzene_boje(i).Stanje <> eStanjeGrpProfBoje.eObrisana Then Continue For
                 ' A colour that was removed and is added back reuses its existing entry instead of
                 ' adding a second object with the same IDs.
-                _pridruzene_boje(i).Stanje = eStanjeGrpProfBoje.eModifikovana
+                _pridruzene_boje(i).Stanje = IIf(_pridruzene_boje(i).Nova, eStanjeGrpProfBoje.eNova, eStanjeGrpProfBoje.eModifikovana)
                 nasao = True
                 Exit For
             Next
@@ -308,6 +316,7 @@ Friend Class boje_grp_ok
             MainFrame.DefInstance.conn.CommitTrans()
         Else
             MsgBox("Database error!")
+            Exit Sub
         End If
 
         MainFrame.DefInstance.OpenPro.OsveziListuBezKomba()
@@ -561,6 +570,7 @@ Friend Class boje_grp_ok
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         ' Closing this way discards all in-memory changes without touching the database.
         MyBase.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        MainFrame.VB7Forms.Forms.Remove(Me)
         MyBase.Close()
     End Sub
 
