@@ -75,6 +75,7 @@ Partial Friend Class boje_grp_prof
             _osnovna = osnovna
             _neutralna = neutralna
             _standardna = standardna
+            _nova = nova
             ' Rows built with nova False are treated as loaded from the database and start as
             ' eNedefinisano.
             If nova = True Then
@@ -90,6 +91,13 @@ Partial Friend Class boje_grp_prof
         Private _neutralna As Boolean
         Private _standardna As Boolean
         Private _stanje As eStanjeGrpProfBoje = eStanjeGrpProfBoje.eNedefinisano
+        Private _nova As Boolean
+
+        Public ReadOnly Property Nova() As Boolean
+            Get
+                Return _nova
+            End Get
+        End Property
 
         Public ReadOnly Property ID_boje() As Integer
             Get
@@ -265,10 +273,11 @@ Partial Friend Class boje_grp_prof
             Dim postoji As Boolean = False
 
             For i = 0 To _pridruzene_boje.Count - 1
-                If _pridruzene_boje.Item(i).ID_boje = red.Drugi AndAlso _pridruzene_boje.Item(i).Stanje = eStanjeGrpProfBoje.eObrisana Then
-                    ' A colour that was removed and then added back becomes eModifikovana, so it
-                    ' is saved with UPDATE rather than a second INSERT.
-                    _pridruzene_boje.Item(i).Stanje = eStanjeGrpProfBoje.eModifikovana
+                If _pridruzene_boje.Item(i).ID_boje = red.Drugi AndAlso _pridruzene_boje.Item(i).ID_grp_prof = id_grp_prof AndAlso _pridruzene_boje.Item(i).Stanje = eStanjeGrpProfBoje.eObrisana Then
+                    ' A colour loaded from the database that was removed and then added back
+                    ' becomes eModifikovana, so it is saved with UPDATE rather than a second
+                    ' INSERT. A colour added in this session returns to eNova.
+                    _pridruzene_boje.Item(i).Stanje = IIf(_pridruzene_boje.Item(i).Nova, eStanjeGrpProfBoje.eNova, eStanjeGrpProfBoje.eModifikovana)
                     postoji = True
                     Exit For
                 End If
