@@ -90,7 +90,6 @@ Partial Friend Class brisanje_boje
         strSQL = strSQL & "(((IZVODJENJA.BOJA_SPROSNI)=" & id_boje & "))"
         BojaSet.Open(strSQL, MainFrame.DefInstance.conn)
         With BojaSet
-            lst_grp_ok.Items.Clear()
             ' An empty result leaves the collection at Count 0, and the matching delete block
             ' below is then skipped.
             If Not .BOF And Not .EOF Then
@@ -119,7 +118,6 @@ Partial Friend Class brisanje_boje
         strSQL = strSQL & " OR ID_BOJE_SPOJNICE =" & id_boje
         BojaSet.Open(strSQL, MainFrame.DefInstance.conn)
         With BojaSet
-            lst_grp_ok.Items.Clear()
             If Not .BOF And Not .EOF Then
                 .MoveFirst()
                 Do Until .EOF
@@ -236,7 +234,6 @@ Partial Friend Class brisanje_boje
         strSQL = strSQL & "(((IZVODJENJA_OK_DETALJI.ID_BOJE)=" & id_boje & "))"
         BojaSet.Open(strSQL, MainFrame.DefInstance.conn)
         With BojaSet
-            lst_grp_ok.Items.Clear()
             If Not .BOF And Not .EOF Then
                 .MoveFirst()
                 Do Until .EOF
@@ -305,6 +302,7 @@ Partial Friend Class brisanje_boje
         ' Everything after this line runs only when every statement succeeded. The registry
         ' removal, the list refresh and the close all happen after the data is committed.
         MainFrame.DefInstance.conn.CommitTrans()
+        lst_grp_ok.Items.Clear()
         Call NapraviLockFajl(2, prevedi(289) & " " & naziv_boje)
         ' Load registered this form in VB7Forms.Forms, so both ways out of the dialog remove it
         ' again.
@@ -478,43 +476,26 @@ Partial Friend Class brisanje_boje
         BojaSet.Close()
     End Sub
     ''' <summary>
-    ''' Same filter for shutter systems (TIP_SISTEMA = 3) from SIS_ROLETNE. It matches on the nine
-    ''' IZVODJENJA colour columns, like the other three lists.
+    ''' Same filter for shutter systems (TIP_SISTEMA = 3) from SIS_ROLETNE. It matches on the
+    ''' IZVODJENJA_ROLETNE colour columns, the same ones the delete uses.
     ''' </summary>
     Public Sub popuniListuRoletni(ByRef grupa_profila As Integer)
         lst_roletne.Items.Clear()
         strSQL = "SELECT SIS_ROLETNE.ID_SIS_ROLETNE, SIS_ROLETNE.IME_SIS_ROLETNE "
         strSQL = strSQL & "FROM (SIS_ROLETNE INNER JOIN IZVODJENJA_SISTEMA "
         strSQL = strSQL & "ON SIS_ROLETNE.ID_SIS_ROLETNE = IZVODJENJA_SISTEMA.ID_SISTEMA) "
-        strSQL = strSQL & "INNER JOIN IZVODJENJA ON IZVODJENJA_SISTEMA.ID_IZVODJENJA "
-        strSQL = strSQL & "= IZVODJENJA.ID_IZVODJENJA "
+        strSQL = strSQL & "INNER JOIN IZVODJENJA_ROLETNE ON IZVODJENJA_SISTEMA.ID_IZVODJENJA "
+        strSQL = strSQL & "= IZVODJENJA_ROLETNE.ID_IZVODJENJA "
         strSQL = strSQL & "WHERE (((IZVODJENJA_SISTEMA.TIP_SISTEMA)=3) "
         strSQL = strSQL & "AND ((SIS_ROLETNE.ID_GRP_PROF)=" & CType(lst_grp_prof.SelectedItem, UredjeniPar).Drugi & ") "
-        strSQL = strSQL & "AND ((IZVODJENJA.BOJA_RAMA)=" & id_boje & ")) "
-        strSQL = strSQL & "OR (((IZVODJENJA_SISTEMA.TIP_SISTEMA)=3) "
-        strSQL = strSQL & "AND ((SIS_ROLETNE.ID_GRP_PROF)=" & CType(lst_grp_prof.SelectedItem, UredjeniPar).Drugi & ") "
-        strSQL = strSQL & "AND ((IZVODJENJA.BOJA_PRAGA)=" & id_boje & ")) "
-        strSQL = strSQL & "OR (((IZVODJENJA_SISTEMA.TIP_SISTEMA)=3) "
-        strSQL = strSQL & "AND ((SIS_ROLETNE.ID_GRP_PROF)=" & CType(lst_grp_prof.SelectedItem, UredjeniPar).Drugi & ") "
-        strSQL = strSQL & "AND ((IZVODJENJA.BOJA_STUBA)=" & id_boje & ")) "
-        strSQL = strSQL & "OR (((IZVODJENJA_SISTEMA.TIP_SISTEMA)=3) "
-        strSQL = strSQL & "AND ((SIS_ROLETNE.ID_GRP_PROF)=" & CType(lst_grp_prof.SelectedItem, UredjeniPar).Drugi & ") "
-        strSQL = strSQL & "AND ((IZVODJENJA.BOJA_GUME_RAMA)=" & id_boje & ")) "
-        strSQL = strSQL & "OR (((IZVODJENJA_SISTEMA.TIP_SISTEMA)=3) "
-        strSQL = strSQL & "AND ((SIS_ROLETNE.ID_GRP_PROF)=" & CType(lst_grp_prof.SelectedItem, UredjeniPar).Drugi & ") "
-        strSQL = strSQL & "AND ((IZVODJENJA.BOJA_KRILA)=" & id_boje & ")) "
-        strSQL = strSQL & "OR (((IZVODJENJA_SISTEMA.TIP_SISTEMA)=3) "
-        strSQL = strSQL & "AND ((SIS_ROLETNE.ID_GRP_PROF)=" & CType(lst_grp_prof.SelectedItem, UredjeniPar).Drugi & ") "
-        strSQL = strSQL & "AND ((IZVODJENJA.BOJA_GUME_KRILA)=" & id_boje & ")) "
-        strSQL = strSQL & "OR (((IZVODJENJA_SISTEMA.TIP_SISTEMA)=3) "
-        strSQL = strSQL & "AND ((SIS_ROLETNE.ID_GRP_PROF)=" & CType(lst_grp_prof.SelectedItem, UredjeniPar).Drugi & ") "
-        strSQL = strSQL & "AND ((IZVODJENJA.BOJA_KITLAJSNI)=" & id_boje & ")) "
-        strSQL = strSQL & "OR (((IZVODJENJA_SISTEMA.TIP_SISTEMA)=3) "
-        strSQL = strSQL & "AND ((SIS_ROLETNE.ID_GRP_PROF)=" & CType(lst_grp_prof.SelectedItem, UredjeniPar).Drugi & ") "
-        strSQL = strSQL & "AND ((IZVODJENJA.BOJA_GUME_STAKLA)=" & id_boje & ")) "
-        strSQL = strSQL & "OR (((IZVODJENJA_SISTEMA.TIP_SISTEMA)=3) "
-        strSQL = strSQL & "AND ((SIS_ROLETNE.ID_GRP_PROF)=" & CType(lst_grp_prof.SelectedItem, UredjeniPar).Drugi & ") "
-        strSQL = strSQL & "AND ((IZVODJENJA.BOJA_SPROSNI)=" & id_boje & "))"
+        strSQL = strSQL & "AND (IZVODJENJA_ROLETNE.ID_BOJE_LAMELICE = " & id_boje
+        strSQL = strSQL & " OR IZVODJENJA_ROLETNE.ID_BOJE_PRVE_LAMELICE = " & id_boje
+        strSQL = strSQL & " OR IZVODJENJA_ROLETNE.ID_BOJE_GUME = " & id_boje
+        strSQL = strSQL & " OR IZVODJENJA_ROLETNE.ID_BOJE_KUTIJE_SPOLJA = " & id_boje
+        strSQL = strSQL & " OR IZVODJENJA_ROLETNE.ID_BOJE_KUTIJE_IZNUTRA = " & id_boje
+        strSQL = strSQL & " OR IZVODJENJA_ROLETNE.ID_BOJE_KUTIJE_GORE = " & id_boje
+        strSQL = strSQL & " OR IZVODJENJA_ROLETNE.ID_BOJE_KUTIJE_DOLE = " & id_boje
+        strSQL = strSQL & " OR IZVODJENJA_ROLETNE.ID_BOJE_SPOJNICE = " & id_boje & "))"
         BojaSet.Open(strSQL, MainFrame.DefInstance.conn)
         With BojaSet
             If Not .BOF And Not .EOF Then
