@@ -86,7 +86,7 @@ Friend Class cene_celika
         strSQL = "SELECT OJ_PROF.ID_OJ_PROF, OJ_PROF.NAZIV_OJ, OJ_PROF.CENA, RABATNE_GRUPE.NAZIV, OJ_PROF.RABATNA_GRUPA "
         strSQL = strSQL & "FROM OJ_PROF INNER JOIN RABATNE_GRUPE ON OJ_PROF.RABATNA_GRUPA "
         strSQL = strSQL & "= RABATNE_GRUPE.ID_GRUPE WHERE OJ_PROF.ID_GRP_PROF = " & DirectCast(cmbGrp_prof.SelectedItem, UredjeniPar).Drugi
-        strSQL = strSQL & "AND OJ_PROF.ID_OJ_PROF <> " & idMain
+        strSQL = strSQL & " AND OJ_PROF.ID_OJ_PROF <> " & idMain
         strSQL = strSQL & " ORDER BY OJ_PROF.NAZIV_OJ"
         grupeSet.Open(strSQL, MainFrame.DefInstance.conn)
         With grupeSet
@@ -122,6 +122,7 @@ Friend Class cene_celika
         If cmbGrp_prof.SelectedIndex < 0 Then Exit Sub
         ' The chosen series is stored so the next opening of this form starts on it.
         Osobine_dijaloga.SkladisteOsobinaDijaloga.Instanca.PostaviOsobinu(Me.GetType, "id_grp_prof", DirectCast(cmbGrp_prof.SelectedItem, UredjeniPar).Drugi)
+        listaZaUpdate = New ArrayList
         PopuniListu()
         If _tip_unosa = TIP_UNOSA.TU_SEKVENCIJALNI And lst_profili.Items.Count > 0 Then
             lst_profili.Items(0).Selected = True
