@@ -79,6 +79,7 @@ Friend Class cene_dod_profila
         SkladisteOsobinaDijaloga.Instanca.PostaviOsobinu(Me.GetType, "id_boje", CType(cmbBoja.SelectedItem, UredjeniPar).Drugi)
 
 
+        Me.listaZaUpdate = New System.Collections.ArrayList
         PopuniListu()
 
         If _tip_unosa = TIP_UNOSA.TU_SEKVENCIJALNI And lst_profili.Items.Count > 0 Then
