@@ -87,6 +87,7 @@ Friend Class cene_guma
            Osobine_dijaloga.SkladisteOsobinaDijaloga.Instanca.PostaviOsobinu(Me.GetType(), "id_boje", _
                DirectCast(cmbBoja.SelectedItem, UredjeniPar).Drugi)
            PopuniListu()
+           listaZaUpdate = New ArrayList
            'inace je vec selektovan prvi item
            If _tip_unosa = TIP_UNOSA.TU_SEKVENCIJALNI And lst_profili.Items.Count > 0 Then
                lst_profili.Items(0).Selected = True
@@ -434,6 +435,7 @@ Friend Class cene_guma
                    e.Handled = True
 
                Case Keys.Down
+                   If lst_profili.Items.Count = 0 Then Exit Select
                    ' E.g. with 10 rows, Down from index 9 goes to 0 and Up from 0 goes to 9.
                    lst_profili.Items.Item(seqIndex).Selected = False
                    If seqIndex = lst_profili.Items.Count - 1 Then
@@ -447,6 +449,7 @@ Friend Class cene_guma
                    e.Handled = True
 
                Case Keys.Up
+                   If lst_profili.Items.Count = 0 Then Exit Select
                    lst_profili.Items.Item(seqIndex).Selected = False
                    If seqIndex = 0 Then
                        seqIndex = lst_profili.Items.Count - 1
@@ -608,7 +611,7 @@ Friend Class cene_guma
 
            ' Sequential mode moves on to the next profile and wraps from the last to the first,
            ' e.g. with 5 rows index 4 goes to 0.
-           If _tip_unosa = TIP_UNOSA.TU_SEKVENCIJALNI Then
+           If _tip_unosa = TIP_UNOSA.TU_SEKVENCIJALNI AndAlso lst_profili.Items.Count > 0 Then
                lst_profili.Items.Item(seqIndex).Selected = False
                If seqIndex = Me.lst_profili.Items.Count - 1 Then
                    seqIndex = 0
