@@ -59,6 +59,7 @@ Friend Class cene_kitlajsni
     sk.PostaviOsobinu(Me.GetType(), "id_boje", _
       CType(cmbBoja.SelectedItem, UredjeniPar).Drugi)
     PopuniListu()
+    seqIndex = 0
     ' In sequential mode, every colour change restarts at the first row.
     If Me._tip_unosa = TIP_UNOSA.TU_SEKVENCIJALNI And _
       Me.lst_profili.Items.Count > 0 Then
@@ -390,6 +391,9 @@ Friend Class cene_kitlajsni
         Exit For
       End If
     Next
+    If Not defIdPronadjen Then
+      cmbBoja.SelectedIndex = 0
+    End If
 
   End Sub
   Private Sub rd_2_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rd_2.CheckedChanged
