@@ -408,6 +408,8 @@ Friend Class cene_okova
             Me.PopuniListu()
 
             If _tip_unosa = TIP_UNOSA.TU_SEKVENCIJALNI Then
+                If seqIndex >= Me.lst_profili.Items.Count Then seqIndex = 0
+                If Me.lst_profili.Items.Count = 0 Then Exit Sub
                 Me.lst_profili.Items(seqIndex).Selected = True
                 lst_profili.EnsureVisible(seqIndex)
 
@@ -868,6 +870,7 @@ Friend Class cene_okova
 
         ' Steps from seqIndex, not from the current selection, and wraps in both directions: Up
         ' from 0 goes to the last row, e.g. index 4 of 5.
+        If seqIndex >= Me.lst_profili.Items.Count Then seqIndex = 0
         If e.KeyCode = Keys.Down And Me.lst_profili.Items.Count > 0 Then
             Me.lst_profili.Items(seqIndex).Selected = False
 
