@@ -72,6 +72,7 @@ Friend Class cene_profila
     Private Sub cmbBoja_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmbBoja.SelectedIndexChanged
         If cmbBoja.SelectedIndex < 0 Then Exit Sub
         Osobine_dijaloga.SkladisteOsobinaDijaloga.Instanca.PostaviOsobinu(Me.GetType, "id_boje", DirectCast(cmbBoja.SelectedItem, UredjeniPar).Drugi)
+        listaZaUpdate.Clear()
         PopuniListu()
         If (_tip_unosa = TIP_UNOSA.TU_SEKVENCIJALNI) And (lst_profili.Items.Count > 0) Then
             lst_profili.Items(0).Selected = True
