@@ -248,7 +248,7 @@ Dim GridSet As New ADODB.RecordSet
             btn_unesi_Click(Me, New EventArgs())
             e.Handled = True
         End If
-        If e.KeyCode = Windows.Forms.Keys.Down Then
+        If e.KeyCode = Windows.Forms.Keys.Down And _tip_unosa <> TIP_UNOSA.TU_VISESTRUKI Then
             lst_profili.Items(seqIndex).Selected = False
             If seqIndex = lst_profili.Items.Count - 1 Then
                 seqIndex = 0
@@ -260,7 +260,7 @@ Dim GridSet As New ADODB.RecordSet
             lst_profili_SelectedIndexChanged(lst_profili, New System.EventArgs())
             e.Handled = True
         End If
-        If e.KeyCode = Windows.Forms.Keys.Up Then
+        If e.KeyCode = Windows.Forms.Keys.Up And _tip_unosa <> TIP_UNOSA.TU_VISESTRUKI Then
             lst_profili.Items(seqIndex).Selected = False
             If seqIndex = 0 Then
                 seqIndex = lst_profili.Items.Count - 1
