@@ -642,7 +642,10 @@ Friend Class dod_prof2
 
                 DodProfSet.Close()
                 If ukolikoImaBoja Then
-                    If MsgBox(Prevedi(369), vbYesNo) = vbNo Then Exit Sub
+                    If MsgBox(Prevedi(369), vbYesNo) = vbNo Then
+                        MainFrame.DefInstance.conn.RollbackTrans()
+                        Exit Sub
+                    End If
                 End If
 
                 'AZURIRANJE TABELE DODATNI PROFIL - BOJE
