@@ -233,7 +233,7 @@ Public Class grupisanje_obrada
             ' lst_grp_obrade_SelectedIndexChanged, which reopens the same recordset.
             grpObradeSet.Close()
         Catch ex As Exception
-
+            grpObradeSet.Close()
         End Try
 
         If lst_grp_obrade.Items.Count > 0 Then
@@ -280,10 +280,10 @@ Public Class grupisanje_obrada
         komandaCom.ActiveConnection = MainFrame.DefInstance.conn
         komandaCom.CommandText = strSQL
         komandaCom.Execute()
-        Call PopuniListuNezObrada()
         ' Change codes used in this form: 0 for add, attach and default, 1 for rename, 2 for
         ' delete and detach.
         Call deklaracije.NapraviLockFajl(2, deklaracije.Prevedi(878) & " " & txt_naziv.Text)
+        Call PopuniListuNezObrada()
     End Sub
 
     Private Sub btn_nova_grp_obrada_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_nova_grp_obrada.Click
@@ -313,8 +313,8 @@ Public Class grupisanje_obrada
         komandaCom.ActiveConnection = MainFrame.DefInstance.conn
         komandaCom.CommandText = strSQL
         komandaCom.Execute()
-        Call PopuniListuNezObrada()
         Call deklaracije.NapraviLockFajl(0, deklaracije.Prevedi(878) & " " & txt_naziv.Text)
+        Call PopuniListuNezObrada()
     End Sub
 
     Private Sub btn_promena_podataka_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_promena_podataka.Click
@@ -439,7 +439,10 @@ Public Class grupisanje_obrada
     End Sub
 
     Private Sub lst_pridruzene_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lst_pridruzene.SelectedIndexChanged
-        If lst_pridruzene.SelectedItems.Count = 0 Then Return
+        If lst_pridruzene.SelectedItems.Count = 0 Then
+            btnIzbaci.Enabled = False
+            Return
+        End If
         btnIzbaci.Enabled = True
     End Sub
 
@@ -490,8 +493,8 @@ Public Class grupisanje_obrada
         komandaCom.ActiveConnection = MainFrame.DefInstance.conn
         komandaCom.CommandText = strSQL
         komandaCom.Execute()
-        Call PopuniListuNezObrada()
         Call deklaracije.NapraviLockFajl(0, deklaracije.Prevedi(878) & " " & txt_naziv.Text)
+        Call PopuniListuNezObrada()
     End Sub
 
 #End Region
