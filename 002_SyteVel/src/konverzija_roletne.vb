@@ -164,9 +164,9 @@ Public Class konverzija_roletne
         MainFrame.DefInstance.conn.Errors.Clear()
         MainFrame.DefInstance.conn.BeginTrans()
 
-        ' id_grp_prof is only non-zero when Load found a saved row, so it doubles as the "row
-        ' exists" flag. A new rule skips the delete and goes straight to the insert.
-        If _sistem.id_grp_prof <> 0 Then
+        ' The delete targets the series selected now, which may differ from the one loaded; it
+        ' removes nothing when that series has no saved rule.
+        If Not (Me.ComboBox_serija_profila.SelectedItem Is Nothing) Then
 
             _strSQL = "DELETE * FROM ROLETNE_ZA_KONVERZIJU WHERE ID_GRP_PROF = " & DirectCast(Me.ComboBox_serija_profila.SelectedItem, UredjeniPar).Drugi
             _comm.let_ActiveConnection(MainFrame.DefInstance.conn)
