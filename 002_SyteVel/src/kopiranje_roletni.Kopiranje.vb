@@ -123,7 +123,10 @@ Partial Friend Class kopiranje_roletni
         With KopiranjeSet
             If .EOF = False And .BOF = False Then
                 .MoveFirst()
-                tmp_staro_gl_prof.Add(.Fields("IME_BOJE").Value.ToString())
+                Do While .EOF = False
+                    tmp_staro_gl_prof.Add(.Fields("IME_BOJE").Value.ToString())
+                    .MoveNext()
+                Loop
             End If
         End With
         KopiranjeSet.Close()
@@ -279,6 +282,9 @@ Partial Friend Class kopiranje_roletni
         End With
         KopiranjeSet.Close()
 
+        MainFrame.DefInstance.conn.BeginTrans()
+        MainFrame.DefInstance.conn.Errors.Clear()
+
         ' Both lists are walked with the same index, so each profile's first and second rubber
         ' are resolved together. A zero ID means no rubber and is left as 0.
         For idx_gume = 0 To SW_kutije.Count - 1
@@ -308,10 +314,11 @@ Partial Friend Class kopiranje_roletni
                         komandaCom.Execute()
 
                         ' The ADO connection's Errors collection is checked after each
-                        ' statement. A recorded error rolls back and leaves the loop.
+                        ' statement. A recorded error rolls back and leaves the method.
                         If MainFrame.DefInstance.conn.Errors.Count > 0 Then
                             MainFrame.DefInstance.conn.RollbackTrans()
-                            Exit For
+                            KopiranjeSet.Close()
+                            Exit Sub
                         End If
 
                         strSQL = "INSERT INTO BOJE_GUMA ( ID_GUME, ID_BOJE, CENA, ID_SPEC_BOJE ) "
@@ -322,7 +329,8 @@ Partial Friend Class kopiranje_roletni
                         komandaCom.Execute()
                         If MainFrame.DefInstance.conn.Errors.Count > 0 Then
                             MainFrame.DefInstance.conn.RollbackTrans()
-                            Exit For
+                            KopiranjeSet.Close()
+                            Exit Sub
                         End If
                     End If
                 End With
@@ -348,7 +356,8 @@ Partial Friend Class kopiranje_roletni
 
                         If MainFrame.DefInstance.conn.Errors.Count > 0 Then
                             MainFrame.DefInstance.conn.RollbackTrans()
-                            Exit For
+                            KopiranjeSet.Close()
+                            Exit Sub
                         End If
 
                         strSQL = "INSERT INTO BOJE_GUMA ( ID_GUME, ID_BOJE, CENA, ID_SPEC_BOJE ) "
@@ -359,7 +368,8 @@ Partial Friend Class kopiranje_roletni
                         komandaCom.Execute()
                         If MainFrame.DefInstance.conn.Errors.Count > 0 Then
                             MainFrame.DefInstance.conn.RollbackTrans()
-                            Exit For
+                            KopiranjeSet.Close()
+                            Exit Sub
                         End If
                     End If
                 End With
@@ -666,9 +676,9 @@ Partial Friend Class kopiranje_roletni
             KopiranjeSet.Close()
         Next i
 
-        ' The copy proper starts here. Errors is cleared so that entries left on the shared
-        ' connection by earlier statements do not count as failures of this transaction.
-        MainFrame.DefInstance.conn.BeginTrans()
+        ' The copy proper continues here, inside the transaction begun before the rubber
+        ' copies. Errors is cleared so that entries left on the shared connection by earlier
+        ' lookups do not count as failures of this transaction.
         MainFrame.DefInstance.conn.Errors.Clear()
 
         tmp_ID_stare_oj = 0
@@ -775,7 +785,7 @@ Partial Friend Class kopiranje_roletni
                     komandaCom.Execute()
                     If MainFrame.DefInstance.conn.Errors.Count > 0 Then
                         MainFrame.DefInstance.conn.RollbackTrans()
-                        Exit For
+                        Exit Sub
                     End If
                 End If
             End If
@@ -1093,7 +1103,7 @@ Partial Friend Class kopiranje_roletni
             ' profiles keep their own rows in the target group. A repeated source ID is
             ' skipped because its first occurrence already copied the rows for the shared new
             ' ID.
-            If tmp_stari_zav.Item(i).Postoji = False Then
+            If tmp_stari_zav.Item(i).Postoji = False Or i > tmp_stari_zav.Count - 3 Then
                 tmp_postoji = False
                 If i > 1 Then
                     For k = 1 To i - 1
@@ -1113,6 +1123,7 @@ Partial Friend Class kopiranje_roletni
                                 ' A reference to the lowest original reinforcement becomes the
                                 ' target group's lowest. Any other reference becomes the new
                                 ' or reused ID recorded for it in tmp_stara_oj.
+                                If Integer.Parse(.Fields("SIR_ID_OJ1").Value) = tmp_stara_nov_OJ Then tmp_novi(0) = tmp_novi_nov_OJ
                                 For k = 1 To tmp_stara_oj.Count
                                     If tmp_stara_oj.Item(k).ID = Integer.Parse(.Fields("SIR_ID_OJ1").Value) Then
                                         tmp_novi(0) = tmp_stara_oj.Item(k).IDnovi
@@ -1121,6 +1132,7 @@ Partial Friend Class kopiranje_roletni
                                         tmp_novi(0) = tmp_novi_nov_OJ
                                     End If
                                 Next k
+                                If Integer.Parse(.Fields("SIR_ID_OJ2").Value) = tmp_stara_nov_OJ Then tmp_novi(1) = tmp_novi_nov_OJ
                                 For k = 1 To tmp_stara_oj.Count
                                     If tmp_stara_oj.Item(k).ID = Integer.Parse(.Fields("SIR_ID_OJ2").Value) Then
                                         tmp_novi(1) = tmp_stara_oj.Item(k).IDnovi
@@ -1129,6 +1141,7 @@ Partial Friend Class kopiranje_roletni
                                         tmp_novi(1) = tmp_novi_nov_OJ
                                     End If
                                 Next k
+                                If Integer.Parse(.Fields("SIR_ID_OJ3").Value) = tmp_stara_nov_OJ Then tmp_novi(2) = tmp_novi_nov_OJ
                                 For k = 1 To tmp_stara_oj.Count
                                     If tmp_stara_oj.Item(k).ID = Integer.Parse(.Fields("SIR_ID_OJ3").Value) Then
                                         tmp_novi(2) = tmp_stara_oj.Item(k).IDnovi
@@ -1137,6 +1150,7 @@ Partial Friend Class kopiranje_roletni
                                         tmp_novi(2) = tmp_novi_nov_OJ
                                     End If
                                 Next k
+                                If Integer.Parse(.Fields("VIS_ID_OJ1").Value) = tmp_stara_nov_OJ Then tmp_novi(3) = tmp_novi_nov_OJ
                                 For k = 1 To tmp_stara_oj.Count
                                     If tmp_stara_oj.Item(k).ID = Integer.Parse(.Fields("VIS_ID_OJ1").Value) Then
                                         tmp_novi(3) = tmp_stara_oj.Item(k).IDnovi
@@ -1145,6 +1159,7 @@ Partial Friend Class kopiranje_roletni
                                         tmp_novi(3) = tmp_novi_nov_OJ
                                     End If
                                 Next k
+                                If Integer.Parse(.Fields("VIS_ID_OJ2").Value) = tmp_stara_nov_OJ Then tmp_novi(4) = tmp_novi_nov_OJ
                                 For k = 1 To tmp_stara_oj.Count
                                     If tmp_stara_oj.Item(k).ID = Integer.Parse(.Fields("VIS_ID_OJ2").Value) Then
                                         tmp_novi(4) = tmp_stara_oj.Item(k).IDnovi
@@ -1153,6 +1168,7 @@ Partial Friend Class kopiranje_roletni
                                         tmp_novi(4) = tmp_novi_nov_OJ
                                     End If
                                 Next k
+                                If Integer.Parse(.Fields("VIS_ID_OJ3").Value) = tmp_stara_nov_OJ Then tmp_novi(5) = tmp_novi_nov_OJ
                                 For k = 1 To tmp_stara_oj.Count
                                     If tmp_stara_oj.Item(k).ID = Integer.Parse(.Fields("VIS_ID_OJ3").Value) Then
                                         tmp_novi(5) = tmp_stara_oj.Item(k).IDnovi
@@ -1183,7 +1199,8 @@ Partial Friend Class kopiranje_roletni
                                 komandaCom.Execute()
                                 If MainFrame.DefInstance.conn.Errors.Count > 0 Then
                                     MainFrame.DefInstance.conn.RollbackTrans()
-                                    Exit For
+                                    KopiranjeSet.Close()
+                                    Exit Sub
                                 End If
                                 .MoveNext()
                             Loop
@@ -1502,9 +1519,10 @@ Partial Friend Class kopiranje_roletni
                                         element_O.Postoji = True
                                     Case Deo_opreme.TIP_DELA.TD_OJACANJE 'Oj
                                         ' A reinforcement copy takes its old ID plus the
-                                        ' OJ_PROF offset read at the start of the transaction.
+                                        ' OJ_PROF offset read at the start of the transaction
+                                        ' plus the number of references copied by position.
                                         strSQL = "INSERT INTO OJ_PROF ( ID_OJ_PROF, NAZIV_OJ, FOR_OJ, CENA, ID_GRP_PROF, NOMINALNA_DUZINA, PUTANJA_SLIKE, RADNA_MESTA, DEBLJINA_NOZA) "
-                                        strSQL = strSQL & "SELECT OJ_PROF.ID_OJ_PROF + " & tmp_ID_stare_oj & ", OJ_PROF.NAZIV_OJ, OJ_PROF.FOR_OJ, OJ_PROF.CENA, "
+                                        strSQL = strSQL & "SELECT OJ_PROF.ID_OJ_PROF + " & (tmp_ID_stare_oj + tmp_stara_oj.Count) & ", OJ_PROF.NAZIV_OJ, OJ_PROF.FOR_OJ, OJ_PROF.CENA, "
                                         strSQL = strSQL & CType(cmb_nova_grp_prof.SelectedItem, UredjeniPar).Drugi & ", OJ_PROF.NOMINALNA_DUZINA, OJ_PROF.PUTANJA_SLIKE, OJ_PROF.RADNA_MESTA, OJ_PROF.DEBLJINA_NOZA FROM OJ_PROF "
                                         strSQL = strSQL & "WHERE ID_OJ_PROF = " & element_O.ID_stari
                                         komandaCom.ActiveConnection = MainFrame.DefInstance.conn
@@ -1514,7 +1532,7 @@ Partial Friend Class kopiranje_roletni
                                             MainFrame.DefInstance.conn.RollbackTrans()
                                             Exit For
                                         End If
-                                        element_O.ID_novi = element_O.ID_stari + tmp_ID_stare_oj
+                                        element_O.ID_novi = element_O.ID_stari + tmp_ID_stare_oj + tmp_stara_oj.Count
                                         element_O.Postoji = True
                                     Case Deo_opreme.TIP_DELA.TD_GUMA 'Guma
                                         ' A rubber copy takes its old ID plus
