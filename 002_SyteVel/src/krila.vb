@@ -553,6 +553,10 @@ Friend Class krila
 		st_objasnjenje.Text = Prevedi(509)
 	End Sub
 	
+	Private Sub txt_up_krila_Leave(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles txt_up_krila.Leave
+		st_objasnjenje.Text = Prevedi(509)
+	End Sub
+	
 	Private Sub txt_prep_stakla_Leave(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles txt_prep_stakla.Leave
 		st_objasnjenje.Text = Prevedi(509)
 	End Sub
