@@ -277,6 +277,8 @@ End Sub
            Else
                'PITAJ CEMO DA LI STE SIGURNI DA ZELITE OVO DA PRIHVATITE
                If MsgBox(deklaracije.Prevedi(531), MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
+                   MainFrame.DefInstance.conn.Errors.Clear()
+                   MainFrame.DefInstance.conn.BeginTrans()
                    strSQL = "UPDATE GL_PROF SET ID_GRP_PROF = " & DirectCast(cmb_grp_prof.SelectedItem, UredjeniPar).Drugi
                    strSQL = strSQL & ", IME_GL_PROF = '" & Replace(txt_naziv.Text, "'", "''")
                    strSQL = strSQL & "', SIFRA_GL_PROF = '" & Replace(txt_sifra.Text, "'", "''")
@@ -330,6 +332,11 @@ End Sub
                            comm.Execute()
                        Next
                    End If
+                   If MainFrame.DefInstance.conn.Errors.Count > 0 Then
+                       MainFrame.DefInstance.conn.RollbackTrans()
+                       Return
+                   End If
+                   MainFrame.DefInstance.conn.CommitTrans()
                    'UPDATE LOCK FAJLA
                    Dim tmp1 As Short = 1
                    Dim tmp2 As String = deklaracije.Prevedi(93) & " " & txt_naziv.Text & " - " & txt_sifra.Text
