@@ -287,6 +287,8 @@ Public Class obrade
     ''' Needs a selected operation; the button is enabled only after a selection.
     ''' </summary>
     Private Sub btn_promena_podataka_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_promena_podataka.Click
+        If IsNothing(Me.lst_obrade.SelectedItem) Then Exit Sub
+
         If MsgBox(Prevedi(841), MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
 
         strSQL = "UPDATE OBRADE " & _
@@ -331,6 +333,7 @@ Public Class obrade
 #Region "Nova formula"
 
     Private Sub btn_nova_formula_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_nova_formula.Click
+        If IsNothing(Me.lst_obrade.SelectedItem) Then Exit Sub
         ' Unlike editing, adding a formula also rejects empty text.
         If Me.rch_formula.Text = "" Or Not ProveraFormuleObradeOkova(rch_formula.Text) Then
             MsgBox(Prevedi(843))
