@@ -98,7 +98,8 @@ Friend Class ojacanja
     Private Sub btn_promeni_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btn_promeni.Click
         ' The price box is hidden but is still validated. Its default of "0" lets the check pass.
         If String.IsNullOrEmpty(txt_naziv.Text) Or String.IsNullOrEmpty(txt_formula.Text) Or String.IsNullOrEmpty(txt_cena.Text) _
-            Or Not deklaracije.IsNumeric(txt_cena.Text) Or Not deklaracije.ProveraFormule(txt_formula.Text) Then
+            Or Not deklaracije.IsNumeric(txt_cena.Text) Or Not deklaracije.ProveraFormule(txt_formula.Text) _
+            Or (stanje = deklaracije.StanjeKontrole.sk_novo And cmb_grp_prof.SelectedItem Is Nothing) Then
             MsgBox(deklaracije.Prevedi(439))
         Else
 
