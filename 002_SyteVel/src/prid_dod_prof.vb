@@ -101,6 +101,7 @@ Friend Class prid_dod_prof
         komandaCom.Execute()
         'popunjavanje leve liste
 
+        tip_elementa = CType(cmb_namena.SelectedItem, UredjeniPar).Drugi
         PopuniLevuListu()
 
         'popunjavanje gridflexa sa dodatnim profilima
@@ -359,7 +360,6 @@ Friend Class prid_dod_prof
         strSQL = strSQL & " AND ID_TIP_PROF < " & VratiTipProfilaLong("V_KUTIJA") & " AND ID_GL_PROF NOT IN "
         strSQL = strSQL & "( SELECT ID_GL_PROF FROM GL_PROF WHERE ID_GRP_PROF = " & id_grp_prof
         strSQL = strSQL & " AND ID_TIP_PROF = 2147483647 ) "
-        strSQL = strSQL & "ORDER BY SIFRA_GL_PROF"
         strSQL = strSQL & " UNION "
         strSQL = strSQL & "SELECT ID_GL_PROF, IME_GL_PROF, SIFRA_GL_PROF, ID_TIP_PROF FROM GL_PROF "
         strSQL = strSQL & "WHERE ID_GRP_PROF = " & id_grp_prof
@@ -466,6 +466,7 @@ Friend Class prid_dod_prof
         ' obrisati sve selektovane stavke iz dodatnim profilima
 
         lst_dod_prof.SelectedItems.Clear()
+        visestrukiIndex = 0
         txtFormula.Text = "0"
         ' For a newly picked available element, the type comes from the combo box. For a grid row,
         ' it comes from the row itself, which can differ when all types are shown.
