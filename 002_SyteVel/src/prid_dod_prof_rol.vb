@@ -33,7 +33,7 @@ Friend Class prid_dod_prof_rol
     Private loadForm As Boolean = True
 
     Private Sub btnDesno_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnDesno.Click
-        Dim noviVisestrukiIndex As Integer
+        Dim noviVisestrukiIndex As Integer = 9
 
         ' An empty formula is rejected before the database is touched, as is one that fails
         ' ProveraFormule.
@@ -66,7 +66,7 @@ Friend Class prid_dod_prof_rol
             If (Not .BOF) And (Not .EOF) Then
                 .MoveFirst()
                 ' The new index is one above the highest, but never below 10. A highest value of
-                ' 14 gives 15, and 3 gives 10. With no rows at all the variable stays 0, so 1 is
+                ' 14 gives 15, and 3 gives 10. With no rows at all the variable stays 9, so 10 is
                 ' stored.
                 If Integer.Parse(.Fields("Visestruki").Value) < 10 Then
                     noviVisestrukiIndex = 9
