@@ -125,6 +125,7 @@ Friend Class prid_dod_prof_sis
             Call VidljivostKontrola(True)
 
             id_opreme = maksimum + 1
+            stanje = deklaracije.StanjeKontrole.sk_promena
 
             Call PopuniLevuListu()
             Call PopuniListuProfila()
@@ -259,6 +260,7 @@ Friend Class prid_dod_prof_sis
         ' After every save the form returns to insert mode, and the formula goes back to its
         ' default "0".
         izmena = False
+        tip_elementa = CType(cmb_namena.SelectedItem, UredjeniPar).Drugi
         Call PopuniLevuListu()
         Call popuniGrid()
         btnDesno.Enabled = False
