@@ -52,6 +52,7 @@ Partial Public Class rabatne_grupe_profine
 
         ' opmSet is reused on every refresh, so it must be closed below before the next Open.
         opmSet.Open(sqlString, MainFrame.DefInstance.conn)
+        Try
 
         With opmSet
             ' An empty table has BOF and EOF both true, leaving the list empty.
@@ -71,7 +72,9 @@ Partial Public Class rabatne_grupe_profine
             End If
         End With
 
-        opmSet.Close()
+        Finally
+            opmSet.Close()
+        End Try
     End Sub
 
     Private Sub lst_detalji_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lst_detalji.SelectedIndexChanged
@@ -84,6 +87,7 @@ Partial Public Class rabatne_grupe_profine
         ' MultiSelect is off and the button is enabled only with a selection, so item 0 exists.
         Dim dijalog As New RG_promena(Int32.Parse(lst_detalji.SelectedItems.Item(0).SubItems(0).Text))
         dijalog.ShowDialog(Me)
+        dijalog.Dispose()
         ' Refreshes whatever the dialog result, so edits and new groups appear.
         PopuniGrid()
 
@@ -94,6 +98,7 @@ Partial Public Class rabatne_grupe_profine
         ' -1 stands in for an existing group ID when creating a new group.
         Dim dijalog As New RG_promena(-1)
         dijalog.ShowDialog(Me)
+        dijalog.Dispose()
         PopuniGrid()
 
     End Sub
