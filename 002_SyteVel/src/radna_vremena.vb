@@ -221,7 +221,11 @@ Public Class radna_vremena
 		operacijeSet.Close()
 
 		If (cmb_grp_prof.Items.Count <> 0) Then
-			cmb_grp_prof.SelectedIndex = 0
+			Dim indeks As Integer = 0
+			For i As Integer = 0 To cmb_grp_prof.Items.Count - 1
+				If DirectCast(cmb_grp_prof.Items(i), GrupaProfila).ID = ID_grp_prof Then indeks = i
+			Next
+			cmb_grp_prof.SelectedIndex = indeks
 			ID_grp_prof = cmb_grp_prof.SelectedItem.ID
 
 			Call PopuniListuOperacija()
@@ -388,7 +392,7 @@ Public Class radna_vremena
 			strSQL = strSQL & ", JED_CENA = " & txt_jed_cena.InvText
 
 			strSQL = strSQL & ", FAKTOR = " & txt_faktor.InvText
-			If chk_default.CheckState = CheckState.Checked Then strSQL = strSQL & ", DEFAULT = 1, " Else strSQL = strSQL & ", DEFAULT = 0, "
+			If chk_default.CheckState = CheckState.Checked Then strSQL = strSQL & ", [DEFAULT] = 1, " Else strSQL = strSQL & ", [DEFAULT] = 0, "
 			strSQL = strSQL & "PRIPADNOST = " & cmb_pripadnost.SelectedItem.ID
 
 			strSQL = strSQL & " WHERE ID_OPERACIJE = " & ID_operacije
@@ -418,6 +422,11 @@ Public Class radna_vremena
 #Region "Key press codes slajder"
 	Private Sub cmb_grp_prof_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmb_grp_prof.SelectedIndexChanged
 		If IsNothing(cmb_grp_prof.SelectedItem) Then Exit Sub
+
+		If stanje = deklaracije.StanjeKontrole.sk_promena And frm_podaci.Visible Then
+			frm_podaci.Visible = False
+			stanje = deklaracije.StanjeKontrole.sk_nedefinisano
+		End If
 
 		ID_grp_prof = cmb_grp_prof.SelectedItem.ID
 		PopuniListuOperacija()
