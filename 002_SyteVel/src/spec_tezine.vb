@@ -98,7 +98,7 @@ Public Class spec_tezine
 
                     ' TryParse yields 0 when the value cannot be parsed.
                     Integer.TryParse(CStr(.Fields("ID").Value), id)
-                    Double.TryParse(CStr(.Fields("SPEC_TEZ").Value), spec_tez)
+                    Double.TryParse(.Fields("SPEC_TEZ").Value.ToString(), spec_tez)
 
                     bPostoji = False
                     For Each tezina In _spec_tezine
@@ -197,6 +197,7 @@ Public Class spec_tezine
         ' below still commits and the form closes.
         If bPromena Then
             If MsgBox(deklaracije.Prevedi(1059), MsgBoxStyle.YesNo) = MsgBoxResult.No Then
+                _spec_tezine.Filter = String.Format("Id_grp_prof = {0}", id_grp_prof)
                 Exit Sub
             End If
         End If
@@ -210,6 +211,7 @@ Public Class spec_tezine
         Dim el_tet As element_tezina
 
 
+        Try
         For Each el_tet In _spec_tezine
             If el_tet.Promenjen Then
                 ' UPDATE GL_PROF OR KITLAJSNA
@@ -291,6 +293,9 @@ Public Class spec_tezine
                 Next par
             End If
         Next
+        Finally
+            _spec_tezine.Filter = String.Format("Id_grp_prof = {0}", id_grp_prof)
+        End Try
         ' The commit runs only after every changed element and all of its colour prices were
         ' written.
         MainFrame.DefInstance.conn.CommitTrans()
@@ -319,7 +324,8 @@ Public Class spec_tezine
                 Case 2
                     strValue = DataGridView_tezine.Rows(e.RowIndex).Cells(e.ColumnIndex).EditedFormattedValue.ToString
                     ' Assigning Spec_tez marks the element as changed, so it will be saved.
-                    .Spec_tez = Double.Parse(strValue)
+                    Dim novaTez As Double
+                    If Double.TryParse(strValue, novaTez) Then .Spec_tez = novaTez
             End Select
 
         End With
