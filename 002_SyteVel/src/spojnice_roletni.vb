@@ -140,7 +140,7 @@ Friend Class spojnice_roletni
         Dim id_oj_prof As Integer
 		
 		If stanje = deklaracije.StanjeKontrole.sk_novo Then
-			If txt_naziv.Text = "" Or txt_sifra.Text = "" Or txt_formula.Text = "" Or deklaracije.ProveraFormule(txt_formula.Text) = False Then
+			If txt_naziv.Text = "" Or txt_sifra.Text = "" Or txt_formula.Text = "" Or deklaracije.ProveraFormule(txt_formula.Text) = False Or cmb_grp_prof.SelectedItem Is Nothing Then
 				MsgBox(deklaracije.Prevedi(256))
 			Else
 				If MsgBox(deklaracije.Prevedi(757), MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
@@ -310,6 +310,7 @@ Friend Class spojnice_roletni
         Dim frm As New prid_dod_prof(id_grp_prof, id_gl_prof, txt_naziv.Text)
 
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub cmb_grp_prof_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmb_grp_prof.SelectedIndexChanged
