@@ -172,6 +172,10 @@ Public Class tez_grupe
         Me.Close()
     End Sub
 
+    Private Sub tez_grupe_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        MainFrame.VB7Forms.Forms.Remove(Me)
+    End Sub
+
     Private Sub btn_unesi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_unesi.Click
 
         ' The name is mandatory. Nothing is written to the database without it.
@@ -180,6 +184,7 @@ Public Class tez_grupe
             Exit Sub
         End If
 
+        Try
         If je_novi Then
             ' Old errors are cleared first. Otherwise the Errors.Count checks below would roll
             ' back a transaction that had no failure.
@@ -247,6 +252,7 @@ Public Class tez_grupe
                 strSQL = strSQL & "TEZ_GRUPE_PROF.ID_GL_PROF) ON TEZ_GRUPE_BOJE.ID_TG = TEZ_GRUPE_PROF.ID_TG "
                 strSQL = strSQL & "WHERE GL_PROF.ID_GRP_PROF = " & _id_grp_prof
                 strSQL = strSQL & " AND TEZ_GRUPE_BOJE.ID_BOJE =  " & bojatg.Id_boje
+                strSQL = strSQL & " AND TEZ_GRUPE_BOJE.ID_TG = " & _id_tez_grupe
                 './' podesavanje novih spec cena u grupama profila za grupu profila _id_grp_prof
                 opmSet.Open(strSQL, MainFrame.DefInstance.conn)
                 With opmSet
@@ -324,6 +330,7 @@ Public Class tez_grupe
                     strSQL = strSQL & "TEZ_GRUPE_PROF.ID_GL_PROF) ON TEZ_GRUPE_BOJE.ID_TG = TEZ_GRUPE_PROF.ID_TG "
                     strSQL = strSQL & "WHERE GL_PROF.ID_GRP_PROF = " & _id_grp_prof
                     strSQL = strSQL & " AND TEZ_GRUPE_BOJE.ID_BOJE =  " & bojatg.Id_boje
+                    strSQL = strSQL & " AND TEZ_GRUPE_BOJE.ID_TG = " & _id_tez_grupe
                     './' podesavanje novih spec cena u grupama profila za grupu profila _id_grp_prof
                     opmSet.Open(strSQL, MainFrame.DefInstance.conn)
                     With opmSet
@@ -364,6 +371,11 @@ Public Class tez_grupe
             MainFrame.DefInstance.conn.CommitTrans()
 
         End If
+        Catch ex As Exception
+            opmSet.Close()
+            MainFrame.DefInstance.conn.RollbackTrans()
+            Exit Sub
+        End Try
 
         ' Runs only after a commit, because every failure path above returns before reaching it.
         NapraviLockFajl(1, Prevedi(1005) & " " & txt_naziv.Text)
