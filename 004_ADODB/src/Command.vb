@@ -57,6 +57,8 @@ Public Class Command
             Me._comm.Connection = Me._conn.ODBCConn
             If Me._conn.InTransaction Then
                 Me._comm.Transaction = Me._conn.Transaction
+            Else
+                Me._comm.Transaction = Nothing
             End If
         End Set
     End Property
@@ -68,6 +70,8 @@ Public Class Command
         Me._comm.Connection = Me._conn.ODBCConn
         If Me._conn.InTransaction Then
             Me._comm.Transaction = Me._conn.Transaction
+        Else
+            Me._comm.Transaction = Nothing
         End If
     End Sub
     Public ReadOnly Property Parameters() As Parameters
@@ -99,8 +103,10 @@ Public Class Command
         Try
             retVal = Me._comm.ExecuteNonQuery()
         Catch ex As Exception
-            Me._conn.Errors.Add(ex.Message)
-            Me._conn.LogError(String.Format("{0} ::: {1}", ex.Message, Me.CommandText))
+            If Me._conn IsNot Nothing Then
+                Me._conn.Errors.Add(ex.Message)
+                Me._conn.LogError(String.Format("{0} ::: {1}", ex.Message, Me.CommandText))
+            End If
             MsgBox("Application error has occured! Description of the problem is written in log file!")
         End Try
         Return retVal
