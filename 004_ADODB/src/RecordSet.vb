@@ -116,6 +116,8 @@ Public Class RecordSet
             Me._reader.Close()
             Me._comm.Dispose()
         Catch ex As Exception
+            If Me._reader IsNot Nothing AndAlso Not Me._reader.IsClosed Then Me._reader.Close()
+            If Me._comm IsNot Nothing Then Me._comm.Dispose()
             Me._conn.LogError(String.Format("{0} ::: {1}", ex.Message, queryString))
             MsgBox("Application error has occured! Description of the problem is written in log file!")
         End Try
