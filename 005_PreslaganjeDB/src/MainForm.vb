@@ -69,9 +69,11 @@ Public Class MainForm
             UpisiTekst("Konekcija ka bazi otvorena!" & vbNewLine & vbNewLine)
         Catch ex As OdbcException
             UpisiTekst("Greska u komunikaciji sa bazom preko ODBC-a" & vbNewLine)
+            If silent Then System.Environment.Exit(-1)
             Return
         Catch exc As Exception
             UpisiTekst("Greska u radu programa!" & vbNewLine)
+            If silent Then System.Environment.Exit(-1)
             Return
         End Try
 
@@ -120,6 +122,7 @@ Public Class MainForm
             UpisiTekst("Greska u radu sa bazom!!! Sve promene su ponistene!" & vbNewLine)
             UpisiTekst(exc.Message & vbNewLine)
             TransakcijaIspravna = False
+            If FH <> 0 Then FileClose(FH)
         Finally
             ' Runs after commit or rollback, so the connection is closed in both cases.
             If conn.State <> ConnectionState.Closed Then
