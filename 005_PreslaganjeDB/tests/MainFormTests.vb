@@ -66,6 +66,10 @@ Public Class MainFormTests
         Assert.Contains("Greska u radu sa bazom!!! Sve promene su ponistene!", log)
         Assert.Equal("3;7;", Upit("SELECT ID_GL_PROF FROM GL_PROF ORDER BY 1"))
         Assert.Equal("1|0;", Upit("SELECT ID_SISTEMA, TIP_SISTEMA FROM SIS_DOD WHERE ID_SISTEMA = 1"))
+        ' The failed run closed konvId.txt, so the next run can write it.
+        NovaBaza()
+        Assert.Contains("Konekcija ka bazi zatvorena!", Pokreni())
+        Assert.Contains("#glavni profili", File.ReadAllText("konvId.txt"))
     End Sub
 
     <Fact>
