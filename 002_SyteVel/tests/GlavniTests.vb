@@ -114,6 +114,16 @@ Public Class GlavniTests
             Assert.Equal(s.Item2.ToString() & " " & s.Item3, s.Item2.ToString() & " " & If(grid.RowCount = 0, Nothing, CStr(grid.Rows(0).Cells(0).Value)))
         Next
         Assert.Empty(Poruke)
+        ' A list that fails on a row without a text (a workplace's description, a profile's code)
+        ' leaves the lists shown after it working.
+        Izvrsi("INSERT INTO RADNA_MESTA VALUES (1, 'Busenje', NULL)")
+        Izvrsi("UPDATE GL_PROF SET SIFRA_GL_PROF = NULL")
+        For Each vrsta As RE In {RE.RE_RADNA_MESTA, RE.RE_PROFIL_RAM}
+            Glavni().SelektujTreeNode(vrsta)
+            Glavni().SelektujTreeNode(RE.RE_STAKLO)
+            Dim grid As DataGridView = Glavni().DataGridView_elementi
+            Assert.Equal(vrsta.ToString() & " Float 4", vrsta.ToString() & " " & If(grid.RowCount = 0, Nothing, CStr(grid.Rows(0).Cells(0).Value)))
+        Next
     End Sub
 
     <Fact>
@@ -217,7 +227,7 @@ Public Class GlavniTests
         Klik(Glavni().btn_obrisi)
         Assert.Equal(0L, Vrednost("SELECT COUNT(*) FROM STAKLO"))
         Assert.Equal(0, Glavni().DataGridView_elementi.RowCount)
-        ' The newest session is shown (the line's last character is not), and Yes deletes the history.
+        ' The newest session is shown, and Yes deletes the history.
         Dim sesija As Boolean, red() As String = Nothing
         Odgovor = DialogResult.Yes
         Otvori(Of Istorija)(MainFrame.DefInstance._tb_program_items_4,
@@ -228,7 +238,7 @@ Public Class GlavniTests
                                 f.btn_zatvori.PerformClick()
                             End Sub)
         Assert.True(sesija)
-        Assert.Contains("BRISANJE |Glass Float ", red)
+        Assert.Contains("BRISANJE |Glass Float 4", red)
         Assert.Equal(0L, FileLen(Application.StartupPath & "\history.dat"))
         ' An empty history is only announced.
         Poruke.Clear()
