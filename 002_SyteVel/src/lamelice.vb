@@ -147,7 +147,7 @@ Friend Class lamelice
         If stanje = StanjeKontrole.sk_novo Then
             ' All four fields must be filled, the width numeric and the formula accepted by
             ' ProveraFormule. Otherwise the dialog stays open.
-            If (txt_naziv.Text = "") Or (txt_sifra.Text = "") Or (txt_formula.Text = "") Or (txt_sirina.Text = "") Or Not (deklaracije.IsNumeric(txt_sirina.Text)) Or Not (deklaracije.ProveraFormule(txt_formula.Text)) Then
+            If (txt_naziv.Text = "") Or (txt_sifra.Text = "") Or (txt_formula.Text = "") Or (txt_sirina.Text = "") Or Not (deklaracije.IsNumeric(txt_sirina.Text)) Or Not (deklaracije.ProveraFormule(txt_formula.Text)) Or cmb_grp_prof.SelectedItem Is Nothing Then
                 MsgBox(Prevedi(256))
                 Exit Sub
             Else

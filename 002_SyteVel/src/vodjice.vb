@@ -146,7 +146,7 @@ Partial Friend Class vodjice
 		If stanje = StanjeKontrole.sk_novo Then 'sav neophodan unos
 			' The same checks guard the change path. Width, thickness and rebate go into the SQL
 			' unquoted, so they must pass IsNumeric here.
-			If txt_naziv.Text = "" Or txt_sifra.Text = "" Or txt_formula.Text = "" Or txt_sirina.Text = "" Or Not IsNumeric(txt_sirina.Text) Or txt_falc.Text = "" Or Not IsNumeric(txt_falc.Text) Or txt_debljina.Text = "" Or Not IsNumeric(txt_debljina.Text) Or Not ProveraFormule(txt_formula.Text) Then
+			If txt_naziv.Text = "" Or txt_sifra.Text = "" Or txt_formula.Text = "" Or txt_sirina.Text = "" Or Not IsNumeric(txt_sirina.Text) Or txt_falc.Text = "" Or Not IsNumeric(txt_falc.Text) Or txt_debljina.Text = "" Or Not IsNumeric(txt_debljina.Text) Or Not ProveraFormule(txt_formula.Text) Or cmb_grp_prof.SelectedItem Is Nothing Then
 				MsgBox(Prevedi(256))
 			Else
 				If MsgBox(Prevedi(797), MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
