@@ -830,7 +830,7 @@ Partial Friend Class kopiranje_roletni
                     komandaCom.Execute()
                     If MainFrame.DefInstance.conn.Errors.Count > 0 Then
                         MainFrame.DefInstance.conn.RollbackTrans()
-                        Exit For
+                        Exit Sub
                     End If
                 End If
             End If
@@ -859,7 +859,7 @@ Partial Friend Class kopiranje_roletni
             komandaCom.Execute()
             If MainFrame.DefInstance.conn.Errors.Count > 0 Then
                 MainFrame.DefInstance.conn.RollbackTrans()
-                Exit For
+                Exit Sub
             End If
         Next i
 
@@ -894,7 +894,7 @@ Partial Friend Class kopiranje_roletni
                     komandaCom.Execute()
                     If MainFrame.DefInstance.conn.Errors.Count > 0 Then
                         MainFrame.DefInstance.conn.RollbackTrans()
-                        Exit For
+                        Exit Sub
                     End If
                     ' The element's colour rows are copied under its new ID, with the prices
                     ' unchanged.
@@ -907,7 +907,7 @@ Partial Friend Class kopiranje_roletni
                     komandaCom.Execute()
                     If MainFrame.DefInstance.conn.Errors.Count > 0 Then
                         MainFrame.DefInstance.conn.RollbackTrans()
-                        Exit For
+                        Exit Sub
                     End If
                 End If
             End If
@@ -953,7 +953,7 @@ Partial Friend Class kopiranje_roletni
                     komandaCom.Execute()
                     If MainFrame.DefInstance.conn.Errors.Count > 0 Then
                         MainFrame.DefInstance.conn.RollbackTrans()
-                        Exit For
+                        Exit Sub
                     End If
                     strSQL = "INSERT INTO BOJE_DOD_PROF (ID_DOD_PROF, ID_BOJE, CENA, ID_SPEC_BOJE ) "
                     strSQL = strSQL & "SELECT " & tmp_nove_lamelice.Item(i).IDnovi & ", "
@@ -964,7 +964,7 @@ Partial Friend Class kopiranje_roletni
                     komandaCom.Execute()
                     If MainFrame.DefInstance.conn.Errors.Count > 0 Then
                         MainFrame.DefInstance.conn.RollbackTrans()
-                        Exit For
+                        Exit Sub
                     End If
                 End If
             End If
@@ -1017,7 +1017,7 @@ Partial Friend Class kopiranje_roletni
                     komandaCom.Execute()
                     If MainFrame.DefInstance.conn.Errors.Count > 0 Then
                         MainFrame.DefInstance.conn.RollbackTrans()
-                        Exit For
+                        Exit Sub
                     End If
                     strSQL = "INSERT INTO BOJE_DOD_PROF (ID_DOD_PROF, ID_BOJE, CENA, ID_SPEC_BOJE ) "
                     strSQL = strSQL & "SELECT " & tmp_stari_el.Item(i).IDnovi & ", "
@@ -1028,7 +1028,7 @@ Partial Friend Class kopiranje_roletni
                     komandaCom.Execute()
                     If MainFrame.DefInstance.conn.Errors.Count > 0 Then
                         MainFrame.DefInstance.conn.RollbackTrans()
-                        Exit For
+                        Exit Sub
                     End If
                 End If
             End If
@@ -1053,7 +1053,7 @@ Partial Friend Class kopiranje_roletni
             komandaCom.Execute()
             If MainFrame.DefInstance.conn.Errors.Count > 0 Then
                 MainFrame.DefInstance.conn.RollbackTrans()
-                Exit For
+                Exit Sub
             End If
         Next i
         For i = 1 To tmp_nove_lamelice.Count
@@ -1071,7 +1071,7 @@ Partial Friend Class kopiranje_roletni
             komandaCom.Execute()
             If MainFrame.DefInstance.conn.Errors.Count > 0 Then
                 MainFrame.DefInstance.conn.RollbackTrans()
-                Exit For
+                Exit Sub
             End If
         Next i
 
@@ -1090,7 +1090,7 @@ Partial Friend Class kopiranje_roletni
             komandaCom.Execute()
             If MainFrame.DefInstance.conn.Errors.Count > 0 Then
                 MainFrame.DefInstance.conn.RollbackTrans()
-                Exit For
+                Exit Sub
             End If
         Next i
 
@@ -1347,7 +1347,7 @@ Partial Friend Class kopiranje_roletni
                 komandaCom.Execute()
                 If MainFrame.DefInstance.conn.Errors.Count > 0 Then
                     MainFrame.DefInstance.conn.RollbackTrans()
-                    Exit For
+                    Exit Sub
                 End If
             End If
         Next i
@@ -1365,7 +1365,7 @@ Partial Friend Class kopiranje_roletni
             komandaCom.Execute()
             If MainFrame.DefInstance.conn.Errors.Count > 0 Then
                 MainFrame.DefInstance.conn.RollbackTrans()
-                Exit For
+                Exit Sub
             End If
         Next i
 
@@ -1492,7 +1492,7 @@ Partial Friend Class kopiranje_roletni
                                         komandaCom.Execute()
                                         If MainFrame.DefInstance.conn.Errors.Count > 0 Then
                                             MainFrame.DefInstance.conn.RollbackTrans()
-                                            Exit For
+                                            Exit Sub
                                         End If
                                         ' The copy's colour rows are copied with every SIR and
                                         ' VIS reinforcement reference set to the target
@@ -1511,7 +1511,7 @@ Partial Friend Class kopiranje_roletni
                                         komandaCom.Execute()
                                         If MainFrame.DefInstance.conn.Errors.Count > 0 Then
                                             MainFrame.DefInstance.conn.RollbackTrans()
-                                            Exit For
+                                            Exit Sub
                                         End If
                                         ' The stored ID repeats the expression used in the
                                         ' SELECT above, so the two must stay in step.
@@ -1530,7 +1530,7 @@ Partial Friend Class kopiranje_roletni
                                         komandaCom.Execute()
                                         If MainFrame.DefInstance.conn.Errors.Count > 0 Then
                                             MainFrame.DefInstance.conn.RollbackTrans()
-                                            Exit For
+                                            Exit Sub
                                         End If
                                         element_O.ID_novi = element_O.ID_stari + tmp_ID_stare_oj + tmp_stara_oj.Count
                                         element_O.Postoji = True
@@ -1546,7 +1546,7 @@ Partial Friend Class kopiranje_roletni
                                         komandaCom.Execute()
                                         If MainFrame.DefInstance.conn.Errors.Count > 0 Then
                                             MainFrame.DefInstance.conn.RollbackTrans()
-                                            Exit For
+                                            Exit Sub
                                         End If
                                         strSQL = "INSERT INTO BOJE_GUMA ( ID_GUME, ID_BOJE, CENA, ID_SPEC_BOJE ) "
                                         strSQL = strSQL & "SELECT BOJE_GUMA.ID_GUME + " & tmp_ID_stara_gume & ", BOJE_GUMA.ID_BOJE, BOJE_GUMA.CENA, BOJE_GUMA.ID_SPEC_BOJE "
@@ -1556,7 +1556,7 @@ Partial Friend Class kopiranje_roletni
                                         komandaCom.Execute()
                                         If MainFrame.DefInstance.conn.Errors.Count > 0 Then
                                             MainFrame.DefInstance.conn.RollbackTrans()
-                                            Exit For
+                                            Exit Sub
                                         End If
                                         element_O.ID_novi = element_O.ID_stari + tmp_ID_stara_gume
                                         element_O.Postoji = True
@@ -1573,7 +1573,7 @@ Partial Friend Class kopiranje_roletni
                                         komandaCom.Execute()
                                         If MainFrame.DefInstance.conn.Errors.Count > 0 Then
                                             MainFrame.DefInstance.conn.RollbackTrans()
-                                            Exit For
+                                            Exit Sub
                                         End If
                                         strSQL = "INSERT INTO BOJE_DOD_PROF ( ID_DOD_PROF, ID_BOJE, CENA, ID_SPEC_BOJE ) "
                                         strSQL = strSQL & "SELECT BOJE_DOD_PROF.ID_DOD_PROF + " & tmp_ID_stari_dod & ", BOJE_DOD_PROF.ID_BOJE, BOJE_DOD_PROF.CENA, "
@@ -1584,7 +1584,7 @@ Partial Friend Class kopiranje_roletni
                                         komandaCom.Execute()
                                         If MainFrame.DefInstance.conn.Errors.Count > 0 Then
                                             MainFrame.DefInstance.conn.RollbackTrans()
-                                            Exit For
+                                            Exit Sub
                                         End If
                                         element_O.ID_novi = element_O.ID_stari + tmp_ID_stari_dod
                                         element_O.Postoji = True
