@@ -193,6 +193,21 @@ Public Class RoletneTests
         Assert.Equal(3, Poruke.Count)
         Assert.Equal("5|3.5", Vrednost("SELECT ID_KLIJENTA || '|' || CENA FROM CENE_DORADA_ROLETNI WHERE ID_DORADE = 1").ToString())
         Assert.Equal("-1|1", Vrednost("SELECT ID_OPREME || '|' || PODELA FROM DORADE_ROLETNE").ToString())
+        ' Where the comma is the decimal separator, 4,5 is four and a half.
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            KadSeOtvori(Of CeneDoradaRoletni)(Sub(f)
+                                          f.lst_cene.Items(1).Selected = True
+                                          f.TextBox_cena.Text = "4,5"
+                                          f.button_cena.PerformClick()
+                                          f.ButtonOK.PerformClick()
+                                      End Sub)
+            KadSeOtvori(Of DoradaRoletne)(Sub(f) f.Button_cene.PerformClick())
+            Klik(Main().btn_promeni)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.InvariantCulture
+        End Try
+        Assert.Equal("5|4.5", Vrednost("SELECT ID_KLIJENTA || '|' || CENA FROM CENE_DORADA_ROLETNI WHERE ID_DORADE = 1").ToString())
     End Sub
 
     <Fact>
@@ -282,6 +297,23 @@ Public Class RoletneTests
         Klik(Main().btn_novi)
         Assert.Equal("2|Roll3|200|14|15", Vrednost("SELECT ID_SIS_ROLETNE || '|' || IME_SIS_ROLETNE || '|' || CAST(VISINA_KUT AS INT) || '|' || ID_LAMELICE || '|' || ID_VODJICE_KRAJEVA FROM SIS_ROLETNE WHERE ID_SIS_ROLETNE <> 1").ToString())
         Assert.Equal("20|6|10|VM/3", Vrednost("SELECT ID_DOD_EL || '|' || TIP_DOD_EL || '|' || VISESTRUKI || '|' || FORMULA FROM PRID_DOD_EL WHERE ID_GL_PROF = 17 AND VISESTRUKI > 3").ToString())
+        ' The first attachment of the division, which has none yet, is listed too.
+        Dim listano As Integer = -1
+        KadSeOtvori(Of prid_dod_prof_rol)(Sub(f)
+                                      f.cmb_namena.SelectedIndex = 3
+                                      f.lstDostupni.SelectedIndex = 0
+                                      f.txtFormula.Text = "VM/4"
+                                      f.btnDesno.PerformClick()
+                                      listano = f.lst_dod_prof.Items.Count
+                                      f.btnZavrsi.PerformClick()
+                                  End Sub)
+        KadSeOtvori(Of sis_roletne)(Sub(f)
+                                Pozovi(f, "sis_roletne_KeyPress", f, New KeyPressEventArgs(ChrW(16)))
+                                f.btn_odustani.PerformClick()
+                            End Sub)
+        Klik(Main().btn_promeni)
+        Assert.Equal(1, listano)
+        Assert.Equal("20|6|10|VM/4", Vrednost("SELECT ID_DOD_EL || '|' || TIP_DOD_EL || '|' || VISESTRUKI || '|' || FORMULA FROM PRID_DOD_EL WHERE ID_GL_PROF = 18").ToString())
     End Sub
 
     <Fact>
@@ -327,6 +359,17 @@ Public Class RoletneTests
                                      End Sub)
         Klik(Main().btn_promeni)
         Assert.Equal("1000:10.0:A'1,2000:25.5:B", Vrednost("SELECT GROUP_CONCAT(CAST(SIRINA AS INT) || ':' || CENA || ':' || SIFRA) FROM (SELECT * FROM RASTER_ROLETNE_DETALJ ORDER BY SIRINA)").ToString())
+        ' A raster whose width 2000 has no record at height 2500 saves too.
+        Izvrsi("INSERT INTO RASTER_ROLETNE VALUES (7, 1, 3, 'Drugi', '')")
+        Izvrsi("INSERT INTO RASTER_ROLETNE_DETALJ VALUES (3, 7, 1000, 1500, 5, 'X')") : Izvrsi("INSERT INTO RASTER_ROLETNE_DETALJ VALUES (4, 7, 2000, 1500, 6, 'Y')")
+        Izvrsi("INSERT INTO RASTER_ROLETNE_DETALJ VALUES (5, 7, 1000, 2500, 7, 'Z')")
+        ' Another node first, so that the list is read again.
+        Main().SelektujTreeNode(OpenPROmain2.RADNI_ELEMENT.RE_DORADA_ROLETNE)
+        Radi(Of RasteriRoletniDetalj)(OpenPROmain2.RADNI_ELEMENT.RE_RASTER_CENA_ROL, "Drugi", "btn_promeni", Sub(f)
+                                                                                                      Upisi(f._grid_cene, 2, 1, "8")
+                                                                                                      f.Button_OK.PerformClick()
+                                                                                                  End Sub)
+        Assert.Equal("5.0,6.0,8.0", Vrednost("SELECT GROUP_CONCAT(CENA) FROM (SELECT CENA FROM RASTER_ROLETNE_DETALJ WHERE ID_RASTERA = 7 ORDER BY ID_DETALJA)").ToString())
     End Sub
 
     ' RasteriRoletni has no opener in 002 (its menu item selects the tree node above); shown as an
