@@ -361,7 +361,7 @@ Friend Class cene_celika
             Call btn_unesi_Click(Me, New EventArgs)
             e.Handled = True
         End If
-        If e.KeyCode = Keys.Down Then
+        If e.KeyCode = Keys.Down And _tip_unosa <> TIP_UNOSA.TU_VISESTRUKI Then
             lst_profili.Items(seqIndex).Selected = False
             If seqIndex = lst_profili.Items.Count - 1 Then
                 seqIndex = 0
@@ -372,7 +372,7 @@ Friend Class cene_celika
             lst_profili.EnsureVisible(seqIndex)
             e.Handled = True
         End If
-        If e.KeyCode = Keys.Up Then
+        If e.KeyCode = Keys.Up And _tip_unosa <> TIP_UNOSA.TU_VISESTRUKI Then
             lst_profili.Items(seqIndex).Selected = False
             If seqIndex = 0 Then
                 seqIndex = lst_profili.Items.Count - 1

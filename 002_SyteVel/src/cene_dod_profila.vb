@@ -452,7 +452,7 @@ Friend Class cene_dod_profila
             e.Handled = True
         End If
 
-        If e.KeyCode = System.Windows.Forms.Keys.Down Then
+        If e.KeyCode = System.Windows.Forms.Keys.Down And _tip_unosa <> TIP_UNOSA.TU_VISESTRUKI Then
             Me.lst_profili.Items(seqIndex).Selected = False
 
             If Me.seqIndex = Me.lst_profili.Items.Count - 1 Then
@@ -466,7 +466,7 @@ Friend Class cene_dod_profila
             e.Handled = True
         End If
 
-        If e.KeyCode = System.Windows.Forms.Keys.Up Then
+        If e.KeyCode = System.Windows.Forms.Keys.Up And _tip_unosa <> TIP_UNOSA.TU_VISESTRUKI Then
             Me.lst_profili.Items(seqIndex).Selected = False
 
             If Me.seqIndex = 0 Then

@@ -435,7 +435,7 @@ Friend Class cene_guma
                    e.Handled = True
 
                Case Keys.Down
-                   If lst_profili.Items.Count = 0 Then Exit Select
+                   If lst_profili.Items.Count = 0 Or _tip_unosa = TIP_UNOSA.TU_VISESTRUKI Then Exit Select
                    ' E.g. with 10 rows, Down from index 9 goes to 0 and Up from 0 goes to 9.
                    lst_profili.Items.Item(seqIndex).Selected = False
                    If seqIndex = lst_profili.Items.Count - 1 Then
@@ -449,7 +449,7 @@ Friend Class cene_guma
                    e.Handled = True
 
                Case Keys.Up
-                   If lst_profili.Items.Count = 0 Then Exit Select
+                   If lst_profili.Items.Count = 0 Or _tip_unosa = TIP_UNOSA.TU_VISESTRUKI Then Exit Select
                    lst_profili.Items.Item(seqIndex).Selected = False
                    If seqIndex = 0 Then
                        seqIndex = lst_profili.Items.Count - 1

@@ -445,7 +445,7 @@ Friend Class cene_kitlajsni
       e.Handled = True
     End If
 
-    If e.KeyCode = Keys.Down Then
+    If e.KeyCode = Keys.Down And Me._tip_unosa <> TIP_UNOSA.TU_VISESTRUKI Then
       Me.lst_profili.Items.Item(Me.seqIndex).Selected = False
       If Me.seqIndex = Me.lst_profili.Items.Count() - 1 Then
         Me.seqIndex = 0
@@ -459,7 +459,7 @@ Friend Class cene_kitlajsni
     End If
 
 
-    If e.KeyCode = Keys.Up Then
+    If e.KeyCode = Keys.Up And Me._tip_unosa <> TIP_UNOSA.TU_VISESTRUKI Then
       Me.lst_profili.Items.Item(Me.seqIndex).Selected = False
       If Me.seqIndex = 0 Then
         Me.seqIndex = Me.lst_profili.Items.Count() - 1

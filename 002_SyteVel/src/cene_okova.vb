@@ -871,7 +871,7 @@ Friend Class cene_okova
         ' Steps from seqIndex, not from the current selection, and wraps in both directions: Up
         ' from 0 goes to the last row, e.g. index 4 of 5.
         If seqIndex >= Me.lst_profili.Items.Count Then seqIndex = 0
-        If e.KeyCode = Keys.Down And Me.lst_profili.Items.Count > 0 Then
+        If e.KeyCode = Keys.Down And Me.lst_profili.Items.Count > 0 And _tip_unosa <> TIP_UNOSA.TU_VISESTRUKI Then
             Me.lst_profili.Items(seqIndex).Selected = False
 
             If seqIndex = (Me.lst_profili.Items.Count - 1) Then
@@ -886,7 +886,7 @@ Friend Class cene_okova
 
             e.Handled = True
         End If
-        If e.KeyCode = Keys.Up And Me.lst_profili.Items.Count > 0 Then
+        If e.KeyCode = Keys.Up And Me.lst_profili.Items.Count > 0 And _tip_unosa <> TIP_UNOSA.TU_VISESTRUKI Then
             Me.lst_profili.Items(seqIndex).Selected = False
 
             If seqIndex = 0 Then

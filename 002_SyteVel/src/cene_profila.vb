@@ -438,7 +438,7 @@ Friend Class cene_profila
             btn_unesi_Click(Me, New System.EventArgs)
             e.Handled = True
         End If
-        If e.KeyCode = Keys.Down Then
+        If e.KeyCode = Keys.Down And _tip_unosa <> TIP_UNOSA.TU_VISESTRUKI Then
             lst_profili.Items.Item(seqIndex).Selected = False
             If seqIndex = lst_profili.Items.Count - 1 Then
                 seqIndex = 0
@@ -449,7 +449,7 @@ Friend Class cene_profila
             lst_profili.EnsureVisible(seqIndex)
             e.Handled = True
         End If
-        If e.KeyCode = Keys.Up Then
+        If e.KeyCode = Keys.Up And _tip_unosa <> TIP_UNOSA.TU_VISESTRUKI Then
             lst_profili.Items.Item(seqIndex).Selected = False
             If seqIndex = 0 Then
                 seqIndex = lst_profili.Items.Count - 1
