@@ -362,7 +362,7 @@ Friend Class cene_dod_profila
     Private Sub popuniComboBoje(ByVal prvaInicijalizacijaKomboa As Boolean)
         Me.cmbBoja.Items.Clear()
         ' -1 stands for "no neutral colour". If neither the stored nor the neutral colour is
-        ' found, cmbBoja stays without a selection and the profile list is not reloaded.
+        ' found, the first colour is selected.
         Dim neutralniIDBoje As Integer = -1
         strSQL = "SELECT GRP_PROF_BOJE.ID_BOJE, GRP_PROF_BOJE.NEUTRAL, BOJE.IME_BOJE FROM GRP_PROF_BOJE "
         strSQL &= "INNER JOIN BOJE ON GRP_PROF_BOJE.ID_BOJE = "
@@ -407,6 +407,7 @@ Friend Class cene_dod_profila
                 Exit For
             End If
         Next
+        If Not nadjen Then cmbBoja.SelectedIndex = 0
 
     End Sub
 

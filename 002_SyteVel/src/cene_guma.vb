@@ -357,8 +357,7 @@ Friend Class cene_guma
            If Me.cmbBoja.Items.Count = 0 Then Exit Sub
 
            Dim oid_boje As Object = Osobine_dijaloga.SkladisteOsobinaDijaloga.Instanca.VratiOsobinu(Me.GetType(), "id_boje")
-           ' If the chosen colour is not in this group, nothing is selected and PopuniListu is
-           ' not called.
+           ' If the chosen colour is not in this group, the first colour is selected.
            If Not oid_boje Is Nothing And prvaInicijalizacijaKomboa Then
                'ako je prvi put u toku ove sesije prosao, osveziopapir uzimaj poslednju boju iz Kes-a,
                'u drugom pogledu cemo zeti neutral.
@@ -375,6 +374,7 @@ Friend Class cene_guma
                    Exit For
                End If
            Next
+           If Not found Then cmbBoja.SelectedIndex = 0
        End Sub
 
 

@@ -233,7 +233,7 @@ Friend Class cene_okova
 
         Dim i As Integer
         Dim nasao As Boolean = False
-        ' If id_boje matches no item, no colour is selected and the part list is not reloaded.
+        ' If id_boje matches no item, the first colour is selected.
         For i = 0 To Me.cmbBoja.Items.Count - 1
             If CType(cmbBoja.Items(i), UredjeniPar).Drugi = id_boje Then
                 cmbBoja.SelectedIndex = i
@@ -241,6 +241,7 @@ Friend Class cene_okova
                 Exit For
             End If
         Next
+        If Not nasao Then cmbBoja.SelectedIndex = 0
     End Sub
 
     ''' <summary>

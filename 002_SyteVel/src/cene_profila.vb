@@ -355,8 +355,7 @@ Friend Class cene_profila
         Cene2Set.Close()
         If cmbBoja.Items.Count = 0 Then Exit Sub
         Dim o As Object = Osobine_dijaloga.SkladisteOsobinaDijaloga.Instanca.VratiOsobinu(Me.GetType, "id_boje")
-        ' If no colour matches id_boje, nothing is selected. cmbBoja_SelectedIndexChanged is then
-        ' not raised, and the profile list is not reloaded.
+        ' If no colour matches id_boje, the first colour is selected.
         If (Not o Is Nothing) And prvaInicijalizacijaKomboa Then
             id_boje = CInt(o)
         Else
@@ -371,6 +370,7 @@ Friend Class cene_profila
                 Exit For
             End If
         Next
+        If Not found Then cmbBoja.SelectedIndex = 0
     End Sub
 
     ''' <summary>
