@@ -58,6 +58,7 @@ Friend Class cene_kitlajsni
     ' Remembers the chosen colour per form type so the next opening defaults to it.
     sk.PostaviOsobinu(Me.GetType(), "id_boje", _
       CType(cmbBoja.SelectedItem, UredjeniPar).Drugi)
+    Me.listaZaUpdate = New ArrayList()
     PopuniListu()
     seqIndex = 0
     ' In sequential mode, every colour change restarts at the first row.

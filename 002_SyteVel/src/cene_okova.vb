@@ -166,6 +166,7 @@ Friend Class cene_okova
 
         Osobine_dijaloga.SkladisteOsobinaDijaloga.Instanca.PostaviOsobinu(Me.GetType, "id_boje", CType(cmbBoja.SelectedItem, UredjeniPar).Drugi)
 
+        listaZaUpdate = New ArrayList
         Call PopuniListu()
         ' In sequential mode a reload restarts at the first row.
         If _tip_unosa = TIP_UNOSA.TU_SEKVENCIJALNI And lst_profili.Items.Count > 0 Then
