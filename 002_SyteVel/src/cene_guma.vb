@@ -268,7 +268,7 @@ Friend Class cene_guma
            ' both of them.
            If Not init Then
                PopuniListu()
-               If _tip_unosa = TIP_UNOSA.TU_SEKVENCIJALNI Then
+               If _tip_unosa = TIP_UNOSA.TU_SEKVENCIJALNI AndAlso lst_profili.Items.Count > 0 Then
                    lst_profili.Items(Me.seqIndex).Selected = True
                    lst_profili.EnsureVisible(seqIndex)
                    lst_profili_SelectedIndexChanged(lst_profili, New System.EventArgs)
