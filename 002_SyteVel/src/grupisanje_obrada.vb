@@ -327,8 +327,8 @@ Public Class grupisanje_obrada
         komandaCom.ActiveConnection = MainFrame.DefInstance.conn
         komandaCom.CommandText = strSQL
         komandaCom.Execute()
-        Call PopuniListuNezObrada()
         deklaracije.NapraviLockFajl(1, deklaracije.Prevedi(878) & " " & txt_naziv.Text)
+        Call PopuniListuNezObrada()
     End Sub
 
     ''' <summary>
