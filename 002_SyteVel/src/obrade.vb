@@ -212,6 +212,7 @@ Public Class obrade
 
     Private Sub btn_brisanje_formule_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_brisanje_formule.Click
         If IsNothing(Me.lst_formule.SelectedItem) Then Exit Sub
+        If IsNothing(Me.lst_obrade.SelectedItem) Then Exit Sub
 
 
         If MsgBox(Prevedi(837), MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
@@ -307,6 +308,7 @@ Public Class obrade
     End Sub
 
     Private Sub btn_promena_podataka_formule_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_promena_podataka_formule.Click
+        If IsNothing(Me.lst_obrade.SelectedItem) Then Exit Sub
         If Not ProveraFormuleObradeOkova(rch_formula.Text) Then
             MsgBox(Prevedi(843))
             Exit Sub
