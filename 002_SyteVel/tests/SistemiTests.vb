@@ -78,6 +78,21 @@ Public Class SistemiTests
     End Sub
 
     <Fact>
+    Public Sub MachiningOpenedAsNewAddsNoFormulaWithoutASelectedOperation()
+        Baza("INSERT INTO OBRADE VALUES (3, 'Glodanje', 'G1', 0)")
+        KadSeOtvori(Of obrade)(Sub(f)
+                            Odgovor = DialogResult.Yes
+                            Izaberi(f, "lst_obrade", 0)
+                            Tekst(f, "txt_naziv_obrade", "Busenje")
+                            Klikni(f, "btn_nova_obrada")
+                            Tekst(f, "rch_formula", "VM - 25")
+                            Klikni(f, "btn_nova_formula")
+                        End Sub)
+        Otvori(OpenPROmain2.RADNI_ELEMENT.RE_OBRADA, "btn_novi")
+        Assert.Equal(0L, Vrednost("SELECT COUNT(*) FROM FORMULE_OBRADA"))
+    End Sub
+
+    <Fact>
     Public Sub MachiningGroupsNewChangeDefaultAssignAndDelete()
         Baza("INSERT INTO OBRADE VALUES (3, 'Glodanje', 'G1', 0)", "INSERT INTO FORMULE_OBRADA VALUES (3, 1, 'VM/2')", "INSERT INTO FORMULE_OBRADA VALUES (3, 2, 'SM/2')",
              "INSERT INTO NEZ_OBRADE VALUES (7, 'Stara', 0)")
@@ -126,6 +141,10 @@ Public Class SistemiTests
                                                         kriterijumi.ClearSelected()
                                                         kriterijumi.SetSelected(0, True)
                                                         Klikni(f, "XButton_razdruzi")
+                                                        Odgovor = DialogResult.No
+                                                        Klikni(f, "XButtonOK")
+                                                        Assert.Equal("L", profili.Items(0).Text)
+                                                        Odgovor = DialogResult.Yes
                                                         Klikni(f, "XButtonOK")
                                                     End Sub)
         Otvori(OpenPROmain2.RADNI_ELEMENT.RE_KRITERIJUMI_GRUPISANJA, "btn_sadrzaj")
@@ -172,6 +191,10 @@ Public Class SistemiTests
                                    End Sub)
         Otvori(OpenPROmain2.RADNI_ELEMENT.RE_KONSTRUKCIJA_KITLASJNI, "btn_promeni")
         Assert.Equal("Sis 2 6 5 1 0 3 2 0 1 2 3", Vrednost("SELECT NAZIV_SIS_KITLAJSNE || ' ' || ID_GORE || ' ' || ID_DOLE || ' ' || GO_DE || ' ' || GO_LE || ' ' || DO_DE || ' ' || DO_LE || ' ' || LE_GO || ' ' || LE_DO || ' ' || DE_GO || ' ' || DE_DO FROM SIS_KITLAJSNA"))
+        Izvrsi("UPDATE SIS_KITLAJSNA SET LE_GO = 2")
+        KadSeOtvori(Of Sistemi_kitlajsni)(Sub(f) Klikni(f, "cmb_promeni"))
+        Otvori(OpenPROmain2.RADNI_ELEMENT.RE_KONSTRUKCIJA_KITLASJNI, "btn_promeni")
+        Assert.Equal("0 2", Vrednost("SELECT GO_LE || ' ' || LE_GO FROM SIS_KITLAJSNA"))
     End Sub
 
     <Fact>
@@ -304,6 +327,12 @@ Public Class SistemiTests
         Assert.Equal({"M256"}, Poruke.Where(Function(p) p.StartsWith("M")).ToArray())
         Assert.Equal("4 Krilo 13 13 13 13 13 13 14 1 1 1 1 2 2 2 2 3 3 5.0", Vrednost(Krilo & " WHERE ID_SIS_KRILO = 4"))
         Assert.Equal("5 7;4 7", Vrednost("SELECT GROUP_CONCAT(ID_SIS_KRILO || ' ' || ID_SIS_STAKLA, ';') FROM KRILA_STAKLA"))
+        KadSeOtvori(Of Sistemi_kr)(Sub(f)
+                                Tekst(f, "XTextBox_podizanje2OTV", "2,5")
+                                Klikni(f, "cmb_promeni")
+                            End Sub)
+        Otvori(OpenPROmain2.RADNI_ELEMENT.RE_KONSTRUKCIJA_KRILO, "btn_promeni")
+        Assert.Equal(2.5, Vrednost("SELECT PODIZANJE_DRUGOG_OTVARANJA FROM SIS_KRILO WHERE ID_SIS_KRILO = 4"))
     End Sub
 
     <Fact>
@@ -339,8 +368,10 @@ Public Class SistemiTests
                                        Klikni(f, "btnDesno")
                                        Tekst(f, "txtFormula", "VM - 25")
                                        Klikni(f, "btnDesno")
+                                       Klikni(f, "btn_nova")
                                    End Sub)
         Otvori(OpenPROmain2.RADNI_ELEMENT.RE_OPREMA, "btn_novi")
+        Assert.Equal(1L, Vrednost("SELECT COUNT(*) FROM OPREME"))
         Assert.Equal({"M598", "M590"}, Poruke.Where(Function(p) p.StartsWith("M")).ToArray())
         Assert.Equal("1 Okapnica 1 0 0 1", Vrednost("SELECT ID_OPREME || ' ' || NAZIV_OPREME || ' ' || ID_GRP_PROF || ' ' || ID_VRSTE || ' ' || TIP_ELEMENTA_ZA_BOJU || ' ' || ULOGA FROM OPREME"))
         Assert.Equal("1 10 0 1 VM - 25", Vrednost(Elementi))
