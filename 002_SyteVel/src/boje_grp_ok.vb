@@ -207,6 +207,7 @@ Friend Class boje_grp_ok
 
             For i As Integer = 0 To _pridruzene_boje.Count - 1
                 If _pridruzene_boje(i).ID_boje <> unos.Drugi Then Continue For
+                If _pridruzene_boje(i).ID_grp_ok <> id_grp_ok Then Continue For
                 If _pridruzene_boje(i).Stanje <> eStanjeGrpProfBoje.eObrisana Then Continue For
                 ' A colour that was removed and is added back reuses its existing entry instead of
                 ' adding a second object with the same IDs.
