@@ -65,6 +65,7 @@ Public Class SlikeElemenata
         Catch
             MsgBox("Unable to find path to database folder!")
             Me.Close()
+            Exit Sub
         End Try
 
         'get path to "common" SlikeElemenata directory
