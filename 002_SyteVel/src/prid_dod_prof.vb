@@ -159,6 +159,7 @@ Friend Class prid_dod_prof
 
         btnKopiraj.Enabled = False
 
+        tip_elementa = CType(cmb_namena.SelectedItem, UredjeniPar).Drugi
         PopuniLevuListu()
 
         'popunjavanje gridflexa sa dodatnim profilima
