@@ -228,6 +228,28 @@ Public Class ProfiliOstaloTests
                                        End Sub)
         Poruke_(870, 1350)
         Assert.Equal("7|2|2.0|5.0", Vrednost("SELECT GROUP_CONCAT(ID_GL_PROF || '|' || ID_SIROVINE || '|' || ODNOS || '|' || PROCENAT_OTPADA, ';') FROM SIROVINE_PROFILA"))
+        ' A change to one of a profile's two materials leaves the other; a material changed and then
+        ' removed takes its stored row with it.
+        Baza(Profil(8, 1, "Drugi"), Profil(9, 1, "Treci"), "INSERT INTO SIROVINE VALUES (1, 'Aluminij', 'A'), (2, 'Celik', 'C')",
+             "INSERT INTO SIROVINE_PROFILA VALUES (8, 1, 1.5, 3), (8, 2, 1, 0), (9, 1, 1, 0)")
+        Radi(Of PridruzivanjeSirovina)(RE.RE_SIROVINA, "Aluminij", "btn_sadrzaj",
+                                       Sub(f)
+                                           Dim lista As ListView = f.ListView_elementi
+                                           Dim red As Func(Of String, Integer) = Function(s) Enumerable.Range(0, lista.VirtualListSize).First(Function(i) lista.Items(i).Text & " " & lista.Items(i).SubItems(2).Text = s)
+                                           lista.Items(red("S8 Aluminij")).Selected = True
+                                           f.XTextBox_odnos.Text = "2"
+                                           f.XTextBox_procenat_otpada.Text = "5"
+                                           f.XButton_pridruzi.PerformClick()
+                                           lista.SelectedIndices.Clear()
+                                           lista.Items(red("S9 Aluminij")).Selected = True
+                                           f.ListBox_sirovine.SelectedIndex = 1
+                                           f.XButton_pridruzi.PerformClick()
+                                           lista.Items(red("S9 Celik")).Selected = True
+                                           f.XButton_razdruzi.PerformClick()
+                                           Odgovor = DialogResult.Yes
+                                           f.XButtonOK.PerformClick()
+                                       End Sub)
+        Assert.Equal("8|1|2.0|5.0;8|2|1.0|0.0", Vrednost("SELECT GROUP_CONCAT(ID_GL_PROF || '|' || ID_SIROVINE || '|' || ODNOS || '|' || PROCENAT_OTPADA, ';') FROM (SELECT * FROM SIROVINE_PROFILA ORDER BY ID_GL_PROF, ID_SIROVINE)"))
     End Sub
 
     <Fact>

@@ -207,6 +207,17 @@ Public Class ProfiliTests
         Radi(Of ramovi)(OpenPROmain2.RADNI_ELEMENT.RE_PROFIL_RAM, "Stari", "btn_promeni", Sub(f) Klikni(f, "btnPridruzivanje"))
         Assert.Equal("M590", String.Join("|", Poruke))
         Assert.Equal("5|4|1|SM", Vrednost("SELECT GROUP_CONCAT(ID_DOD_EL || '|' || TIP_DOD_EL || '|' || VISESTRUKI || '|' || FORMULA, ';') FROM PRID_DOD_EL WHERE ID_GL_PROF = 7"))
+        ' An available element picked after a grid row is added beside that row, not in its place.
+        KadSeOtvori(Of prid_dod_prof)(Sub(f)
+                                          CType(Kontrola(Of ComboBox)(f, "cmb_namena"), ComboBox).SelectedIndex = 1
+                                          Kontrola(Of ListView)(f, "lst_dod_prof").Items(0).Selected = True
+                                          Kontrola(Of ListBox)(f, "lstDostupni").SelectedIndex = 0
+                                          Kontrola(Of TextBox)(f, "txtFormula").Text = "VM"
+                                          Klikni(f, "btnDesno")
+                                          Klikni(f, "btnZavrsi")
+                                      End Sub)
+        Radi(Of ramovi)(OpenPROmain2.RADNI_ELEMENT.RE_PROFIL_RAM, "Stari", "btn_promeni", Sub(f) Klikni(f, "btnPridruzivanje"))
+        Assert.Equal("5|4|1|SM;5|4|2|VM", Vrednost("SELECT GROUP_CONCAT(ID_DOD_EL || '|' || TIP_DOD_EL || '|' || VISESTRUKI || '|' || FORMULA, ';') FROM (SELECT * FROM PRID_DOD_EL WHERE ID_GL_PROF = 7 ORDER BY VISESTRUKI)"))
     End Sub
     <Fact>
     Public Sub ReinforcementsNeedAnAcceptedFormula()
@@ -275,6 +286,8 @@ Public Class ProfiliTests
                             Kontrola(Of TextBox)(f, "txt_debljina").Text = "x"
                             Kontrola(Of TextBox)(f, "txt_cena").Text = "12.5"
                             Klikni(f, "btn_promeni")
+                            ' A refused save leaves the dialog open.
+                            Assert.Equal(DialogResult.None, f.DialogResult)
                             Kontrola(Of TextBox)(f, "txt_debljina").Text = "24"
                             Klikni(f, "btn_promeni")
                         End Sub)
@@ -286,5 +299,7 @@ Public Class ProfiliTests
                         End Sub)
         Assert.Equal("M256", Poruke(0))
         Assert.Equal("Float|4.0|11.0;Termo|24.0|12.5", Vrednost("SELECT GROUP_CONCAT(NAZIV_STAKLA || '|' || DEBLJINA_STAKLA || '|' || CENA, ';') FROM STAKLO"))
+        ' The new glass takes the next id after the highest.
+        Assert.Equal(4L, Vrednost("SELECT ID_STAKLA FROM STAKLO WHERE NAZIV_STAKLA = 'Termo'"))
     End Sub
 End Class
