@@ -119,6 +119,10 @@ Public Class AzuriranjeTests
                                                  ds.Tables("GRP_PROF_BOJE").Rows.Add(1, 3, "B-1")
                                                  ds.Tables("GL_PROF").Rows.Add(1, 1, "Stok")
                                                  ds.Tables("GRP_OK").Rows.Add(5, "Okovi B", "B")
+                                                 ' Thirty variants: more steps than the group's share of the progress bar.
+                                                 For i As Integer = 1 To 30
+                                                     ds.Tables("IZVODJENJA_OK").Rows.Add(i, "Boja " & i, 5, 0)
+                                                 Next
                                              End Sub)
         Dim serije As Object = Nothing, grupe As Object = Nothing
         KadSeOtvori(Of ImportPodataka)(Sub(f)
@@ -135,6 +139,7 @@ Public Class AzuriranjeTests
         Assert.Equal(6, Vrednost("SELECT ID_BOJE FROM GRP_PROF_BOJE WHERE SIFRA_BOJE = 'C-1' AND ID_GRP_PROF = 8"))
         Assert.Equal(4, Vrednost("SELECT ID_BOJE FROM GRP_PROF_BOJE WHERE SIFRA_BOJE = 'B-1' AND ID_GRP_PROF = 8"))
         Assert.Equal(1, Vrednost("SELECT COUNT(*) FROM GRP_OK WHERE NAZIV_GRP_OK = 'Okovi B'"))
+        Assert.Equal(30, Vrednost("SELECT COUNT(*) FROM IZVODJENJA_OK WHERE ID_GRP_OK = (SELECT ID_GRP_OK FROM GRP_OK WHERE NAZIV_GRP_OK = 'Okovi B')"))
     End Sub
 
     ' Mono's OpenFileDialog (a form of the private type DialogForm): types the file's name and opens it.

@@ -250,12 +250,16 @@ Public Class OkoviTests
 
     <Fact>
     Public Sub IndependentPartsRasterAssignDeleteAndMachining()
-        NovaBaza(Grupa.Concat({"INSERT INTO OBRADE VALUES (40, 'Bušenje', 'B', 0)",
+        ' Dependent part 19 lists first; the list is then sorted by id downwards, so part 21 shows on top.
+        NovaBaza(Grupa.Concat({"INSERT INTO POJED_DEL VALUES (19, 2, 'Zica', 'A19', 0, 0, 5, 0, '', '')",
+                               "INSERT INTO OBRADE VALUES (40, 'Bušenje', 'B', 0)",
                                "INSERT INTO FORMULE_OBRADA VALUES (40, 1, 'VM / 2')",
                                "INSERT INTO FORMULE_OBRADA VALUES (40, 2, 'SM / 2')"}).ToArray())
         Radi(Of Nezavisni_delovi)(RE.RE_OKOVI_VRSTE, "Kip", Glavni().btn_sadrzaj, Sub(f)
                                                                                     f.btn_novi_deo.PerformClick()
                                                                                     f.DataGridView_nez_delovi.CurrentCell = f.DataGridView_nez_delovi(0, 1)
+                                                                                    Pozovi(f.lst_zav_delovi, "OnColumnClick", New ColumnClickEventArgs(0))
+                                                                                    Pozovi(f.lst_zav_delovi, "OnColumnClick", New ColumnClickEventArgs(0))
                                                                                     f.lst_zav_delovi.Items(0).Selected = True
                                                                                     f.btn_nadesno.PerformClick()
                                                                                     f.DataGridView_nez_delovi.CurrentCell = f.DataGridView_nez_delovi(0, 0)
@@ -266,6 +270,7 @@ Public Class OkoviTests
         Assert.Equal("22|Kip|1.0|1|6|-1", Vrednost("SELECT GROUP_CONCAT(ID_POJED_DEL || '|' || NAZIV_DELA || '|' || CENA_DELA || '|' || RABATNA_GRUPA || '|' || ID_VRSTE_OK || '|' || VEZAN_ZA_GRP_PROF) FROM POJED_DEL WHERE ID_VRSTE_OK = 6"))
         Assert.Equal("22|21|1", Vrednost("SELECT GROUP_CONCAT(ID_NEZ_DELA || '|' || ID_ZAV_DELA || '|' || KOMADA) FROM ZAV_NEZ_DEL"))
         Assert.Equal("11|1.0|6", Vrednost("SELECT ID_TIP_OK || '|' || DIMENZIJA || '|' || ID_VRSTE_OK FROM SET_OK WHERE ID_NEZ_DELA = 22"))
+        Assert.Equal(0L, Vrednost("SELECT COUNT(*) FROM SET_OK WHERE ID_NEZ_DELA = 20"))
         Dim pridruzene As Integer
         Radi(Of Nezavisni_delovi)(RE.RE_OKOVI_VRSTE, "Kip", Glavni().btn_sadrzaj, Sub(f)
                                                                                     f.DataGridView_nez_delovi.CurrentCell = f.DataGridView_nez_delovi(0, 0)
@@ -353,6 +358,24 @@ Public Class OkoviTests
         Poruke_(1351, 1264, 1259, 1524, 1258)
         Assert.Equal("1|2|11|Okovi X - Set K", Vrednost("SELECT ID_RASTERA || '|' || ID_GRP_OK || '|' || ID_TIP_OK || '|' || NAZIV FROM RASTER_OKOVA"))
         Assert.Equal("500.0x800.0=0.0|Okovi X - Set K 500x800,600.0x800.0=12.5|Okovi X - Set K 600x800,700.0x800.0=0.0|Okovi X - Set K 700x800", Vrednost("SELECT GROUP_CONCAT(FALCNA_SIRINA || 'x' || FALCNA_VISINA || '=' || CENA || '|' || SIFRA) FROM RASTER_OKOVA_DETALJ WHERE ID_RASTERA = 1"))
+        ' A price typed just before switching to the codes view is saved as a price.
+        Radi(Of RasterOkova)(RE.RE_RASTER_OKOVA, "Okovi X - Set K", Glavni().btn_promeni, Sub(f)
+                                                                                          f.grid_cene.SetFocusCell(New SourceGrid2.Position(1, 1), True)
+                                                                                          f.grid_cene.Controls(0).Text = "3"
+                                                                                          f.RadioButton_sifre.Checked = True
+                                                                                          f.ButtonOK.PerformClick()
+                                                                                      End Sub)
+        Poruke_(1258)
+        Assert.Equal("3.0|Okovi X - Set K 500x800", Vrednost("SELECT CENA || '|' || SIFRA FROM RASTER_OKOVA_DETALJ WHERE FALCNA_SIRINA = 500"))
+        ' A width added after the grid was built needs the grid built again before saving.
+        Radi(Of RasterOkova)(RE.RE_RASTER_OKOVA, "Okovi X - Set K", Glavni().btn_promeni, Sub(f)
+                                                                                          f.Radio_sir_pojed.Checked = True
+                                                                                          f.TextBox_sir_donja.Text = "800"
+                                                                                          f.Button_sir_unesi.PerformClick()
+                                                                                          f.ButtonOK.PerformClick()
+                                                                                      End Sub)
+        Poruke_(1351)
+        Assert.Equal(3L, Vrednost("SELECT COUNT(*) FROM RASTER_OKOVA_DETALJ"))
         Assert.Empty(MainFrame.DefInstance.conn.Errors)
     End Sub
 End Class
