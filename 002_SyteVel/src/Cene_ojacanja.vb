@@ -183,17 +183,15 @@ Friend Class cene_ojacanja
     End Sub
 
     Private Sub btn_promeni_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btn_promeni.Click
-        ' All six limits are checked here, before any Double.Parse or SqlBroj below reads them.
+        ' All six limits, and the price of a first colour, are checked here, before any
+        ' Double.Parse or SqlBroj below reads them.
         If deklaracije.IsNumeric(((txt_sir_do1.Text))) = False Or _
            deklaracije.IsNumeric(((txt_sir_do2.Text))) = False Or _
            deklaracije.IsNumeric(((txt_sir_do3.Text))) = False Or _
            deklaracije.IsNumeric(((txt_vis_do1.Text))) = False Or _
            deklaracije.IsNumeric(((txt_vis_do2.Text))) = False Or _
-           deklaracije.IsNumeric(((txt_vis_do3.Text))) = False Then
-            MsgBox(Prevedi(337))
-            Exit Sub
-        End If
-        If stanje = StanjeCeneOjacanja.prva_boja AndAlso deklaracije.IsNumeric(((txt_cena.Text))) = False Then
+           deklaracije.IsNumeric(((txt_vis_do3.Text))) = False Or _
+           (stanje = StanjeCeneOjacanja.prva_boja AndAlso deklaracije.IsNumeric(((txt_cena.Text))) = False) Then
             MsgBox(Prevedi(337))
             Exit Sub
         End If
