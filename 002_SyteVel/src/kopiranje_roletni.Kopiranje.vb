@@ -1128,17 +1128,11 @@ Partial Friend Class kopiranje_roletni
                                     If tmp_stara_oj.Item(k).ID = Integer.Parse(.Fields("SIR_ID_OJ1").Value) Then
                                         tmp_novi(0) = tmp_stara_oj.Item(k).IDnovi
                                     End If
-                                    If Integer.Parse(.Fields("SIR_ID_OJ1").Value) = tmp_stara_nov_OJ Then
-                                        tmp_novi(0) = tmp_novi_nov_OJ
-                                    End If
                                 Next k
                                 If Integer.Parse(.Fields("SIR_ID_OJ2").Value) = tmp_stara_nov_OJ Then tmp_novi(1) = tmp_novi_nov_OJ
                                 For k = 1 To tmp_stara_oj.Count
                                     If tmp_stara_oj.Item(k).ID = Integer.Parse(.Fields("SIR_ID_OJ2").Value) Then
                                         tmp_novi(1) = tmp_stara_oj.Item(k).IDnovi
-                                    End If
-                                    If Integer.Parse(.Fields("SIR_ID_OJ2").Value) = tmp_stara_nov_OJ Then
-                                        tmp_novi(1) = tmp_novi_nov_OJ
                                     End If
                                 Next k
                                 If Integer.Parse(.Fields("SIR_ID_OJ3").Value) = tmp_stara_nov_OJ Then tmp_novi(2) = tmp_novi_nov_OJ
@@ -1146,17 +1140,11 @@ Partial Friend Class kopiranje_roletni
                                     If tmp_stara_oj.Item(k).ID = Integer.Parse(.Fields("SIR_ID_OJ3").Value) Then
                                         tmp_novi(2) = tmp_stara_oj.Item(k).IDnovi
                                     End If
-                                    If Integer.Parse(.Fields("SIR_ID_OJ3").Value) = tmp_stara_nov_OJ Then
-                                        tmp_novi(2) = tmp_novi_nov_OJ
-                                    End If
                                 Next k
                                 If Integer.Parse(.Fields("VIS_ID_OJ1").Value) = tmp_stara_nov_OJ Then tmp_novi(3) = tmp_novi_nov_OJ
                                 For k = 1 To tmp_stara_oj.Count
                                     If tmp_stara_oj.Item(k).ID = Integer.Parse(.Fields("VIS_ID_OJ1").Value) Then
                                         tmp_novi(3) = tmp_stara_oj.Item(k).IDnovi
-                                    End If
-                                    If Integer.Parse(.Fields("VIS_ID_OJ1").Value) = tmp_stara_nov_OJ Then
-                                        tmp_novi(3) = tmp_novi_nov_OJ
                                     End If
                                 Next k
                                 If Integer.Parse(.Fields("VIS_ID_OJ2").Value) = tmp_stara_nov_OJ Then tmp_novi(4) = tmp_novi_nov_OJ
@@ -1164,17 +1152,11 @@ Partial Friend Class kopiranje_roletni
                                     If tmp_stara_oj.Item(k).ID = Integer.Parse(.Fields("VIS_ID_OJ2").Value) Then
                                         tmp_novi(4) = tmp_stara_oj.Item(k).IDnovi
                                     End If
-                                    If Integer.Parse(.Fields("VIS_ID_OJ2").Value) = tmp_stara_nov_OJ Then
-                                        tmp_novi(4) = tmp_novi_nov_OJ
-                                    End If
                                 Next k
                                 If Integer.Parse(.Fields("VIS_ID_OJ3").Value) = tmp_stara_nov_OJ Then tmp_novi(5) = tmp_novi_nov_OJ
                                 For k = 1 To tmp_stara_oj.Count
                                     If tmp_stara_oj.Item(k).ID = Integer.Parse(.Fields("VIS_ID_OJ3").Value) Then
                                         tmp_novi(5) = tmp_stara_oj.Item(k).IDnovi
-                                    End If
-                                    If Integer.Parse(.Fields("VIS_ID_OJ3").Value) = tmp_stara_nov_OJ Then
-                                        tmp_novi(5) = tmp_novi_nov_OJ
                                     End If
                                 Next k
                                 ' There is one insert per source colour row, selected by
