@@ -491,8 +491,7 @@ Public Class RasterOkova
         If _sirine.Count > broj_elemenata Then
             _sirine.Sort()
             PopuniListuSirina()
-            _cene_rastera = Nothing
-            _sifre_rastera = Nothing
+            OdbaciTabeleRastera()
         End If
 
 
@@ -559,8 +558,7 @@ Public Class RasterOkova
         If _visine.Count > broj_elemenata Then
             _visine.Sort()
             PopuniListuVisina()
-            _cene_rastera = Nothing
-            _sifre_rastera = Nothing
+            OdbaciTabeleRastera()
         End If
 
 
@@ -593,8 +591,7 @@ Public Class RasterOkova
         Next
 
         PopuniListuSirina()
-        _cene_rastera = Nothing
-        _sifre_rastera = Nothing
+        OdbaciTabeleRastera()
     End Sub
 
     Private Sub Button_vis_izbaci_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_vis_izbaci.Click
@@ -615,8 +612,7 @@ Public Class RasterOkova
         Next
 
         PopuniListuVisina()
-        _cene_rastera = Nothing
-        _sifre_rastera = Nothing
+        OdbaciTabeleRastera()
 
     End Sub
 
@@ -1182,6 +1178,15 @@ Public Class RasterOkova
 
     End Sub
 
+    ''' <summary>
+    ''' The widths or heights changed, so the grid's tables no longer match them; the grid is
+    ''' built again by Kreiraj raster.
+    ''' </summary>
+    Private Sub OdbaciTabeleRastera()
+        _cene_rastera = Nothing
+        _sifre_rastera = Nothing
+    End Sub
+
     Private Sub PopuniListuSirina()
         ListBox_sir.ClearItems()
 
@@ -1313,8 +1318,7 @@ Public Class RasterOkova
         If _sirine.Count > broj_sirina_pre Then
             _sirine.Sort()
             PopuniListuSirina()
-            _cene_rastera = Nothing
-            _sifre_rastera = Nothing
+            OdbaciTabeleRastera()
         End If
 
         Dim broj_visina_pre As Integer = _visine.Count
@@ -1328,8 +1332,7 @@ Public Class RasterOkova
         If _visine.Count > broj_visina_pre Then
             _visine.Sort()
             PopuniListuVisina()
-            _cene_rastera = Nothing
-            _sifre_rastera = Nothing
+            OdbaciTabeleRastera()
         End If
 
     End Sub
