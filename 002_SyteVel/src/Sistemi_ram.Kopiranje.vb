@@ -17,21 +17,20 @@ Partial Friend Class Sistemi_ram
         ' SelectedItems(0) throws before anything is changed.
         id_kopiranog_sis_rama = Integer.Parse(lst_sis.SelectedItems(0).SubItems(7).Text)
 
-        ' Detached so that selecting the copied profiles below does not run these combos' change
-        ' handlers.
-        RemoveHandler cmb_gore.SelectedIndexChanged, AddressOf cmb_gore_SelectedIndexChanged
-        RemoveHandler cmb_dole.SelectedIndexChanged, AddressOf cmb_dole_SelectedIndexChanged
-        RemoveHandler cmb_levo.SelectedIndexChanged, AddressOf cmb_levo_SelectedIndexChanged
-        RemoveHandler cmb_desno.SelectedIndexChanged, AddressOf cmb_desno_SelectedIndexChanged
-        RemoveHandler cmb_stub.SelectedIndexChanged, AddressOf cmb_stub_SelectedIndexChanged
-        RemoveHandler cmb_precka.SelectedIndexChanged, AddressOf cmb_precka_SelectedIndexChanged
-
         strSQL = "SELECT * FROM SIS_RAM WHERE ID_SIS_RAM" & _
             " = " & id_kopiranog_sis_rama
         SistemiSet.Open(strSQL, MainFrame.DefInstance.conn)
         With SistemiSet
             If Not .BOF And Not .EOF Then
                 .MoveFirst()
+                ' Detached so that selecting the copied profiles below does not run these combos'
+                ' change handlers.
+                RemoveHandler cmb_gore.SelectedIndexChanged, AddressOf cmb_gore_SelectedIndexChanged
+                RemoveHandler cmb_dole.SelectedIndexChanged, AddressOf cmb_dole_SelectedIndexChanged
+                RemoveHandler cmb_levo.SelectedIndexChanged, AddressOf cmb_levo_SelectedIndexChanged
+                RemoveHandler cmb_desno.SelectedIndexChanged, AddressOf cmb_desno_SelectedIndexChanged
+                RemoveHandler cmb_stub.SelectedIndexChanged, AddressOf cmb_stub_SelectedIndexChanged
+                RemoveHandler cmb_precka.SelectedIndexChanged, AddressOf cmb_precka_SelectedIndexChanged
                 If Not IsDBNull(.Fields("PROF_GO").Value) Then
                     ' Items are matched on the profile ID in UredjeniPar.Drugi. If the field is
                     ' null or no item matches, the combo keeps its current selection.
@@ -142,13 +141,6 @@ Partial Friend Class Sistemi_ram
                 pr_de.SelectedIndex = vratiIndexKomboaStPr(b)
 
 
-            Else
-                AddHandler cmb_gore.SelectedIndexChanged, AddressOf cmb_gore_SelectedIndexChanged
-                AddHandler cmb_dole.SelectedIndexChanged, AddressOf cmb_dole_SelectedIndexChanged
-                AddHandler cmb_levo.SelectedIndexChanged, AddressOf cmb_levo_SelectedIndexChanged
-                AddHandler cmb_desno.SelectedIndexChanged, AddressOf cmb_desno_SelectedIndexChanged
-                AddHandler cmb_stub.SelectedIndexChanged, AddressOf cmb_stub_SelectedIndexChanged
-                AddHandler cmb_precka.SelectedIndexChanged, AddressOf cmb_precka_SelectedIndexChanged
             End If
         End With
         SistemiSet.Close()
