@@ -285,7 +285,7 @@ Public Class obrade
 #Region "Promena obrade"
 
     ''' <summary>
-    ''' Needs a selected operation; the button is enabled only after a selection.
+    ''' Needs a selected operation; without one the click does nothing.
     ''' </summary>
     Private Sub btn_promena_podataka_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_promena_podataka.Click
         If IsNothing(Me.lst_obrade.SelectedItem) Then Exit Sub
