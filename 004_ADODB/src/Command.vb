@@ -66,13 +66,7 @@ Public Class Command
     ''' This is the method form of the ActiveConnection setter and has the same effect.
     ''' </summary>
     Public Sub let_ActiveConnection(ByRef conn As Connection)
-        Me._conn = conn
-        Me._comm.Connection = Me._conn.ODBCConn
-        If Me._conn.InTransaction Then
-            Me._comm.Transaction = Me._conn.Transaction
-        Else
-            Me._comm.Transaction = Nothing
-        End If
+        Me.ActiveConnection = conn
     End Sub
     Public ReadOnly Property Parameters() As Parameters
         Get
