@@ -316,6 +316,24 @@ Public Class RoletneTests
         Assert.Equal("20|6|10|VM/4", Vrednost("SELECT ID_DOD_EL || '|' || TIP_DOD_EL || '|' || VISESTRUKI || '|' || FORMULA FROM PRID_DOD_EL WHERE ID_GL_PROF = 18").ToString())
     End Sub
 
+    ' A stored division bearing that is no longer in the series' list is asked for again on a change.
+    <Fact>
+    Public Sub SistemChangeAsksForADivisionBearingNotInTheList()
+        Baza("INSERT INTO MESSAGES_DB VALUES (725, 'm725')")
+        Delovi()
+        NoviSistem()
+        Izvrsi("INSERT INTO DOD_PROF (ID_DOD_PROF, ID_GRP_PROF, NAZIV_DOD_PROF, SIFRA_DOD_PROF, JED_MERE, NAMENA) VALUES (21, 2, 'Bearing', 'B', 0, 1)")
+        Izvrsi("INSERT INTO PRID_DOD_EL VALUES (18, 21, 6, 1, '2')")
+        Poruke.Clear()
+        KadSeOtvori(Of sis_roletne)(Sub(f)
+                                f.txt_naziv.Text = "Roll2"
+                                f.btn_promeni.PerformClick()
+                            End Sub)
+        Klik(Main().btn_promeni)
+        Assert.Equal({"m725"}, Poruke)
+        Assert.Equal("Roll", Vrednost("SELECT IME_SIS_ROLETNE FROM SIS_ROLETNE"))
+    End Sub
+
     <Fact>
     Public Sub KopiranjeCopiesTheSystemToAnotherSeries()
         Baza("INSERT INTO GRP_PROF (ID_GRP_PROF, IME_GRP_PROF) VALUES (2, 'S2')", "INSERT INTO BOJE (ID_BOJE, IME_BOJE) VALUES (7, 'White')",
