@@ -360,7 +360,9 @@ Partial Public Class PridruzivanjeSirovina
             Exit Sub
         ElseIf (String.IsNullOrEmpty(Me.XTextBox_odnos.Text) = True) Or _
                     (String.IsNullOrEmpty(Me.XTextBox_procenat_otpada.Text) = True) Or _
-                    (Me.ListBox_sirovine.SelectedIndex < 0) Then
+                    (Me.ListBox_sirovine.SelectedIndex < 0) Or _
+                    Not Double.TryParse(Me.XTextBox_odnos.Text, NumberStyles.AllowDecimalPoint, Thread.CurrentThread.CurrentCulture, odnos) Or _
+                    Not Double.TryParse(Me.XTextBox_procenat_otpada.Text, NumberStyles.AllowDecimalPoint, Thread.CurrentThread.CurrentCulture, otpad) Then
 
             MessageBox.Show(deklaracije.Prevedi(870))
             Exit Sub
@@ -373,9 +375,9 @@ Partial Public Class PridruzivanjeSirovina
 
             odnos = -1.0
             otpad = -1.0
-            ' TryParse sets the result to 0 on failure, so the -1.0 above never survives.
+            ' Text that these parses fail on was refused above, so the -1.0 never survives.
             ' AllowDecimalPoint with the current culture means "1,5" reads as 1.5 under a
-            ' comma-decimal culture, while "-2" or "1.000,5" fail and store 0.
+            ' comma-decimal culture, while "-2" or "1.000,5" fail and show message 870.
             Double.TryParse(Me.XTextBox_odnos.Text, NumberStyles.AllowDecimalPoint, _
                     Thread.CurrentThread.CurrentCulture, odnos)
             Double.TryParse(Me.XTextBox_procenat_otpada.Text, NumberStyles.AllowDecimalPoint, _

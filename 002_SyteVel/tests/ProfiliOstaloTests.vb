@@ -217,8 +217,12 @@ Public Class ProfiliOstaloTests
                                            lista.Items(0).Selected = True
                                            f.XButton_pridruzi.PerformClick()
                                            f.ListBox_sirovine.SelectedIndex = 1
-                                           f.XTextBox_odnos.Text = "2"
+                                           ' A ratio that does not parse is refused like an empty one.
+                                           f.XTextBox_odnos.Text = "-2"
                                            f.XTextBox_procenat_otpada.Text = "5"
+                                           f.XButton_pridruzi.PerformClick()
+                                           Assert.Equal("", lista.Items(0).SubItems(2).Text)
+                                           f.XTextBox_odnos.Text = "2"
                                            f.XButton_pridruzi.PerformClick()
                                            lista.Items(0).Selected = False
                                            lista.Items(1).Selected = True
@@ -226,7 +230,7 @@ Public Class ProfiliOstaloTests
                                            Odgovor = DialogResult.Yes
                                            f.XButtonOK.PerformClick()
                                        End Sub)
-        Poruke_(870, 1350)
+        Poruke_(870, 870, 1350)
         Assert.Equal("7|2|2.0|5.0", Vrednost("SELECT GROUP_CONCAT(ID_GL_PROF || '|' || ID_SIROVINE || '|' || ODNOS || '|' || PROCENAT_OTPADA, ';') FROM SIROVINE_PROFILA"))
         ' A change to one of a profile's two materials leaves the other; a material changed and then
         ' removed takes its stored row with it.
