@@ -75,6 +75,7 @@ Public Class CheckVersion
                 MsgBox(Prevedi(1503), MsgBoxStyle.OkOnly)
             End If
 
+            Me.XButtonOK.Enabled = True
             _toDownload = False
             Exit Sub
         End Try
@@ -150,8 +151,10 @@ Public Class CheckVersion
         If _toDownload Then
             Download()
             Me.DialogResult = Windows.Forms.DialogResult.OK
-        Else
+        ElseIf _silent Then
             Me.DialogResult = Windows.Forms.DialogResult.Cancel
+        Else
+            Exit Sub
         End If
 
         Me.Close()

@@ -72,14 +72,24 @@ Public Class AzuriranjeTests
 
     <Fact>
     Public Sub CheckVersionShowsTheServersAnswer()
-        NovaBaza(Poruka(1504, "server nedostupan"), Poruka(1506, "azurno"), Poruka(1507, "nema podrske"))
+        NovaBaza(Poruka(1501, "provera"), Poruka(1504, "server nedostupan"), Poruka(1506, "azurno"), Poruka(1507, "nema podrske"))
+        ' Once the check is done (OK enabled) the open dialog shows its answer until OK is clicked.
         Dim odgovor = Function(kod As String, verzija As String) As String
-                          Dim cv As New CheckVersion(verzija, kod, "7", False)
+                          Dim cv As New CheckVersion(verzija, kod, "7", False), tekst As String = Nothing
+                          Dim t As New Timer With {.Interval = 30}
+                          AddHandler t.Tick, Sub()
+                                                 If Not (cv.Visible AndAlso cv.XButtonOK.Enabled) Then Return
+                                                 t.Stop()
+                                                 tekst = cv.Label1.Text
+                                                 cv.XButtonOK.PerformClick()
+                                             End Sub
+                          t.Start()
                           Assert.Equal(DialogResult.Cancel, cv.ShowDialog())
-                          Return cv.Label1.Text
+                          t.Stop()
+                          Return tekst
                       End Function
         WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:1")
-        odgovor("T-1", "3.2.16")
+        Assert.Equal("provera", odgovor("T-1", "3.2.16"))
         Assert.Equal({"server nedostupan"}, Poruke)
         Server("T-1", "-version 3.2.16 -file """ & Path.Combine(_folder, "SP4.exe") & """")
         Assert.Equal("nema podrske", odgovor("X-9", "3.2.15"))
