@@ -150,7 +150,7 @@ Public Class CheckVersion
 
         If _toDownload Then
             Download()
-            Me.DialogResult = Windows.Forms.DialogResult.OK
+            If _toDownload Then Me.DialogResult = Windows.Forms.DialogResult.OK
         ElseIf _silent Then
             Me.DialogResult = Windows.Forms.DialogResult.Cancel
         Else
@@ -172,6 +172,7 @@ Public Class CheckVersion
         Catch
             MsgBox(Prevedi(1503), MsgBoxStyle.OkOnly)
             Me.XButtonOK.Enabled = True
+            _toDownload = False
             Exit Sub
         End Try
 
@@ -183,6 +184,7 @@ Public Class CheckVersion
         Catch ex As Exception
             MsgBox(Prevedi(1504), MsgBoxStyle.OkOnly)
             Me.XButtonOK.Enabled = True
+            _toDownload = False
             Exit Sub
         End Try
 
@@ -208,6 +210,7 @@ Public Class CheckVersion
         Catch ex As Exception
             MsgBox(Prevedi(1510), MsgBoxStyle.OkOnly)
             Me.XButtonOK.Enabled = True
+            _toDownload = False
             Exit Sub
         End Try
 

@@ -71,6 +71,15 @@ Public Class AzuriranjeTests
     End Sub
 
     <Fact>
+    Public Sub CheckVersionThroughMainReportsAFailedDownload()
+        NovaBaza(Poruka(1504, "server nedostupan"))
+        ' The stand-in offers a file that it then cannot read: the download's request fails.
+        Server("T-1", "-version 3.2.16 -file """ & Path.Combine(_folder, "SP4.exe") & """")
+        Assert.Equal(2, TordaTo.Main({"/checkVersion", "3.2.15", "/code", "T-1", "/buildVersion", "7"}))
+        Assert.Equal({"server nedostupan"}, Poruke)
+    End Sub
+
+    <Fact>
     Public Sub CheckVersionShowsTheServersAnswer()
         NovaBaza(Poruka(1501, "provera"), Poruka(1504, "server nedostupan"), Poruka(1506, "azurno"), Poruka(1507, "nema podrske"))
         ' Once the check is done (OK enabled) the open dialog shows its answer until OK is clicked.
