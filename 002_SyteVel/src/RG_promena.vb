@@ -95,12 +95,11 @@ Public Class RG_promena
                 ElseIf _pozivnaForma.GetType Is GetType(cene_celika) Then
                     CType(_pozivnaForma, cene_celika).popuniFlex(False)
                 End If
-
-                ' The first argument is 1 here for a changed group and 0 in the insert path for a
-                ' new one.
-                NapraviLockFajl(1, Prevedi(34) & " " & txt_naziv.Text) 'promenjena je rabatna grupa
-
             End If
+
+            ' The first argument is 1 here for a changed group and 0 in the insert path for a
+            ' new one.
+            NapraviLockFajl(1, Prevedi(34) & " " & txt_naziv.Text) 'promenjena je rabatna grupa
 
         Else
 
