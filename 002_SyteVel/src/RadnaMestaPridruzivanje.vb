@@ -367,10 +367,10 @@ Public Class RadnaMestaPridruzivanje
             If Not .BOF And Not .EOF Then
                 .MoveFirst()
                 Do While Not .EOF
-                    ' Glass is not filtered by group, but the group id still comes from
-                    ' ComboBox_Serije, which must have a selection even though it is hidden. The
-                    ' name goes into the code slot, so ToString shows the glass name alone.
-                    pridruzivanje = New PridruzivanjeRadnihMesta(TipElementa.TE_STAKLO, CStr(.Fields("RADNA_MESTA").Value), CInt(.Fields("ID_STAKLA").Value), String.Empty, CStr(.Fields("NAZIV_STAKLA").Value), CType(ComboBox_Serije.SelectedItem, UredjeniPar).Drugi)
+                    ' Glass has no group, so every glass takes the group id -1 and a pending edit
+                    ' is found whatever the hidden ComboBox_Serije holds. The name goes into the
+                    ' code slot, so ToString shows the glass name alone.
+                    pridruzivanje = New PridruzivanjeRadnihMesta(TipElementa.TE_STAKLO, CStr(.Fields("RADNA_MESTA").Value), CInt(.Fields("ID_STAKLA").Value), String.Empty, CStr(.Fields("NAZIV_STAKLA").Value), -1)
                     For Each p_temp In _pridruzivanja
                         If pridruzivanje.Equals(p_temp) Then
                             pridruzivanje = New PridruzivanjeRadnihMesta(p_temp)
