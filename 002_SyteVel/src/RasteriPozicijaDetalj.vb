@@ -504,8 +504,10 @@ Public Class RasteriPozicijaDetalj
             End If
         Else
             ' Vrsi se update sifre.
-            sifre_rastera(_tipPozicije).Rows(e.Position.Row - 1)(e.Position.Column - 1) = _
-                                                    CStr(e.Cell.GetValue(e.Position))
+            If Not IsDBNull(e.Cell.GetValue(e.Position)) Then
+                sifre_rastera(_tipPozicije).Rows(e.Position.Row - 1)(e.Position.Column - 1) = _
+                                                        CStr(e.Cell.GetValue(e.Position))
+            End If
         End If
     End Sub
 
