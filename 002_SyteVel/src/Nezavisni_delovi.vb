@@ -455,8 +455,10 @@ Partial Friend Class Nezavisni_delovi
                         ' The new id is the highest ID_POJED_DEL within this ID_GRP_OK plus one,
                         ' e.g. a highest of 57 gives 58. Each new group is inserted before the
                         ' loop reaches the next one, so a second new group in the same save sees
-                        ' 58 and gets 59. If the fittings group has no parts yet, the id stays -1.
+                        ' 58 and gets 59. If the fittings group has no parts yet, the id is 1.
                         j.Id_nez_dela = Integer.Parse(.Fields("ID_POJED_DEL").Value) + 1
+                    Else
+                        j.Id_nez_dela = 1
                     End If
 
                 End With

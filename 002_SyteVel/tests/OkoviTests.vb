@@ -290,6 +290,19 @@ Public Class OkoviTests
     End Sub
 
     <Fact>
+    Public Sub FirstIndependentPartOfAnEmptyGroupGetsId1()
+        NovaBaza(Grupa.Where(Function(s) Not s.Contains("_DEL VALUES") AndAlso Not s.Contains("SET_OK")).ToArray())
+        Radi(Of Nezavisni_delovi)(RE.RE_OKOVI_VRSTE, "Kip", Glavni().btn_sadrzaj, Sub(f)
+                                                                                    f.btn_novi_deo.PerformClick()
+                                                                                    f.btn_zatvori.PerformClick()
+                                                                                End Sub)
+        Radi(Of Nezavisni_delovi)(RE.RE_OKOVI_VRSTE, "Kip", Glavni().btn_sadrzaj, Sub(f) f.btn_zatvori.PerformClick())
+        Poruke_(1059, 1059)
+        Assert.Equal("1", Vrednost("SELECT GROUP_CONCAT(ID_POJED_DEL) FROM POJED_DEL WHERE ID_GRP_OK = 2"))
+        Assert.Empty(MainFrame.DefInstance.conn.Errors)
+    End Sub
+
+    <Fact>
     Public Sub MachiningFormulaCheckTakesOneExpressionALine()
         Assert.True(ProveraFormuleObradeOkova("VM / 2 - 12" & vbCrLf & "(SM - 30) * 2"))
         Assert.False(ProveraFormuleObradeOkova("VM / 2 -"))
