@@ -76,6 +76,7 @@ Partial Friend Class izvodjenja_okova
         btn_obrisi.Enabled = False
         cmb_grp_ok.Enabled = False
         stanje = StanjeKontrole.sk_novo
+        cmb_boje.Items.Clear()
         popuniKolekcijuDelova()
         popuniDesniFrame()
     End Sub

@@ -192,6 +192,13 @@ Public Class OkoviTests
                                                                                      f.cmb_boje.SelectedIndex = f.cmb_boje.FindStringExact("Bela")
                                                                                      f.btn_sve_isto.PerformClick()
                                                                                      f.btn_unesi.PerformClick()
+                                                                                     f.lst_izvodjenja.SelectedIndex = 1
+                                                                                     f.btn_promeni.PerformClick()
+                                                                                     f.lst_izvodjenje.Items(0).Selected = True
+                                                                                     Pozovi(f.lst_izvodjenje, "OnClick", EventArgs.Empty)
+                                                                                     f.btn_odustani.PerformClick()
+                                                                                     f.btn_novi.PerformClick()
+                                                                                     Assert.Empty(f.cmb_boje.Items)
                                                                                  End Sub)
         Poruke_(419, 420, 421, 418, 422)
         Assert.Equal("30|Bijelo|0,31|Crno|1", Vrednost("SELECT GROUP_CONCAT(ID_IZVODJENJA || '|' || NAZIV_IZVODJENJA || '|' || PODRAZUMEVANO) FROM IZVODJENJA_OK WHERE ID_GRP_OK = 2"))
