@@ -496,18 +496,16 @@ Public Class RasteriPozicijaDetalj
         ' Na svaku promenu unutar kontrole odgovarajuci podatak treba promeniti i u data-tabeli.
         ' Ovo je najjednostavnije uraditi prilikom razmene fokusa.
         ' 
+        ' A cell that holds DBNull (NULL in the database, not edited) leaves its table cell as it is.
+        If IsDBNull(e.Cell.GetValue(e.Position)) Then Exit Sub
         If sender Is Me._grid_cene Then
             ' Vrsi se update cene.
-            If Not IsDBNull(e.Cell.GetValue(e.Position)) Then
-                cene_rastera(_tipPozicije).Rows(e.Position.Row - 1)(e.Position.Column - 1) = _
-                        CType(e.Cell.GetValue(e.Position), Double)
-            End If
+            cene_rastera(_tipPozicije).Rows(e.Position.Row - 1)(e.Position.Column - 1) = _
+                    CType(e.Cell.GetValue(e.Position), Double)
         Else
             ' Vrsi se update sifre.
-            If Not IsDBNull(e.Cell.GetValue(e.Position)) Then
-                sifre_rastera(_tipPozicije).Rows(e.Position.Row - 1)(e.Position.Column - 1) = _
-                                                        CStr(e.Cell.GetValue(e.Position))
-            End If
+            sifre_rastera(_tipPozicije).Rows(e.Position.Row - 1)(e.Position.Column - 1) = _
+                                                    CStr(e.Cell.GetValue(e.Position))
         End If
     End Sub
 
